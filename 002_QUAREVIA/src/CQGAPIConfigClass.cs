@@ -1,0 +1,19 @@
+using System;
+using System.Runtime.InteropServices;
+using System.Runtime.CompilerServices;
+
+namespace QUAREVIA
+{
+	/// <summary>
+	/// Created through COM by this GUID. The extern members have no managed body and dispatch to
+	/// the library object by DispId.
+	/// </summary>
+	[ComImport, Guid("64D1FC37-95C8-43F0-BDC3-7F6C79E60C93"), ClassInterface(ClassInterfaceType.None)]
+	public class CQGAPIConfigClass : ICQGAPIConfig, CQGAPIConfig
+	{
+		[MethodImpl(MethodImplOptions.InternalCall), DispId(31)]
+		extern public virtual void AddRemoteOpenAPIServer([MarshalAs(UnmanagedType.BStr), In] string server_address);
+		[MethodImpl(MethodImplOptions.InternalCall), DispId(32)]
+		extern public virtual void ClearRemoteOpenAPIServers();
+	}
+}
