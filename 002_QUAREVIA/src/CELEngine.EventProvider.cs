@@ -644,13 +644,8 @@ namespace QUAREVIA
 			m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)container;
 		}
 
-		/// <summary>
-		/// Runs the finalizer's cleanup directly, then GC.SuppressFinalize stops the runtime from
-		/// running it a second time.
-		/// </summary>
 		public void Dispose()
 		{
-			Finalize();
 			GC.SuppressFinalize(this);
 		}
 	}

@@ -15,5 +15,11 @@ namespace QUAREVIA
 		extern public virtual void AddRemoteOpenAPIServer([MarshalAs(UnmanagedType.BStr), In] string server_address);
 		[MethodImpl(MethodImplOptions.InternalCall), DispId(32)]
 		extern public virtual void ClearRemoteOpenAPIServers();
+		extern public virtual bool CollectionsThrowException { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		extern public virtual bool GatewayEnabled { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		extern public virtual bool IncludeOrderTransactions { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		extern public virtual bool NewInstrumentMode { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		extern public virtual eReadyStatusCheck ReadyStatusCheck { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		extern public virtual eTimeZone TimeZoneCode { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
 	}
 }

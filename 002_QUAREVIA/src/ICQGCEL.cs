@@ -710,4 +710,10 @@ public interface ICQGCEL
 	[MethodImpl(MethodImplOptions.InternalCall)]
 	[DispId(162)]
 	void ModifyCompoundOrderEx([In][MarshalAs(UnmanagedType.BStr)] string compound_order_id, [In] ECompoundOrderType compound_order_type, [In][MarshalAs(UnmanagedType.Interface)] QUAREVIAOrderChain order_chain);
+
+	CQGAPIConfig APIConfiguration { get; }
+
+	QUAREVIAEnvironment Environment { get; }
+
+	bool IsStarted { get; }
 }

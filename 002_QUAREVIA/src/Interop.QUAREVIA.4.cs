@@ -35,12 +35,10 @@ namespace QUAREVIA
         [DispId(7)]
         void AccountChanged([In] eAccountChangeType change_type, [In, MarshalAs(UnmanagedType.Interface)] QUAREVIAAccount quarevia_account, [In, MarshalAs(UnmanagedType.Interface)] QUAREVIAPosition quarevia_position);
         /// <summary>
-        /// The only member with an out parameter: the sink answers the library by writing
-        /// ready_status rather than just being notified, so an implementation must always assign it
-        /// before returning.
+        /// The sink answers the library by writing ready_status rather than just being notified.
         /// </summary>
         [DispId(8)]
-        void IsReady(out eReadyStatus ready_status);
+        void IsReady(ref eReadyStatus ready_status);
         [DispId(9)]
         void OnIdle();
         /// <summary>

@@ -1057,13 +1057,8 @@ public void remove_PositionsStatementResolved(QUAREVIA._ICQGCELEvents_PositionsS
 }
 
 
-/// <summary>
-/// Runs the finalizer's teardown directly. SuppressFinalize then keeps the runtime from running it
-/// a second time.
-/// </summary>
 public void Dispose()
 {
-    Finalize();
     System.GC.SuppressFinalize(this);
 }
 

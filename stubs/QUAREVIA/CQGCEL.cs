@@ -1,0 +1,47 @@
+// Stand-in for the platform's API engine: the engine's coclass interface. New CQGCEL makes the
+// managed engine CQGCELClass; the events are the ones the programs handle.
+using System;
+using System.Runtime.InteropServices;
+
+namespace QUAREVIA
+{
+	[ComImport, Guid("A1B9E1D4-6B7B-4F43-9E0A-2C1D8F0E5B31"), CoClass(typeof(CQGCELClass))]
+	public interface CQGCEL : ICQGCEL
+	{
+		event _ICQGCELEvents_AccountChangedEventHandler AccountChanged;
+		event _ICQGCELEvents_CELStartedEventHandler CELStarted;
+		event _ICQGCELEvents_CommodityInstrumentsResolvedEventHandler CommodityInstrumentsResolved;
+		event _ICQGCELEvents_ConditionAddedEventHandler ConditionAdded;
+		event _ICQGCELEvents_ConditionDefinitionsResolvedEventHandler ConditionDefinitionsResolved;
+		event _ICQGCELEvents_ConditionInsertedEventHandler ConditionInserted;
+		event _ICQGCELEvents_ConditionRemovedEventHandler ConditionRemoved;
+		event _ICQGCELEvents_ConditionResolvedEventHandler ConditionResolved;
+		event _ICQGCELEvents_ConditionUpdatedEventHandler ConditionUpdated;
+		event _ICQGCELEvents_CustomSessionsResolvedEventHandler CustomSessionsResolved;
+		event _ICQGCELEvents_CustomStudyAddedEventHandler CustomStudyAdded;
+		event _ICQGCELEvents_CustomStudyDefinitionsResolvedEventHandler CustomStudyDefinitionsResolved;
+		event _ICQGCELEvents_CustomStudyInsertedEventHandler CustomStudyInserted;
+		event _ICQGCELEvents_CustomStudyRemovedEventHandler CustomStudyRemoved;
+		event _ICQGCELEvents_CustomStudyResolvedEventHandler CustomStudyResolved;
+		event _ICQGCELEvents_CustomStudyUpdatedEventHandler CustomStudyUpdated;
+		event _ICQGCELEvents_DataConnectionStatusChangedEventHandler DataConnectionStatusChanged;
+		event _ICQGCELEvents_DataErrorEventHandler DataError;
+		event _ICQGCELEvents_GWConnectionStatusChangedEventHandler GWConnectionStatusChanged;
+		event _ICQGCELEvents_InstrumentChangedEventHandler InstrumentChanged;
+		event _ICQGCELEvents_InstrumentDOMChangedEventHandler InstrumentDOMChanged;
+		event _ICQGCELEvents_InstrumentResolvedEventHandler InstrumentResolved;
+		event _ICQGCELEvents_LineTimeChangedEventHandler LineTimeChanged;
+		event _ICQGCELEvents_OnQueryProgressEventHandler OnQueryProgress;
+		event _ICQGCELEvents_OrderChangedEventHandler OrderChanged;
+		event _ICQGCELEvents_QFormulaDefinitionsResolvedEventHandler QFormulaDefinitionsResolved;
+		event _ICQGCELEvents_TicksAddedEventHandler TicksAdded;
+		event _ICQGCELEvents_TicksResolvedEventHandler TicksResolved;
+		event _ICQGCELEvents_TradableCommoditiesResolvedEventHandler TradableCommoditiesResolved;
+		event _ICQGCELEvents_TradingSystemAddNotificationEventHandler TradingSystemAddNotification;
+		event _ICQGCELEvents_TradingSystemDefinitionsResolvedEventHandler TradingSystemDefinitionsResolved;
+		event _ICQGCELEvents_TradingSystemInsertNotificationEventHandler TradingSystemInsertNotification;
+		event _ICQGCELEvents_TradingSystemRemoveNotificationEventHandler TradingSystemRemoveNotification;
+		event _ICQGCELEvents_TradingSystemResolvedEventHandler TradingSystemResolved;
+		event _ICQGCELEvents_TradingSystemUpdateNotificationEventHandler TradingSystemUpdateNotification;
+	}
+}

@@ -1,0 +1,42 @@
+// Stand-in for the platform's API engine: the events of the engine, raised through Raise.
+namespace QUAREVIA
+{
+	public partial class CQGCELClass
+	{
+		public event _ICQGCELEvents_AccountChangedEventHandler AccountChanged;
+		public event _ICQGCELEvents_CELStartedEventHandler CELStarted;
+		public event _ICQGCELEvents_CommodityInstrumentsResolvedEventHandler CommodityInstrumentsResolved;
+		public event _ICQGCELEvents_ConditionAddedEventHandler ConditionAdded;
+		public event _ICQGCELEvents_ConditionDefinitionsResolvedEventHandler ConditionDefinitionsResolved;
+		public event _ICQGCELEvents_ConditionInsertedEventHandler ConditionInserted;
+		public event _ICQGCELEvents_ConditionRemovedEventHandler ConditionRemoved;
+		public event _ICQGCELEvents_ConditionResolvedEventHandler ConditionResolved;
+		public event _ICQGCELEvents_ConditionUpdatedEventHandler ConditionUpdated;
+		public event _ICQGCELEvents_CustomSessionsResolvedEventHandler CustomSessionsResolved;
+		public event _ICQGCELEvents_CustomStudyAddedEventHandler CustomStudyAdded;
+		public event _ICQGCELEvents_CustomStudyDefinitionsResolvedEventHandler CustomStudyDefinitionsResolved;
+		public event _ICQGCELEvents_CustomStudyInsertedEventHandler CustomStudyInserted;
+		public event _ICQGCELEvents_CustomStudyRemovedEventHandler CustomStudyRemoved;
+		public event _ICQGCELEvents_CustomStudyResolvedEventHandler CustomStudyResolved;
+		public event _ICQGCELEvents_CustomStudyUpdatedEventHandler CustomStudyUpdated;
+		public event _ICQGCELEvents_DataConnectionStatusChangedEventHandler DataConnectionStatusChanged;
+		public event _ICQGCELEvents_DataErrorEventHandler DataError;
+		public event _ICQGCELEvents_GWConnectionStatusChangedEventHandler GWConnectionStatusChanged;
+		public event _ICQGCELEvents_InstrumentChangedEventHandler InstrumentChanged;
+		public event _ICQGCELEvents_InstrumentDOMChangedEventHandler InstrumentDOMChanged;
+		public event _ICQGCELEvents_InstrumentResolvedEventHandler InstrumentResolved;
+		public event _ICQGCELEvents_LineTimeChangedEventHandler LineTimeChanged;
+		public event _ICQGCELEvents_OnQueryProgressEventHandler OnQueryProgress;
+		public event _ICQGCELEvents_OrderChangedEventHandler OrderChanged;
+		public event _ICQGCELEvents_QFormulaDefinitionsResolvedEventHandler QFormulaDefinitionsResolved;
+		public event _ICQGCELEvents_TicksAddedEventHandler TicksAdded;
+		public event _ICQGCELEvents_TicksResolvedEventHandler TicksResolved;
+		public event _ICQGCELEvents_TradableCommoditiesResolvedEventHandler TradableCommoditiesResolved;
+		public event _ICQGCELEvents_TradingSystemAddNotificationEventHandler TradingSystemAddNotification;
+		public event _ICQGCELEvents_TradingSystemDefinitionsResolvedEventHandler TradingSystemDefinitionsResolved;
+		public event _ICQGCELEvents_TradingSystemInsertNotificationEventHandler TradingSystemInsertNotification;
+		public event _ICQGCELEvents_TradingSystemRemoveNotificationEventHandler TradingSystemRemoveNotification;
+		public event _ICQGCELEvents_TradingSystemResolvedEventHandler TradingSystemResolved;
+		public event _ICQGCELEvents_TradingSystemUpdateNotificationEventHandler TradingSystemUpdateNotification;
+	}
+}
