@@ -716,4 +716,10 @@ public interface ICQGCEL
 	QUAREVIAEnvironment Environment { get; }
 
 	bool IsStarted { get; }
+
+	eAccountSubscriptionLevel AccountSubscriptionLevel { get; set; }
+
+	QUAREVIAAccounts Accounts { get; }
+
+	QUAREVIAInstruments Instruments { get; }
 }

@@ -23,5 +23,7 @@ namespace QUAREVIA
 		extern public virtual QUAREVIAAccount get_ItemByIndex([In]int index_);
 		[MethodImpl(MethodImplOptions.InternalCall), DispId(4)]
 		extern public virtual void Add([In, MarshalAs(UnmanagedType.Interface)] QUAREVIAAccount quarevia_account);
+		extern public virtual int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		extern public virtual QUAREVIAAccount this[int gw_account_id] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
 	}
 }

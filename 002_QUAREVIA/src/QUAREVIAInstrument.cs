@@ -11,5 +11,6 @@ namespace QUAREVIA
     [Guid("A4608F9D-31C1-4681-A911-4F10C6EF37D8")]
     public interface QUAREVIAInstrument : ICQGInstrument
     {
+        string FullName { get; }
     }
 }

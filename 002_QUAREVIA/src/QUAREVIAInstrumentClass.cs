@@ -44,5 +44,6 @@ namespace QUAREVIA
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(63)]
         public virtual extern double GetTickValueFor([In] double Price);
+        public virtual extern string FullName { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 }

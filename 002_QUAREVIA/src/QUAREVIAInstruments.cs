@@ -11,5 +11,7 @@ namespace QUAREVIA
     [Guid("A0EA4615-B273-4EFF-9B99-54BB923D0207")]
     public interface QUAREVIAInstruments : ICQGInstruments, System.Collections.IEnumerable
     {
+        int Count { get; }
+        QUAREVIAInstrument this[string full_name] { get; }
     }
 }

@@ -9,8 +9,6 @@ namespace QUAREVIA
 		public CQGCELConfiguration get_Configuration() => throw new NotSupportedException();
 		public void set_Configuration(ref CQGCELConfiguration pVal) => throw new NotSupportedException();
 		public void NewInstrument(string symbol_) => throw new NotSupportedException();
-		public void RemoveInstrument(QUAREVIAInstrument quarevia_instrument) => throw new NotSupportedException();
-		public void RemoveAllInstruments() => throw new NotSupportedException();
 		public void RequestCommodityInstruments(string commodity_name, eInstrumentType instrument_types, bool tradable_only) => throw new NotSupportedException();
 		public QUAREVIAOrder CreateOrder(eOrderType order_type, QUAREVIAInstrument quarevia_instrument, QUAREVIAAccount quarevia_account, int order_quantity, eOrderSide order_side, double limit_price, double stop_price, string ue_name_part) => throw new NotSupportedException();
 		public void CancelAllOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, bool from_all_traders, bool parked_, eOrderSide order_side) => throw new NotSupportedException();
@@ -85,8 +83,6 @@ namespace QUAREVIA
 		public QUAREVIAManualFillRequest CreateManualFillRequest(eManualFillUpdateType update_type, QUAREVIAManualFill manual_fill) => throw new NotSupportedException();
 		public void RequestManualFillUpdate(QUAREVIAManualFillRequest quarevia_manual_fill_request) => throw new NotSupportedException();
 		public void RequestManualFills(int gw_account_id, eManualFillsDataLevel update_level) => throw new NotSupportedException();
-		public void SubscribeNewInstrument(QUAREVIAInstrumentSubscriptionRequest instrument_request) => throw new NotSupportedException();
-		public QUAREVIAInstrumentSubscriptionRequest CreateInstrumentRequest() => throw new NotSupportedException();
 		public void GWOTPLogon(string username_, string password_, string otpassword_) => throw new NotSupportedException();
 		public QUAREVIAOrderChain CreateOrderChain() => throw new NotSupportedException();
 		public void PlaceCompoundOrder(QUAREVIAOrderChain order_chain) => throw new NotSupportedException();

@@ -11,7 +11,7 @@ namespace QUAREVIA
 	public partial class CQGCELClass : CQGCEL
 	{
 		/// <summary>The engine's "no value" markers, which IsValid answers False for.</summary>
-		internal const double InvalidDouble = -2147483648.0;
+		internal const double InvalidDouble = -2147483647.0;
 		internal const int InvalidInt = int.MinValue;
 		internal static readonly DateTime InvalidDate = DateTime.MinValue;
 
@@ -51,6 +51,7 @@ namespace QUAREVIA
 			Raise(() => CELStarted?.Invoke());
 			Raise(() => DataConnectionStatusChanged?.Invoke(m_Environment.DataConnectionStatus));
 			Raise(() => GWConnectionStatusChanged?.Invoke(m_Environment.GWConnectionStatus));
+			ResolveAccounts();
 		}
 
 		public void Shutdown()

@@ -58,10 +58,21 @@ namespace QUAREVIA
 	public partial interface ICQGExchanges { }
 	public partial interface ICQGExecutionPatternParameters { }
 	public partial interface ICQGManualFill { }
-	public partial interface QUAREVIAAccount { }
+	public partial interface QUAREVIAAccount
+	{
+		int GWAccountID { get; }
+		string GWAccountName { get; }
+		int FcmID { get; }
+		string FcmAccountID { get; }
+		bool AutoSubscribeInstruments { get; set; }
+	}
 	public partial interface QUAREVIAAccountSummaries { }
 	public partial interface QUAREVIAAccountSummary { }
-	public partial interface QUAREVIAAccounts { }
+	public partial interface QUAREVIAAccounts : IEnumerable
+	{
+		int Count { get; }
+		QUAREVIAAccount this[int gw_account_id] { get; }
+	}
 	public partial interface QUAREVIAAdvancedStudies { }
 	public partial interface QUAREVIAAdvancedStudy { }
 	public partial interface QUAREVIAAdvancedStudyDefinition { }

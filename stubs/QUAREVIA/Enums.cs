@@ -3,7 +3,27 @@
 namespace QUAREVIA
 {
 	public enum ECompoundOrderType { }
-	public enum eAccountChangeType { }
+	/// <summary>
+	/// The parts wait for the engine's one "accounts resolved" change under four spellings; an
+	/// account's own later change has its own value.
+	/// </summary>
+	public enum eAccountChangeType
+	{
+		actAccounts = 1,
+		actAccountResolved = 1,
+		actAdd = 1,
+		actAccountChanged = 1
+	}
+
+	public enum eAccountSubscriptionLevel
+	{
+		aslNone = 0,
+		aslExecOnly = 1,
+		aslAccountsAndUpdates = 2,
+		aslBalanceUpdates = 3,
+		aslAccountUpdatesAndOrders = 4,
+		aslFull = 5
+	}
 	public enum eChangeType { }
 
 	/// <summary>Up is 0 and Delayed 1: 004 tests the status by number.</summary>
@@ -21,7 +41,29 @@ namespace QUAREVIA
 	public enum eExecutionPatternParameterType { }
 	public enum eGWEnvChangeCode { }
 	public enum eICConnectionStatus { }
-	public enum eInstrumentType { }
+	/// <summary>Bit flags that the type masks combine; each spelling of a type has its value.</summary>
+	public enum eInstrumentType
+	{
+		itNone = 0,
+		itUndefined = 0,
+		itFuture = 1,
+		itFuturesAndFuturesStrategiesOnly = 1,
+		itCallOption = 2,
+		itOptionCall = 2,
+		itCallsOnly = 2,
+		itPutOption = 4,
+		itOptionPut = 4,
+		itPutsOnly = 4,
+		itAllOptions = 6,
+		itStock = 8,
+		itStocksOnly = 8,
+		itTreasury = 16,
+		itTreasure = 16,
+		itTreasuriesOnly = 16,
+		itOther = 32,
+		itOtherInstrumentsOnly = 32,
+		itAllInstruments = 63
+	}
 	public enum eLogSeverity { lsInfo }
 	public enum eManualFillUpdateType { }
 	public enum eManualFillsDataLevel { }
@@ -58,7 +100,14 @@ namespace QUAREVIA
 		swdWednesday = 8,
 		swdTuesday = 16,
 		swdMonday = 32,
-		swdSunday = 64
+		swdSunday = 64,
+		wdSaturday = 1,
+		wdFriday = 2,
+		wdThursday = 4,
+		wdWednesday = 8,
+		wdTuesday = 16,
+		wdMonday = 32,
+		wdSunday = 64
 	}
 
 	public enum eSessionType

@@ -7,7 +7,7 @@ using System.Linq;
 
 namespace QUAREVIA
 {
-	internal sealed class Market
+	internal sealed partial class Market
 	{
 		private readonly Dictionary<string, List<string[]>> m_Rows = new Dictionary<string, List<string[]>>();
 
