@@ -29,9 +29,9 @@ namespace QUAREVIA
 		/// </summary>
 		public void RequestTradableCommodities(int gw_account_id)
 		{
-			var rows = Market.Rows("tradable").Where(r => gw_account_id == 0 || r[0] == gw_account_id.ToString()).ToList();
-			QUAREVIAError error = rows.Count == 0 ? new Error(UnknownAccountCode, "Unknown account: " + gw_account_id) : null;
-			var names = new Names(rows.SelectMany(r => r[1].Split(',')).Distinct());
+			QUAREVIAError error = gw_account_id != 0 && m_Accounts[gw_account_id] == null ? new Error(UnknownAccountCode, "Unknown account: " + gw_account_id) : null;
+			var names = new Names(Market.Rows("tradable").Where(r => gw_account_id == 0 || r[0] == gw_account_id.ToString())
+				.SelectMany(r => r[1].Split(',')).Distinct());
 			Raise(() => TradableCommoditiesResolved?.Invoke(gw_account_id, names, error));
 		}
 
