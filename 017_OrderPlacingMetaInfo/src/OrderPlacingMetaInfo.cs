@@ -28,6 +28,17 @@ namespace OrderPlacingMetaInfo
 			m_CEL.Startup();
 		}
 
+		void ConfigureCQGCEL()
+		{
+			m_CEL.APIConfiguration.NewInstrumentMode = true;
+			m_CEL.APIConfiguration.UseOrderSide = true;
+
+			m_CEL.GWConnectionStatusChanged += new _ICQGCELEvents_GWConnectionStatusChangedEventHandler(cel_GWConnectionStatusChanged);
+			m_CEL.AccountChanged += new _ICQGCELEvents_AccountChangedEventHandler(cel_AccountChanged);
+			m_CEL.InstrumentResolved += new _ICQGCELEvents_InstrumentResolvedEventHandler(cel_InstrumentResolved);
+			m_CEL.OrderChanged += new _ICQGCELEvents_OrderChangedEventHandler(cel_OrderChanged);
+		}
+
 		private void cel_GWConnectionStatusChanged(eConnectionStatus newStatus)
 		{
 			if (newStatus == eConnectionStatus.csConnectionUp)

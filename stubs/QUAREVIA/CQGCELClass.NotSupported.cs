@@ -10,7 +10,6 @@ namespace QUAREVIA
 		public void set_Configuration(ref CQGCELConfiguration pVal) => throw new NotSupportedException();
 		public void NewInstrument(string symbol_) => throw new NotSupportedException();
 		public void RequestCommodityInstruments(string commodity_name, eInstrumentType instrument_types, bool tradable_only) => throw new NotSupportedException();
-		public QUAREVIAOrder CreateOrder(eOrderType order_type, QUAREVIAInstrument quarevia_instrument, QUAREVIAAccount quarevia_account, int order_quantity, eOrderSide order_side, double limit_price, double stop_price, string ue_name_part) => throw new NotSupportedException();
 		public void CancelAllOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, bool from_all_traders, bool parked_, eOrderSide order_side) => throw new NotSupportedException();
 		public void ActivateAllOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, bool from_all_traders, eOrderSide order_side) => throw new NotSupportedException();
 		public QUAREVIAOrdersQuery QueryOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, eOrderStatusFilter status_filter, DateTime date_, eOrderSide order_side) => throw new NotSupportedException();

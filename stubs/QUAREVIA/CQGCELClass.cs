@@ -132,6 +132,7 @@ namespace QUAREVIA
 			public bool NewInstrumentMode { get; set; }
 			public eReadyStatusCheck ReadyStatusCheck { get; set; }
 			public eTimeZone TimeZoneCode { get; set; } = eTimeZone.tzCentral;
+			public bool UseOrderSide { get; set; }
 		}
 
 		internal sealed class EnvironmentInfo : QUAREVIAEnvironment

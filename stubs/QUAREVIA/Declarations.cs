@@ -14,6 +14,7 @@ namespace QUAREVIA
 		bool NewInstrumentMode { get; set; }
 		eReadyStatusCheck ReadyStatusCheck { get; set; }
 		eTimeZone TimeZoneCode { get; set; }
+		bool UseOrderSide { get; set; }
 	}
 	public partial interface CQGDOMOrders { }
 	public partial interface CQGDOMQuotes { }

@@ -24,7 +24,12 @@ namespace QUAREVIA
 		aslAccountUpdatesAndOrders = 4,
 		aslFull = 5
 	}
-	public enum eChangeType { }
+	public enum eChangeType
+	{
+		ctAdded,
+		ctChanged
+	}
+
 
 	/// <summary>Up is 0 and Delayed 1: 004 tests the status by number.</summary>
 	public enum eConnectionStatus
@@ -67,10 +72,10 @@ namespace QUAREVIA
 	public enum eLogSeverity { lsInfo }
 	public enum eManualFillUpdateType { }
 	public enum eManualFillsDataLevel { }
-	public enum eOrderSide { osdUndefined }
+	public enum eOrderSide { osdUndefined, osdBuy, osdSell }
 	public enum eOrderSideFilter { }
 	public enum eOrderStatusFilter { osfAll }
-	public enum eOrderType { otUndefined, otStop }
+	public enum eOrderType { otUndefined, otStop, otMarket, otLimit, otStopLimit }
 	public enum eReadyStatus { }
 
 	public enum eReadyStatusCheck
@@ -114,5 +119,27 @@ namespace QUAREVIA
 	{
 		stRegular,
 		stCustom
+	}
+
+	/// <summary>An order's status as the order server reports it.</summary>
+	public enum eOrderStatus
+	{
+		osCancelPending,
+		osCanceled,
+		osFailed,
+		osFilled,
+		osModifyPending,
+		osPending,
+		osPlaced,
+		osPlacePending,
+		osSuspended,
+		osAtRisk,
+		osExpired,
+		osPriceUpdate,
+		osRejected,
+		osSigned,
+		osSigningPending,
+		osUnknown,
+		osLocalPlacePending
 	}
 }
