@@ -137,9 +137,9 @@ Public Class frmTicks
                     Exit Sub
                 End If
             Else 'User choose time interval
-                ' Seconds are dropped to match the pickers' minute-only "dd/MM/yyyy HH:mm" format.
-                Dim startRange As DateTime = Me.dtpStartRange.Value.AddSeconds(-Me.dtpStartRange.Value.Second)
-                Dim endRange As DateTime = Me.dtpEndRange.Value.AddSeconds(-Me.dtpEndRange.Value.Second)
+                ' Seconds and milliseconds are dropped to match the pickers' minute-only "dd/MM/yyyy HH:mm" format.
+                Dim startRange As DateTime = Me.dtpStartRange.Value.AddSeconds(-Me.dtpStartRange.Value.Second).AddMilliseconds(-Me.dtpStartRange.Value.Millisecond)
+                Dim endRange As DateTime = Me.dtpEndRange.Value.AddSeconds(-Me.dtpEndRange.Value.Second).AddMilliseconds(-Me.dtpEndRange.Value.Millisecond)
                 'Check if start time smaller than end time and their time diff is less than 3minutes
                 If (startRange > endRange) Or (DateDiff(DateInterval.Minute, startRange, endRange) >= MAX_TIME_INTERVAL) Then
                     Dim warningMsg As String = "The start time must be earlier than the end time and their" _

@@ -17,10 +17,6 @@ namespace QUAREVIA
 		public void RequestDataSources() => throw new NotSupportedException();
 		public void RequestDataSourceSymbols(string data_source_abbreviation) => throw new NotSupportedException();
 		public void RequestTradableCommodities(int gw_account_id) => throw new NotSupportedException();
-		public QUAREVIATicksRequest CreateTicksRequest() => throw new NotSupportedException();
-		public QUAREVIATicks RequestTicks(QUAREVIATicksRequest quarevia_ticks_request) => throw new NotSupportedException();
-		public void RemoveTicks(QUAREVIATicks quarevia_ticks) => throw new NotSupportedException();
-		public void RemoveAllTicks() => throw new NotSupportedException();
 		public QUAREVIATimedBarsRequest CreateTimedBarsRequest() => throw new NotSupportedException();
 		public QUAREVIATimedBars RequestTimedBars(QUAREVIATimedBarsRequest quarevia_timed_bars_request) => throw new NotSupportedException();
 		public void RemoveTimedBars(QUAREVIATimedBars quarevia_timed_bars) => throw new NotSupportedException();

@@ -115,4 +115,54 @@ namespace QUAREVIA
 		stRegular,
 		stCustom
 	}
+
+	/// <summary>
+	/// The state of a request's answer. rsDone is 004's spelling of rsSuccess, declared first so
+	/// that ToString gives rsSuccess; rsPending is the state between the request and its answer.
+	/// </summary>
+	public enum eRequestStatus
+	{
+		rsDone = 0,
+		rsSuccess = 0,
+		rsPending = 1,
+		rsFailed = 2
+	}
+
+	public enum eTicksRequestType
+	{
+		tsrTimeRange,
+		tsrSinceTime,
+		tsrSinceTimeNotify,
+		tsrCurrentNotify
+	}
+
+	public enum eTickFilter
+	{
+		tfNone,
+		tfBid,
+		tfBidLanNy,
+		tfAsk,
+		tfAskLanNy,
+		tfTrade,
+		tfTradeOffEx,
+		tfTradeOnEx
+	}
+
+	public enum eTickPriceType
+	{
+		tptBid,
+		tptAsk,
+		tptTrade
+	}
+
+	public enum eCorrectionType
+	{
+		ctNone,
+		ctCorrection
+	}
+
+	public enum eMarketState
+	{
+		msOpen
+	}
 }

@@ -1,0 +1,24 @@
+// Stand-in for the platform's API engine: the named tags a program keeps on a request's answer.
+using System.Collections.Generic;
+
+namespace QUAREVIA
+{
+	/// <summary>
+	/// The Tag property of a request's answer: VB reads and writes x.Tag(name), C# x.Tag[name]. A
+	/// name never set gives null.
+	/// </summary>
+	public sealed class Tags
+	{
+		private readonly Dictionary<string, object> m_Values = new Dictionary<string, object>();
+
+		internal Tags()
+		{
+		}
+
+		public object this[string name]
+		{
+			get => m_Values.TryGetValue(name, out object value) ? value : null;
+			set => m_Values[name] = value;
+		}
+	}
+}
