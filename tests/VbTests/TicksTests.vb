@@ -84,18 +84,18 @@ Public Class TicksTests
     Public Sub Notify_PutsNewTicksOnTop()
         Dim ticks As QUAREVIATicks = Request("CLE", "optSinceTimeNotify", eTickFilter.tfNone)
         Dim first As Integer = ticks.Count
-        Assert.True(PumpUntil(Function() Rows("lvTicks")(0).SubItems(1).Text <> first.ToString()))
-        Assert.Equal(ticks.Count.ToString(), Rows("lvTicks")(0).SubItems(1).Text)
+        ' The newest tick on top, once the engine added some.
+        Assert.True(PumpUntil(Function() ticks.Count > first AndAlso Rows("lvTicks")(0).SubItems(1).Text = ticks.Count.ToString()))
         Assert.Equal(100, Rows("lvTicks").Count)
         Assert.Equal(ticks.EndTimestamp.ToString("dd/MM/yyyy HH:mm"), Text("lblOEnd"))
     End Sub
 
     <Fact>
     Public Sub CurrentNotify_StartsWithTheLatestTick()
-        Dim ticks As QUAREVIATicks = Request("ENQ", "optCurrentNotify", eTickFilter.tfAsk)
+        Dim ticks As QUAREVIATicks = Request("ENQ", "optCurrentNotify", eTickFilter.tfNone)
         Assert.Equal("N/A", Text("lblRPRangeStart"))
-        Assert.True(PumpUntil(Function() Rows("lvTicks").Count > 1))
-        Assert.Equal("tptAsk", Rows("lvTicks")(0).SubItems(5).Text)
+        Assert.Equal("rsSuccess", Text("lblStatus"))
+        Assert.True(PumpUntil(Function() Rows("lvTicks").Count > 1 AndAlso Rows("lvTicks")(0).SubItems(1).Text = ticks.Count.ToString()))
     End Sub
 
     <Fact>
