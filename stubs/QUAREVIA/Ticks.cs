@@ -67,6 +67,7 @@ namespace QUAREVIA
 		{
 			var ticks = new Ticks(quarevia_ticks_request);
 			m_AllTicks.Add(ticks);
+			// Once per engine: the new ticks of the notify requests on every timer tick.
 			Tick -= AddLiveTicks;
 			Tick += AddLiveTicks;
 			Raise(() =>
