@@ -14,10 +14,6 @@ namespace QUAREVIA
 		public QUAREVIAOrdersQuery QueryOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, eOrderStatusFilter status_filter, DateTime date_, eOrderSide order_side) => throw new NotSupportedException();
 		public void RequestDataSources() => throw new NotSupportedException();
 		public void RequestDataSourceSymbols(string data_source_abbreviation) => throw new NotSupportedException();
-		public QUAREVIATicksRequest CreateTicksRequest() => throw new NotSupportedException();
-		public QUAREVIATicks RequestTicks(QUAREVIATicksRequest quarevia_ticks_request) => throw new NotSupportedException();
-		public void RemoveTicks(QUAREVIATicks quarevia_ticks) => throw new NotSupportedException();
-		public void RemoveAllTicks() => throw new NotSupportedException();
 		public QUAREVIATimedBarsRequest CreateTimedBarsRequest() => throw new NotSupportedException();
 		public QUAREVIATimedBars RequestTimedBars(QUAREVIATimedBarsRequest quarevia_timed_bars_request) => throw new NotSupportedException();
 		public void RemoveTimedBars(QUAREVIATimedBars quarevia_timed_bars) => throw new NotSupportedException();
