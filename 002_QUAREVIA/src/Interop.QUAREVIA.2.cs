@@ -455,6 +455,8 @@ namespace QUAREVIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.CompilerServices.SpecialName()]
         public virtual extern QUAREVIA.QUAREVIAQuote get_ItemByPrice([System.Runtime.InteropServices.InAttribute()] double price_, [System.Runtime.InteropServices.InAttribute()] bool round_to_better = true);
+        public virtual extern int Count { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIA.QUAREVIAQuote this[int index] { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; }
     }
 
     [System.Runtime.InteropServices.ComImport()]

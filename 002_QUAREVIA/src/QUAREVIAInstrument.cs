@@ -12,5 +12,14 @@ namespace QUAREVIA
     public interface QUAREVIAInstrument : ICQGInstrument
     {
         string FullName { get; }
+        QUAREVIAInstrumentProperties Properties { get; }
+        QUAREVIAQuotes Quotes { get; }
+        QUAREVIASessions Sessions { get; }
+        CQGDOMQuotes DOMAsks { get; }
+        CQGDOMQuotes DOMBids { get; }
+        ePropertySubscriptionLevel PropertyLevel { get; }
+        eQuoteSubscriptionLevel QuoteLevel { get; }
+        eDOMandBBAType BBAType { get; }
+        bool DOMStatus { get; }
     }
 }

@@ -45,5 +45,14 @@ namespace QUAREVIA
         [DispId(63)]
         public virtual extern double GetTickValueFor([In] double Price);
         public virtual extern string FullName { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIAInstrumentProperties Properties { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIAQuotes Quotes { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIASessions Sessions { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern CQGDOMQuotes DOMAsks { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern CQGDOMQuotes DOMBids { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern ePropertySubscriptionLevel PropertyLevel { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern eQuoteSubscriptionLevel QuoteLevel { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern eDOMandBBAType BBAType { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern bool DOMStatus { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 }

@@ -12,5 +12,7 @@ namespace QUAREVIA
     [ComImport]
     public interface QUAREVIAInstrumentProperties : ICQGInstrumentProperties, System.Collections.IEnumerable
     {
+        QUAREVIAInstrumentProperty this[eInstrumentProperty Type] { get; }
+        int Count { get; }
     }
 }

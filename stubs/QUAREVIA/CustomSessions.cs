@@ -39,7 +39,7 @@ namespace QUAREVIA
 	/// One session from the fields: name, number, primary flag, activation date (yyyy-MM-dd),
 	/// start and end time (HH:mm), working days (day names such as Mon,Tue).
 	/// </summary>
-	internal sealed class Session : QUAREVIASession
+	internal sealed partial class Session : QUAREVIASession
 	{
 		internal Session(string[] f)
 		{

@@ -115,4 +115,95 @@ namespace QUAREVIA
 		stRegular,
 		stCustom
 	}
+
+	/// <summary>The instrument's properties: 016's VB form spells them ip*, its C# form ep*.</summary>
+	public enum eInstrumentProperty
+	{
+		ipFullName = 0, epFullName = 0,
+		ipDescription = 1, epDescription = 1,
+		ipInstrumentID = 2, epInstrumentID = 2,
+		ipCurrency = 3, epCurrency = 3,
+		ipExpirationDate = 4, epExpirationDate = 4,
+		ipFirstNoticeDate = 5, epFirstNoticeDate = 5,
+		ipInitialMargin = 6, epInitialMargin = 6,
+		ipMaintenanceMargin = 7, epMaintenanceMargin = 7,
+		ipSessionMask = 8, epSessionMask = 8,
+		ipCommodity = 9, epCommodity = 9,
+		ipCountry = 10, epCountry = 10,
+		ipMonthChar = 11, epMonthChar = 11,
+		ipMonth = 12, epMonth = 12,
+		ipStrike = 13, epStrike = 13,
+		ipInstrumentType = 14, epInstrumentType = 14,
+		ipYear = 15, epYear = 15,
+		ipTickSize = 16, epTickSize = 16,
+		ipTickValue = 17, epTickValue = 17,
+		ipSessionNumber = 18, epSessionNumber = 18,
+		ipNetChange = 19, epNetChange = 19,
+		ipIsDownTick = 20, epIsDownTick = 20,
+		ipIsUpTick = 21, epIsUpTick = 21,
+		ipIsFastMarket = 22, epIsFastMarket = 22,
+		ipTodayCTotalVolume = 23, epTodayCTotalVolume = 23,
+		ipPreferredSessionName = 24, epPreferredSessionName = 24,
+		ipDelayTime = 25, epDelayTime = 25,
+		ipExchangeAbbreviation = 26, epExchangeAbbreviation = 26,
+		ipLeadingContractName = 27, epLeadingContractName = 27,
+		ipYesterdayCTotalVolume = 28, epYesterdayCTotalVolume = 28,
+		ipFutureStyleOption = 29, epFutureStyleOption = 29,
+		ipDTE = 30, epDaysToExpiration = 30,
+		ipYCOI = 31, epChangeInOpenInterest = 31,
+		ipWorkupSymbol = 32, epWorkup = 32,
+		ipYearString = 33,
+		epMarketState = 34,
+		epExchangeID = 35
+	}
+
+	public enum eQuoteType
+	{
+		qtAsk,
+		qtBid,
+		qtTrade,
+		qtCohUndAsk,
+		qtCohUndBid,
+		qtImpliedAsk,
+		qtImpliedBid,
+		qtOutrightAsk,
+		qtOutrightBid,
+		qtDayOpen,
+		qtDayHigh,
+		qtDayLow,
+		qtIndicativeOpen,
+		qtSettlement,
+		qtYesterdaySettlement,
+		qtMarker,
+		qtTodayMarker
+	}
+
+	/// <summary>
+	/// Distinct bits: 016 tests (type And X) = X for Combined, Implied and Outright in turn, so
+	/// Combined must not be Implied Or Outright.
+	/// </summary>
+	public enum eDOMandBBAType
+	{
+		dbtImplied = 1,
+		dbtOutright = 2,
+		dbtCombined = 4,
+		dbtBoth = 4
+	}
+
+	/// <summary>Bit flags that the forms combine with Or.</summary>
+	public enum ePropertySubscriptionLevel
+	{
+		plslNoLevel = 0, psNone = 0,
+		plslMarketState = 1, psMarketState = 1,
+		plslNetChange = 2, psNetChange = 2,
+		plslTotalVolumes = 4, psTotalVolumes = 4
+	}
+
+	/// <summary>Bit flags that the forms combine with Or.</summary>
+	public enum eQuoteSubscriptionLevel
+	{
+		qslNoLevel = 0, qsNone = 0,
+		qslQuotes = 1, qsQuote = 1,
+		qslBBA = 2, qsBBO = 2
+	}
 }

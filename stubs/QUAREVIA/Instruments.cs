@@ -33,6 +33,7 @@ namespace QUAREVIA
 		{
 			string symbol = instrument_request.Symbol;
 			Instrument instrument = Subscribe(symbol);
+			instrument?.TakeOptions(instrument_request);
 			QUAREVIAError error = instrument == null ? new Error(IncorrectSymbolCode, "Incorrect symbol: " + symbol) : null;
 			Raise(() => InstrumentResolved?.Invoke(symbol, instrument, error));
 		}
@@ -62,7 +63,7 @@ namespace QUAREVIA
 			m_Instruments.Clear();
 		}
 
-		private sealed class InstrumentRequest : QUAREVIAInstrumentSubscriptionRequest
+		private sealed partial class InstrumentRequest : QUAREVIAInstrumentSubscriptionRequest
 		{
 			public string Symbol { get; set; } = "";
 		}

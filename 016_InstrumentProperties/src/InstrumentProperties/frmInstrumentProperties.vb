@@ -665,7 +665,7 @@ Public Class frmInstrumentProperties
         Dim current As Integer = -1
         For Each _session As QUAREVIA.QUAREVIASession In sessions
             current = current + 1
-            If current <= m_SessionsGrid.Rows Then
+            If current < m_SessionsGrid.Rows Then
                 m_SessionsGrid.Item(current, 0).Text = _session.Name
                 m_SessionsGrid.Item(current, 1).Text = _session.Number.ToString()
                 If m_CEL.IsValid(_session.ActivationDate) Then

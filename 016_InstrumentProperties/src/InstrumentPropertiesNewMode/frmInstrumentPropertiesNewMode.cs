@@ -622,6 +622,38 @@ namespace InstrumentPropertiesNewMode
 
         #region Events
 
+        private void frmInstrumentProperties_Load(object sender, System.EventArgs e)
+        {
+            try
+            {
+                // Called before m_CEL exists: the form starts in the down state with symbol entry
+                // disabled.
+                CEL_DataConnectionStatusChanged(QUAREVIA.eConnectionStatus.csConnectionDown);
+                m_CEL = new QUAREVIA.CQGCEL();
+                m_CEL.DataConnectionStatusChanged += new QUAREVIA._ICQGCELEvents_DataConnectionStatusChangedEventHandler(CEL_DataConnectionStatusChanged);
+                m_CEL.InstrumentResolved += new QUAREVIA._ICQGCELEvents_InstrumentResolvedEventHandler(CEL_InstrumentResolved);
+                m_CEL.InstrumentChanged += new QUAREVIA._ICQGCELEvents_InstrumentChangedEventHandler(CEL_InstrumentChanged);
+                m_CEL.InstrumentDOMChanged += new QUAREVIA._ICQGCELEvents_InstrumentDOMChangedEventHandler(CEL_InstrumentDOMChanged);
+                m_CEL.DataError += new QUAREVIA._ICQGCELEvents_DataErrorEventHandler(CEL_DataError);
+                // Instruments[""] must answer null rather than throw.
+                m_CEL.APIConfiguration.CollectionsThrowException = false;
+                m_CEL.APIConfiguration.ReadyStatusCheck = QUAREVIA.eReadyStatusCheck.rscOff;
+                m_CEL.APIConfiguration.TimeZoneCode = QUAREVIA.eTimeZone.tzUST;
+                m_CEL.APIConfiguration.NewInstrumentMode = true;
+                m_CEL.APIConfiguration.GatewayEnabled = false;
+                m_CEL.Startup();
+
+                InitPropertyFields();
+                InitQuoteFields();
+                InitDOMFields();
+                InitSessionsFields();
+            }
+            catch (Exception ex)
+            {
+                ErrorHandler.HandleError("frmInstrumentPropertiesNewMode", "frmInstrumentProperties_Load", ex);
+            }
+        }
+
         private void frmInstrumentProperties_Closing(
             object sender,
             System.ComponentModel.CancelEventArgs e)
