@@ -70,12 +70,13 @@ namespace CsTests
 		}
 
 		[Fact]
-		public void UnknownSymbol_ShowsTheError()
+		public void UnknownSymbol_EnteredShowsTheError()
 		{
 			var boxes = AnswerDialogs(() =>
 			{
-				Ctl<TextBox>(m_Form, "txtSymbol").Text = "XYZ";
-				Click(m_Form, "btnSubscribe");
+				TextBox box = Ctl<TextBox>(m_Form, "txtSymbol");
+				box.Text = "XYZ";
+				typeof(Control).GetMethod("OnKeyDown", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(box, new object[] { new KeyEventArgs(Keys.Enter) });
 				Pump(500);
 			});
 			Assert.Contains("Description : Incorrect symbol: XYZ", Assert.Single(boxes));

@@ -65,10 +65,11 @@ Public Class InstrumentPropertiesTests
     End Sub
 
     <Fact>
-    Public Sub UnknownSymbol_ShowsTheError()
+    Public Sub UnknownSymbol_EnteredShowsTheError()
         Dim boxes = AnswerDialogs(Sub()
-                                      Ctl(Of TextBox)(m_Form, "txtSymbol").Text = "XYZ"
-                                      Click(m_Form, "btnSubscribe")
+                                      Dim box As TextBox = Ctl(Of TextBox)(m_Form, "txtSymbol")
+                                      box.Text = "XYZ"
+                                      GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.Enter)})
                                       PumpUntil(Function() False, 500)
                                   End Sub)
         Assert.Equal({"InstrumentProperties: Incorrect symbol: XYZ. Description: Incorrect symbol: XYZ"}, boxes)
