@@ -11,5 +11,10 @@ namespace QUAREVIA
     [ComImport]
     public interface QUAREVIAFill : ICQGFill
     {
+        string Id { get; }
+        string RefFillId { get; }
+        eFillStatus Status { get; }
+        DateTime ServerTimestamp { get; }
+        DateTime Timestamp { get; }
     }
 }

@@ -102,5 +102,10 @@ namespace QUAREVIA
         [DispId(20)]
         [SpecialName]
         public virtual extern decimal get_QuantityFractional([In][Optional][DefaultParameterValue(0)] int leg_);
+        public virtual extern string Id { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern string RefFillId { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern eFillStatus Status { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern DateTime ServerTimestamp { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern DateTime Timestamp { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 }

@@ -220,6 +220,7 @@ Partial Public Class frmOrderProperties
                     If lvOrders.SelectedItems.Count > 0 Then
                         Dim order As QUAREVIAOrder = m_Query.Orders.Item(lvOrders.SelectedItems(0).SubItems(ORDER_NUMBER_COLUMN).Text)
                         If order.InstrumentName = instrument.FullName Then
+                            DisplayOrder(Nothing)
                             DisplayOrder(order)
                         End If
                     End If

@@ -12,7 +12,6 @@ namespace QUAREVIA
 		public void RequestCommodityInstruments(string commodity_name, eInstrumentType instrument_types, bool tradable_only) => throw new NotSupportedException();
 		public void CancelAllOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, bool from_all_traders, bool parked_, eOrderSide order_side) => throw new NotSupportedException();
 		public void ActivateAllOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, bool from_all_traders, eOrderSide order_side) => throw new NotSupportedException();
-		public QUAREVIAOrdersQuery QueryOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, eOrderStatusFilter status_filter, DateTime date_, eOrderSide order_side) => throw new NotSupportedException();
 		public void RequestDataSources() => throw new NotSupportedException();
 		public void RequestDataSourceSymbols(string data_source_abbreviation) => throw new NotSupportedException();
 		public void RequestTradableCommodities(int gw_account_id) => throw new NotSupportedException();
@@ -61,7 +60,6 @@ namespace QUAREVIA
 		public void RemoveExpression(QUAREVIAExpression quarevia_expression) => throw new NotSupportedException();
 		public void RemoveAllExpressions() => throw new NotSupportedException();
 		public void GWLogon(string username_, string password_) => throw new NotSupportedException();
-		public void GWLogoff() => throw new NotSupportedException();
 		public QUAREVIAOrder CreateOrderByInstrumentName(eOrderType order_type, string instrument_name, QUAREVIAAccount quarevia_account, int order_quantity, eOrderSide order_side, double limit_price, double stop_price, string ue_name_part) => throw new NotSupportedException();
 		public QUAREVIAAlgorithmicOrderDefinitions CreateAlgorithmicOrderDefinitions() => throw new NotSupportedException();
 		public void RegisterAlgorithmicOrder(string guid_, string name_, string abbrv_, string description_, QUAREVIAAlgorithmicOrderDefinitions definitions_, int icon_index) => throw new NotSupportedException();
@@ -82,7 +80,6 @@ namespace QUAREVIA
 		public QUAREVIAManualFillRequest CreateManualFillRequest(eManualFillUpdateType update_type, QUAREVIAManualFill manual_fill) => throw new NotSupportedException();
 		public void RequestManualFillUpdate(QUAREVIAManualFillRequest quarevia_manual_fill_request) => throw new NotSupportedException();
 		public void RequestManualFills(int gw_account_id, eManualFillsDataLevel update_level) => throw new NotSupportedException();
-		public void GWOTPLogon(string username_, string password_, string otpassword_) => throw new NotSupportedException();
 		public QUAREVIAOrderChain CreateOrderChain() => throw new NotSupportedException();
 		public void PlaceCompoundOrder(QUAREVIAOrderChain order_chain) => throw new NotSupportedException();
 		public void ModifyCompoundOrder(string compound_order_id, string compound_order_guid, QUAREVIAOrderChain order_chain) => throw new NotSupportedException();

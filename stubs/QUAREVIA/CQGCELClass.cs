@@ -44,7 +44,9 @@ namespace QUAREVIA
 			m_Started = true;
 			m_Environment.LineTime = LineTimeNow();
 			m_Environment.DataConnectionStatus = eConnectionStatus.csConnectionUp;
-			m_Environment.GWConnectionStatus = eConnectionStatus.csConnectionUp;
+			// The gateway session is the platform's, up already, unless the program sets its own
+			// default position subscription: such a program logs on to the gateway itself.
+			m_Environment.GWConnectionStatus = m_Config.DefPositionSubscriptionLevel == ePositionSubscriptionLevel.pslNone ? eConnectionStatus.csConnectionUp : eConnectionStatus.csNotLoggedOn;
 			m_Timer = new System.Windows.Forms.Timer { Interval = TimerInterval };
 			m_Timer.Tick += (s, e) => OnTimer();
 			m_Timer.Start();
@@ -133,6 +135,8 @@ namespace QUAREVIA
 			public eReadyStatusCheck ReadyStatusCheck { get; set; }
 			public eTimeZone TimeZoneCode { get; set; } = eTimeZone.tzCentral;
 			public bool UseOrderSide { get; set; }
+			public ePositionSubscriptionLevel DefPositionSubscriptionLevel { get; set; }
+			public bool FireEventOnChangedPrices { get; set; }
 		}
 
 		internal sealed class EnvironmentInfo : QUAREVIAEnvironment

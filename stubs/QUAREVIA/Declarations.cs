@@ -15,6 +15,8 @@ namespace QUAREVIA
 		eReadyStatusCheck ReadyStatusCheck { get; set; }
 		eTimeZone TimeZoneCode { get; set; }
 		bool UseOrderSide { get; set; }
+		ePositionSubscriptionLevel DefPositionSubscriptionLevel { get; set; }
+		bool FireEventOnChangedPrices { get; set; }
 	}
 	public partial interface CQGDOMOrders { }
 	public partial interface CQGDOMQuotes { }

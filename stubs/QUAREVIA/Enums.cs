@@ -74,7 +74,18 @@ namespace QUAREVIA
 	public enum eManualFillsDataLevel { }
 	public enum eOrderSide { osdUndefined, osdBuy, osdSell }
 	public enum eOrderSideFilter { }
-	public enum eOrderStatusFilter { osfAll }
+	/// <summary>Each filter has the value of the eOrderStatus it selects; osfAll selects every one.</summary>
+	public enum eOrderStatusFilter
+	{
+		osfAll = -1,
+		osfCancelPending = eOrderStatus.osCancelPending,
+		osfFilled = eOrderStatus.osFilled,
+		osfModifyPending = eOrderStatus.osModifyPending,
+		osfPending = eOrderStatus.osPending,
+		osfPlacePending = eOrderStatus.osPlacePending,
+		osfSuspended = eOrderStatus.osSuspended,
+		osfUndefined = -2
+	}
 	public enum eOrderType { otUndefined, otStop, otMarket, otLimit, otStopLimit }
 	public enum eReadyStatus { }
 
@@ -141,5 +152,51 @@ namespace QUAREVIA
 		osSigningPending,
 		osUnknown,
 		osLocalPlacePending
+	}
+
+	/// <summary>An order's property; the spellings of 011, 014 and 020 share the values.</summary>
+	public enum eOrderProperty
+	{
+		opGWOrderID,
+		opAccount,
+		opInstrument,
+		opType,
+		opSide,
+		opQuantity,
+		opLimitPrice,
+		opStopPrice,
+		opDuration,
+		opStatus,
+		opFilledQuantity,
+		opPlaceTime,
+		opUEName,
+		opLocalState,
+		opEvent,
+		oeOrderQty = opQuantity,
+		oeLimitPrice = opLimitPrice,
+		oeStopPrice = opStopPrice,
+		eOrderProperty_Quantity = opQuantity,
+		eOrderProperty_LimitPrice = opLimitPrice,
+		eOrderProperty_StopPrice = opStopPrice
+	}
+
+	public enum eOrderDuration { odDay }
+	public enum eOrderLocalState { }
+	public enum eOrderEvent { }
+	public enum eFillStatus { fsNormal }
+	public enum ePositionSubscriptionLevel { pslNone, pslEventsUpdates }
+
+	public enum eRequestStatus
+	{
+		rsPending,
+		rsSuccess,
+		rsCanceled
+	}
+
+	/// <summary>The codes that the DataError handlers test (007 tests them as 102 and 125).</summary>
+	public enum eErrorCode
+	{
+		ecUserLoggedOffByOtherSession = 102,
+		ecCtiApiProcessNotFound = 125
 	}
 }

@@ -26,12 +26,13 @@ namespace QUAREVIA
 		public QUAREVIAInstrumentSubscriptionRequest CreateInstrumentRequest() => new InstrumentRequest();
 
 		/// <summary>
-		/// Resolves the request's symbol and answers with InstrumentResolved: the instrument,
-		/// kept in Instruments, or no instrument and the error for a symbol the market doesn't know.
+		/// Resolves the request's symbol and answers with InstrumentResolved: the symbol in upper
+		/// case (011 and 013 compare it so) and the instrument, kept in Instruments, or no
+		/// instrument and the error for a symbol the market doesn't know.
 		/// </summary>
 		public void SubscribeNewInstrument(QUAREVIAInstrumentSubscriptionRequest instrument_request)
 		{
-			string symbol = instrument_request.Symbol;
+			string symbol = instrument_request.Symbol.ToUpperInvariant();
 			Instrument instrument = Subscribe(symbol);
 			QUAREVIAError error = instrument == null ? new Error(IncorrectSymbolCode, "Incorrect symbol: " + symbol) : null;
 			Raise(() => InstrumentResolved?.Invoke(symbol, instrument, error));

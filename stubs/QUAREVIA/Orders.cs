@@ -1,9 +1,11 @@
 // Stand-in for the platform's API engine: orders. CreateOrder makes an order of an account for an
 // instrument; Place sends it through the states that the order server reports, each change with
 // OrderChanged: in transit, then working, a market order filled at the instrument's price, an
-// order for no lots rejected.
+// order for no lots rejected. The order keeps every change as a transaction (the properties it
+// changed) and every fill with its gateway trades.
 using System;
 using System.Collections.Generic;
+using System.Linq;
 
 namespace QUAREVIA
 {
@@ -23,12 +25,69 @@ namespace QUAREVIA
 		DateTime PlaceTime { get; }
 		string UEName { get; }
 		string GUID { get; }
+		QUAREVIAOrderProperties Properties { get; }
+		QUAREVIATransactions Transactions { get; }
+		QUAREVIAFills Fills { get; }
+	}
+
+	public partial interface QUAREVIAOrderProperties : ICQGOrderProperties
+	{
+		/// <summary>The property of that type; null when the order has none.</summary>
+		QUAREVIAOrderProperty this[eOrderProperty property_] { get; }
+	}
+
+	public partial interface QUAREVIAOrderProperty
+	{
+		eOrderProperty Type { get; }
+		string Name { get; }
+		object Value { get; set; }
+	}
+
+	public partial interface QUAREVIATransactions : System.Collections.IEnumerable { }
+
+	public partial interface QUAREVIATransaction
+	{
+		int Id { get; }
+		DateTime Timestamp { get; }
+		eOrderStatus Status { get; }
+		QUAREVIAFill Fill { get; }
+		string RejectReason { get; }
+		QUAREVIAModifiedProperties Properties { get; }
+	}
+
+	public partial interface QUAREVIAModifiedProperty
+	{
+		string Name { get; }
+		object PreviousValue { get; }
+		object NewValue { get; }
+	}
+
+	public partial interface CQGGWTrade
+	{
+		int Leg { get; }
+		bool Aggressive { get; }
+		string Currency { get; }
+		string DisplayPrice { get; }
+		string Id { get; }
+		string InstrumentName { get; }
+		double Price { get; }
+		eOrderSide Side { get; }
+	}
+
+	/// <summary>A fill's values of one leg, called as the programs call them: fill.Quantity(0).</summary>
+	public static class QUAREVIAFillLegs
+	{
+		public static CQGGWTrades GWTrades(this QUAREVIAFill fill, int leg_ = 0) => fill.get_GWTrades(leg_);
+		public static int Quantity(this QUAREVIAFill fill, int leg_ = 0) => fill.get_Quantity(leg_);
 	}
 
 	public partial class CQGCELClass
 	{
+		/// <summary>The code of the error the order server answers a rejected order with.</summary>
+		internal const int OrderRejectedCode = 3;
+
 		/// <summary>Every order the order server reports for the trader, in the order placed.</summary>
-		private readonly List<Order> m_Orders = new List<Order>();
+		private List<Order> m_Orders;
 
 		/// <summary>
 		/// A new order, not yet placed. With UseOrderSide off the sign of the quantity gives the
@@ -46,32 +105,45 @@ namespace QUAREVIA
 		/// </summary>
 		internal void Place(Order order)
 		{
-			order.GWOrderID = (1000001 + m_Orders.Count).ToString();
-			order.PlaceTime = LineTimeNow();
-			m_Orders.Add(order);
-			order.GWStatus = eOrderStatus.osPlacePending;
+			Send(order, LineTimeNow());
 			Raise(() => OrderChanged?.Invoke(eChangeType.ctAdded, order, null, null, null));
 			Raise(() =>
 			{
+				DateTime now = LineTimeNow();
 				QUAREVIAError error = null;
+				Fill fill = null;
 				if (order.Quantity == 0)
 				{
-					error = new Error(OrderRejectedCode, "Order rejected: the quantity must be positive.");
-					order.GWStatus = eOrderStatus.osRejected;
+					error = new Error(OrderRejectedCode, "The quantity must be positive.");
+					order.Change(now, eOrderStatus.osRejected, rejectReason: error.Description);
 				}
 				else if (order.Type == eOrderType.otMarket)
-				{
-					order.FilledQuantity = order.Quantity;
-					order.GWStatus = eOrderStatus.osFilled;
-				}
+					fill = FillOrder(order, Math.Abs(order.Quantity), now);
 				else
-					order.GWStatus = eOrderStatus.osPending;
-				OrderChanged?.Invoke(eChangeType.ctChanged, order, null, null, error);
+					order.Change(now, eOrderStatus.osPending);
+				OrderChanged?.Invoke(eChangeType.ctChanged, order, null, fill, error);
 			});
 		}
 
-		/// <summary>The code of the error the order server answers a rejected order with.</summary>
-		internal const int OrderRejectedCode = 3;
+		/// <summary>The order in transit: it gets its gateway id and place time.</summary>
+		private void Send(Order order, DateTime time)
+		{
+			order.GWOrderID = (1000001 + Orders.Count).ToString();
+			order.PlaceTime = time;
+			Orders.Add(order);
+			order.Change(time, eOrderStatus.osPlacePending);
+		}
+
+		/// <summary>Fills lots of the order, a limit order at its limit, any other at the instrument's price.</summary>
+		private Fill FillOrder(Order order, int lots, DateTime time)
+		{
+			MarketInstrument market = Market.FindInstrument(order.InstrumentName);
+			double price = IsValid(order.LimitPrice) ? order.LimitPrice : market.PriceAt(time.Ticks / TimeSpan.TicksPerMinute);
+			var fill = new Fill(order, new Instrument(this, market), order.Side == eOrderSide.osdSell ? -lots : lots, price, time);
+			int filled = order.FilledQuantity + fill.Lots;
+			order.Change(time, filled == order.Quantity ? eOrderStatus.osFilled : eOrderStatus.osPending, () => order.FilledQuantity = filled, fill);
+			return fill;
+		}
 	}
 
 	/// <summary>An order; the quantities are signed, negative for a sell.</summary>
@@ -79,6 +151,8 @@ namespace QUAREVIA
 	{
 		private readonly CQGCELClass m_Engine;
 		private readonly int m_Lots;
+		private List<Transaction> m_Transactions = new List<Transaction>();
+		private readonly List<Fill> m_Fills = new List<Fill>();
 
 		internal Order(CQGCELClass engine, QUAREVIAAccount account, string instrumentName, eOrderType type, eOrderSide side, int lots, double limitPrice, double stopPrice, string ueName)
 		{
@@ -94,7 +168,7 @@ namespace QUAREVIA
 		}
 
 		public string GWOrderID { get; internal set; } = "";
-		public eOrderStatus GWStatus { get; internal set; } = eOrderStatus.osLocalPlacePending;
+		public eOrderStatus GWStatus { get; private set; } = eOrderStatus.osLocalPlacePending;
 		public QUAREVIAAccount Account { get; }
 		public QUAREVIAInstrument Instrument { get; internal set; }
 		public string InstrumentName { get; }
@@ -102,11 +176,53 @@ namespace QUAREVIA
 		public eOrderSide Side { get; }
 		public int Quantity => Side == eOrderSide.osdSell ? -m_Lots : m_Lots;
 		public int FilledQuantity { get; internal set; }
-		public double LimitPrice { get; }
+		public double LimitPrice { get; internal set; }
 		public double StopPrice { get; }
 		public DateTime PlaceTime { get; internal set; } = CQGCELClass.InvalidDate;
 		public string UEName { get; }
 		public string GUID { get; } = Guid.NewGuid().ToString("B");
+		public QUAREVIATransactions Transactions => new Transactions(m_Transactions);
+		public QUAREVIAFills Fills => new Fills(m_Fills);
+
+		public QUAREVIAOrderProperties Properties => new OrderProperties(new[]
+		{
+			new OrderProperty(eOrderProperty.opGWOrderID, "GW Order ID", GWOrderID),
+			new OrderProperty(eOrderProperty.opAccount, "GW Account ID", Account.GWAccountID),
+			new OrderProperty(eOrderProperty.opInstrument, "Instrument", InstrumentName),
+			new OrderProperty(eOrderProperty.opType, "Type", Type),
+			new OrderProperty(eOrderProperty.opSide, "Side", Side),
+			new OrderProperty(eOrderProperty.opQuantity, "Quantity", Quantity),
+			new OrderProperty(eOrderProperty.opLimitPrice, "Limit Price", LimitPrice),
+			new OrderProperty(eOrderProperty.opStopPrice, "Stop Price", StopPrice),
+			new OrderProperty(eOrderProperty.opDuration, "Duration", eOrderDuration.odDay),
+			new OrderProperty(eOrderProperty.opStatus, "Status", GWStatus),
+			new OrderProperty(eOrderProperty.opFilledQuantity, "Filled Quantity", FilledQuantity),
+			new OrderProperty(eOrderProperty.opPlaceTime, "Place Time", PlaceTime),
+			new OrderProperty(eOrderProperty.opUEName, "UE Name", UEName)
+		});
+
+		/// <summary>
+		/// A change the order server reports: the order takes the status (and what apply sets),
+		/// and keeps the change as a transaction with the properties it changed.
+		/// </summary>
+		internal void Change(DateTime time, eOrderStatus status, Action apply = null, Fill fill = null, string rejectReason = "")
+		{
+			QUAREVIAOrderProperties before = Properties;
+			apply?.Invoke();
+			GWStatus = status;
+			if (fill != null)
+				m_Fills.Add(fill);
+			m_Transactions.Add(new Transaction(m_Transactions.Count + 1, time, status, fill, rejectReason, before, Properties));
+		}
+
+		/// <summary>The order as a query reports it: with its transactions only when asked.</summary>
+		internal Order Copy(bool withTransactions)
+		{
+			var copy = (Order)MemberwiseClone();
+			if (!withTransactions)
+				copy.m_Transactions = new List<Transaction>();
+			return copy;
+		}
 
 		public void Place() => m_Engine.Place(this);
 		public QUAREVIAOrderModify PrepareModify() => throw new NotSupportedException();
@@ -115,5 +231,157 @@ namespace QUAREVIA
 		public void Activate() => throw new NotSupportedException();
 		public void SendCareOrderAck() => throw new NotSupportedException();
 		public void Park(DateTime until_) => throw new NotSupportedException();
+	}
+
+	internal sealed class OrderProperties : Items<QUAREVIAOrderProperty>, QUAREVIAOrderProperties
+	{
+		internal OrderProperties(IEnumerable<QUAREVIAOrderProperty> items) : base(items)
+		{
+		}
+
+		public QUAREVIAOrderProperty this[eOrderProperty property_] => m_Items.FirstOrDefault(p => p.Type == property_);
+	}
+
+	internal sealed class OrderProperty : QUAREVIAOrderProperty
+	{
+		internal OrderProperty(eOrderProperty type, string name, object value)
+		{
+			Type = type;
+			Name = name;
+			Value = value;
+		}
+
+		public eOrderProperty Type { get; }
+		public string Name { get; }
+		public object Value { get; set; }
+	}
+
+	internal sealed class Transactions : Items<QUAREVIATransaction>, QUAREVIATransactions
+	{
+		internal Transactions(IEnumerable<QUAREVIATransaction> items) : base(items)
+		{
+		}
+	}
+
+	/// <summary>One change of an order, with the properties that differ from before it.</summary>
+	internal sealed class Transaction : QUAREVIATransaction
+	{
+		internal Transaction(int id, DateTime timestamp, eOrderStatus status, Fill fill, string rejectReason, QUAREVIAOrderProperties before, QUAREVIAOrderProperties after)
+		{
+			Id = id;
+			Timestamp = timestamp;
+			Status = status;
+			Fill = fill;
+			RejectReason = rejectReason;
+			Properties = new ModifiedProperties(after.Cast<QUAREVIAOrderProperty>()
+				.Select(p => new ModifiedProperty(p.Name, before[p.Type].Value, p.Value))
+				.Where(p => !Equals(p.PreviousValue, p.NewValue)));
+		}
+
+		public int Id { get; }
+		public DateTime Timestamp { get; }
+		public eOrderStatus Status { get; }
+		public QUAREVIAFill Fill { get; }
+		public string RejectReason { get; }
+		public QUAREVIAModifiedProperties Properties { get; }
+	}
+
+	internal sealed class ModifiedProperties : Items<QUAREVIAModifiedProperty>, QUAREVIAModifiedProperties
+	{
+		internal ModifiedProperties(IEnumerable<QUAREVIAModifiedProperty> items) : base(items)
+		{
+		}
+
+		public QUAREVIAModifiedProperty get_ItemByIndex(int index_) => this[index_];
+	}
+
+	internal sealed class ModifiedProperty : QUAREVIAModifiedProperty
+	{
+		internal ModifiedProperty(string name, object previousValue, object newValue)
+		{
+			Name = name;
+			PreviousValue = previousValue;
+			NewValue = newValue;
+		}
+
+		public string Name { get; }
+		public object PreviousValue { get; }
+		public object NewValue { get; }
+	}
+
+	internal sealed class Fills : Items<QUAREVIAFill>, QUAREVIAFills
+	{
+		internal Fills(IEnumerable<QUAREVIAFill> items) : base(items)
+		{
+		}
+
+		public QUAREVIAFill get_ItemByIndex(int index_) => this[index_];
+	}
+
+	/// <summary>A fill of one leg, with the one gateway trade that made it; Lots is signed.</summary>
+	internal sealed class Fill : QUAREVIAFill
+	{
+		private readonly GWTrade m_Trade;
+
+		internal Fill(Order order, Instrument instrument, int lots, double price, DateTime time)
+		{
+			Lots = lots;
+			Id = order.GWOrderID + "." + (order.Fills.Cast<object>().Count() + 1);
+			Timestamp = ServerTimestamp = time;
+			m_Trade = new GWTrade(order, instrument, price, "T" + Id);
+		}
+
+		internal int Lots { get; }
+		public string Id { get; }
+		public string RefFillId => "";
+		public eFillStatus Status => eFillStatus.fsNormal;
+		public DateTime ServerTimestamp { get; }
+		public DateTime Timestamp { get; }
+
+		public CQGGWTrades get_GWTrades(int leg_) => new GWTrades(new CQGGWTrade[] { m_Trade });
+		public int get_Quantity(int leg_) => Lots;
+		public double get_Price(int leg_) => m_Trade.Price;
+		public string get_Currency(int leg_) => m_Trade.Currency;
+		public eOrderSide get_Side(int leg_) => m_Trade.Side;
+		public bool get_Aggressive(int leg_) => m_Trade.Aggressive;
+		public string get_GWTradeId(int leg_) => m_Trade.Id;
+		public string get_DisplayPrice(int leg_) => m_Trade.DisplayPrice;
+		public int get_GWTradesCount(int leg_) => 1;
+		public DateTime get_StatementDate(int leg_) => throw new NotSupportedException();
+		public DateTime get_ExchangeTradeDate(int leg_) => throw new NotSupportedException();
+		public decimal get_QuantityFractional(int leg_) => throw new NotSupportedException();
+	}
+
+	internal sealed class GWTrades : Items<CQGGWTrade>, CQGGWTrades
+	{
+		internal GWTrades(IEnumerable<CQGGWTrade> items) : base(items)
+		{
+		}
+
+		public CQGGWTrade get_ItemByIndex(int index_) => this[index_];
+	}
+
+	/// <summary>A trade of the gateway; a market order's trade took the market (aggressive).</summary>
+	internal sealed class GWTrade : CQGGWTrade
+	{
+		internal GWTrade(Order order, Instrument instrument, double price, string id)
+		{
+			Aggressive = order.Type == eOrderType.otMarket;
+			Currency = instrument.Market.Currency;
+			DisplayPrice = instrument.ToDisplayPrice(price);
+			Id = id;
+			InstrumentName = order.InstrumentName;
+			Price = price;
+			Side = order.Side;
+		}
+
+		public int Leg => 0;
+		public bool Aggressive { get; }
+		public string Currency { get; }
+		public string DisplayPrice { get; }
+		public string Id { get; }
+		public string InstrumentName { get; }
+		public double Price { get; }
+		public eOrderSide Side { get; }
 	}
 }
