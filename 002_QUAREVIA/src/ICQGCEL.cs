@@ -724,4 +724,6 @@ public interface ICQGCEL
 	QUAREVIAInstruments Instruments { get; }
 
 	QUAREVIATicksCollection AllTicks { get; }
+
+	bool OTPRequired { get; }
 }
