@@ -369,6 +369,57 @@ Partial Public Class frmTradingSystem
         End Try
     End Sub
 
+    Private Sub optIndexOrTimeIntervalStatistics_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optIndexIntervalStatistics.CheckedChanged
+        Try
+            ' The index and time group boxes lie on the same spot; the checked option shows its own.
+            gbIndexIntervalStatistics.Visible = optIndexIntervalStatistics.Checked
+            gbTimeIntervalStatistics.Visible = optTimeIntervalStatistics.Checked
+        Catch ex As Exception
+            ShowError("frmTradingSystem", "optIndexOrTimeIntervalStatistics_CheckedChanged", ex)
+        End Try
+    End Sub
+
+    Private Sub btnShowStatistics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowStatistics.Click
+        Try
+            ClearRecords(lvShownStatistics)
+            '
+            Dim statsCollection As QUAREVIATradingSystemStatisticsCollection = m_CurTradingSystem.Statistics
+            Dim idx As Integer
+            ' Oldest first, with the same 1-based index as the last records list: the records
+            ' from the start to the end index, or those stamped within the two times.
+            If optIndexIntervalStatistics.Checked Then
+                For idx = CInt(nudStartStatistics.Value) - 1 To Math.Min(CInt(nudEndStatistics.Value), statsCollection.Count) - 1
+                    DumpRecordStatistics(lvShownStatistics, statsCollection(idx), idx + 1)
+                Next idx
+            Else
+                For idx = 0 To statsCollection.Count - 1
+                    If statsCollection(idx).Timestamp >= dtpStartRangeStatistics.Value AndAlso statsCollection(idx).Timestamp <= dtpEndRangeStatistics.Value Then
+                        DumpRecordStatistics(lvShownStatistics, statsCollection(idx), idx + 1)
+                    End If
+                Next idx
+            End If
+            '
+        Catch ex As Exception
+            ShowError("frmTradingSystem", "btnShowStatistics_Click", ex)
+        End Try
+    End Sub
+
+    Private Sub btnShowTrades_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowTrades.Click
+        Try
+            ClearRecords(lvShownTrades)
+            '
+            Dim tradesCollection As QUAREVIATradingSystemTradesRows = m_CurTradingSystem.TradesRows
+            ' The rows from the start to the end index, oldest first, of the trade chosen in
+            ' cmbTradesNames.
+            For idx As Integer = CInt(nudStartTrades.Value) - 1 To Math.Min(CInt(nudEndTrades.Value), tradesCollection.Count) - 1
+                DumpRecordTrades(lvShownTrades, tradesCollection(idx), idx + 1)
+            Next idx
+            '
+        Catch ex As Exception
+            ShowError("frmTradingSystem", "btnShowTrades_Click", ex)
+        End Try
+    End Sub
+
     Private Sub llWeb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llWeb.LinkClicked
         Try
             System.Diagnostics.Process.Start("iexplore.exe", "http://www.quarevia.com/Products/QUAREVIA-API.aspx")
@@ -382,7 +433,7 @@ Partial Public Class frmTradingSystem
 
 #Region "CEL Events"
     'This event occurs when the state of the data connection changes.
-    Private Sub CEL_DataConnectionStatusChanged(ByVal new_status As QUAREVIA.eConnectionStatus)
+    Private Sub CEL_DataConnectionStatusChanged(ByVal new_status As QUAREVIA.eConnectionStatus) Handles CEL.DataConnectionStatusChanged
         Try
             Dim state As String
             Dim bkColor As System.Drawing.Color
@@ -392,7 +443,7 @@ Partial Public Class frmTradingSystem
                     bkColor = Color.FromArgb(192, 209, 205)
                     state = "DATA Connection is UP"
                 ' Any status other than 0 and 1 is shown as down, in the same colour as delayed.
-                Case 1
+                Case eConnectionStatus.csConnectionDelayed
                     bkColor = Color.FromArgb(255, 114, 0)
                     state = "DATA Connection is Delayed"
                 Case Else
@@ -411,7 +462,7 @@ Partial Public Class frmTradingSystem
     End Sub
 
     'This event occurs when an error is encountered.
-    Private Sub CEL_DataError(ByVal quarevia_error As Object, ByVal error_description As String)
+    Private Sub CEL_DataError(ByVal quarevia_error As Object, ByVal error_description As String) Handles CEL.DataError
         Try
             Dim quareviaError As QUAREVIAError
             '
@@ -433,7 +484,7 @@ Partial Public Class frmTradingSystem
         End Try
     End Sub
 
-    Private Sub CEL_TradingSystemDefinitionsResolved(ByVal quarevia_trading_system_definitions As QUAREVIA.QUAREVIATradingSystemDefinitions, ByVal quarevia_error As QUAREVIA.QUAREVIAError)
+    Private Sub CEL_TradingSystemDefinitionsResolved(ByVal quarevia_trading_system_definitions As QUAREVIA.QUAREVIATradingSystemDefinitions, ByVal quarevia_error As QUAREVIA.QUAREVIAError) Handles CEL.TradingSystemDefinitionsResolved
         Try
             m_CurTradingSystemDefs = quarevia_trading_system_definitions
             '
@@ -461,7 +512,7 @@ Partial Public Class frmTradingSystem
         End Try
     End Sub
 
-    Private Sub CEL_TradingSystemResolved(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_error As QUAREVIA.QUAREVIAError)
+    Private Sub CEL_TradingSystemResolved(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_error As QUAREVIA.QUAREVIAError) Handles CEL.TradingSystemResolved
         Try
             ' A system that is not the selected one is not drawn now. Selecting it later in
             ' cmbTradingSystem runs the same clear-and-dump sequence.
@@ -489,7 +540,7 @@ Partial Public Class frmTradingSystem
         End If
     End Sub
 
-    Private Sub CEL_TradingSystemAddNotification(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_trading_system_add_info As QUAREVIA.QUAREVIATradingSystemAddInfo)
+    Private Sub CEL_TradingSystemAddNotification(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_trading_system_add_info As QUAREVIA.QUAREVIATradingSystemAddInfo) Handles CEL.TradingSystemAddNotification
         Try
             DumpTradesAndStatisticsRecords(quarevia_trading_system)
             '
@@ -498,7 +549,7 @@ Partial Public Class frmTradingSystem
         End Try
     End Sub
 
-    Private Sub CEL_TradingSystemUpdateNotification(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_trading_system_update_info As QUAREVIA.QUAREVIATradingSystemUpdateInfo)
+    Private Sub CEL_TradingSystemUpdateNotification(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_trading_system_update_info As QUAREVIA.QUAREVIATradingSystemUpdateInfo) Handles CEL.TradingSystemUpdateNotification
         Try
             If quarevia_trading_system.Id = m_CurTradingSystem.Id Then
                 Dim index As Integer
@@ -524,7 +575,7 @@ Partial Public Class frmTradingSystem
         End Try
     End Sub
 
-    Private Sub CEL_TradingSystemInsertNotification(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_trading_system_insert_info As QUAREVIA.QUAREVIATradingSystemInsertInfo)
+    Private Sub CEL_TradingSystemInsertNotification(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_trading_system_insert_info As QUAREVIA.QUAREVIATradingSystemInsertInfo) Handles CEL.TradingSystemInsertNotification
         Try
             DumpTradesAndStatisticsRecords(quarevia_trading_system)
             '
@@ -533,7 +584,7 @@ Partial Public Class frmTradingSystem
         End Try
     End Sub
 
-    Private Sub CEL_TradingSystemRemoveNotification(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_trading_system_remove_info As QUAREVIA.QUAREVIATradingSystemRemoveInfo)
+    Private Sub CEL_TradingSystemRemoveNotification(ByVal quarevia_trading_system As QUAREVIA.QUAREVIATradingSystem, ByVal quarevia_trading_system_remove_info As QUAREVIA.QUAREVIATradingSystemRemoveInfo) Handles CEL.TradingSystemRemoveNotification
         Try
             DumpTradesAndStatisticsRecords(quarevia_trading_system)
             '

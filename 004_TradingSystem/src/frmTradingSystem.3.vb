@@ -286,9 +286,9 @@ Partial Public Class frmTradingSystem
 
             lblStatus.Text = m_CurTradingSystem.Status.ToString
 
-            ' Statistics and trades are filled only once the request is rsDone. For any other
+            ' Statistics and trades are filled only once the request is rsSuccess. For any other
             ' status, only the request settings and the status are shown.
-            If m_CurTradingSystem.Status = eRequestStatus.rsDone Then
+            If m_CurTradingSystem.Status = eRequestStatus.rsSuccess Then
 
                 DumpHeadersStatistics(lvStatistics)
                 DumpHeadersStatistics(lvShownStatistics)

@@ -11,6 +11,12 @@ Partial Public Class frmTradingSystem
     Private m_CurTradingSystem As QUAREVIATradingSystem
 
     ''' <summary>
+    ''' The definitions of the last TradingSystemDefinitionsResolved, that the definition, parameter,
+    ''' trade and exit combos look their items up in by name.
+    ''' </summary>
+    Private m_CurTradingSystemDefs As QUAREVIATradingSystemDefinitions
+
+    ''' <summary>
     ''' These names become the text of cells that is then overwritten. Only SIGNAL, PRICE, QUANTITY
     ''' and STOP_LIMIT_PRICE are also used as real column titles, and only for exit columns.
     ''' </summary>
@@ -22,6 +28,14 @@ Partial Public Class frmTradingSystem
     Private Const PRICE_HEADER As String = "Price"
     Private Const QUANTITY_HEADER As String = "Quantity"
     Private Const STOP_LIMIT_PRICE_HEADER As String = "StopLimitPrice"
+    Private Const SIGNALED_HEADER As String = "Signaled"
+    Private Const RELATED_ITEM_NAME_HEADER As String = "Related Item"
+
+    ''' <summary>
+    ''' Joins a trade name and an exit name (and a parameter name and its value). Trade names must
+    ''' not hold it, or an exit item can't be told from the trade's entry item.
+    ''' </summary>
+    Private Const NAME_SPLITTER As String = " - "
 
     ''' <summary>
     ''' Limits how many rows a full reload shows. A partial update uses its own count and is not
@@ -203,44 +217,39 @@ Partial Public Class frmTradingSystem
 
             ' The order of these checks fixes the column order. Cells line up with the headers
             ' only while the headers follow this same order and the same inclusion tests.
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNTradedContracts) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNTradedContracts.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNTradedContracts), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNClosedTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNClosedTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNClosedTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNClosedLongTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNClosedLongTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNClosedLongTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNClosedShortTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNClosedShortTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNClosedShortTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNLongEntries) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNLongEntries.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNLongEntries), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNShortEntries) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNShortEntries.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNShortEntries), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNTotalLongTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNTotalLongTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNTotalLongTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNTotalShortTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNTotalShortTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNTotalShortTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssOpenPosition) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssOpenPosition.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssOpenPosition), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMarketPosition) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMarketPosition.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMarketPosition), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssPositionProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssPositionProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssPositionProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssSettlementProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssSettlementProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssSettlementProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssClosedProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssClosedProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssClosedProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssClosedLongProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssClosedLongProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssClosedLongProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssClosedShortProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssClosedShortProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssClosedShortProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTotalProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTotalProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTotalProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTotalLongProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTotalLongProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTotalLongProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTotalShortProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTotalShortProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTotalShortProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssProfitability) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssProfitability.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssProfitability), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssLongProfitability) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssLongProfitability.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssLongProfitability), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssShortProfitability) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssShortProfitability.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssShortProfitability), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAverageProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAverageProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAverageProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxDrawdown) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxDrawdown.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxDrawdown), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssProfitFactor) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssProfitFactor.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssProfitFactor), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAverageDrawdown) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAverageDrawdown.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAverageDrawdown), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNTradableBars) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNTradableBars.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNTradableBars), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMinMargin) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMinMargin.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMinMargin), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxMargin) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxMargin.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxMargin), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAverageMargin) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAverageMargin.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAverageMargin), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNetStdev) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNetStdev.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNetStdev), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssWinAvgTP) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssWinAvgTP.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssWinAvgTP), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNet) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNet.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNet), 0)
             If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssSharpeRatio) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssSharpeRatio.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssSharpeRatio), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssOpenTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssOpenTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssOpenTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssClosedTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssClosedTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssClosedTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTradeRecordID) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTradeRecordID.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTradeRecordID), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssPortfolioValue) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssPortfolioValue.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssPortfolioValue), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssLiquidPortfolioValue) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssLiquidPortfolioValue.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssLiquidPortfolioValue), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTotalPortfolioValue) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTotalPortfolioValue.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTotalPortfolioValue), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTransactionId) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTransactionId.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTransactionId), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTransactionTimestamp) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTransactionTimestamp.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTransactionTimestamp), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssDD) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssDD.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssDD), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssPayoffRatio) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssPayoffRatio.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssPayoffRatio), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssProfitFactor) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssProfitFactor.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssProfitFactor), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssPercentProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssPercentProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssPercentProfit), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAvgBar) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAvgBar.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAvgBar), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxBar) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxBar.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxBar), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssWinAvgBar) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssWinAvgBar.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssWinAvgBar), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssLossAvgBar) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssLossAvgBar.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssLossAvgBar), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumTrades), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumWins) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumWins.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumWins), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumLosses) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumLosses.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumLosses), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumBreakeven) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumBreakeven.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumBreakeven), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMAXNumberOfRecords) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMAXNumberOfRecords.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMAXNumberOfRecords), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssLongestLoss) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssLongestLoss.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssLongestLoss), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAvgTrade) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAvgTrade.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAvgTrade), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxTrade) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxTrade.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxTrade), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMinTrade) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMinTrade.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMinTrade), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumUpDays) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumUpDays.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumUpDays), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumDownDays) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumDownDays.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumDownDays), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumZeroDays) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumZeroDays.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumZeroDays), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAvgWinDay) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAvgWinDay.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAvgWinDay), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAvgLossDay) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAvgLossDay.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAvgLossDay), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxDD) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxDD.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxDD), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMinDD) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMinDD.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMinDD), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNetDay) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNetDay.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNetDay), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssCum) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssCum.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssCum), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssCumDay) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssCumDay.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssCumDay), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssGrossProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssGrossProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssGrossProfit), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssGrossLoss) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssGrossLoss.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssGrossLoss), 0)
         Catch ex As Exception
             modErrorHandler.ShowError(Me.Name, "DumpRecordStatistics", ex)
         End Try
@@ -277,44 +286,39 @@ Partial Public Class frmTradingSystem
 
             ' The cells must follow the order and inclusion tests in DumpRecordStatistics, or the
             ' updated row's cells would no longer match the row's columns.
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNTradedContracts) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNTradedContracts.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNTradedContracts), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNClosedTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNClosedTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNClosedTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNClosedLongTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNClosedLongTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNClosedLongTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNClosedShortTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNClosedShortTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNClosedShortTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNLongEntries) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNLongEntries.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNLongEntries), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNShortEntries) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNShortEntries.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNShortEntries), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNTotalLongTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNTotalLongTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNTotalLongTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNTotalShortTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNTotalShortTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNTotalShortTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssOpenPosition) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssOpenPosition.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssOpenPosition), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMarketPosition) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMarketPosition.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMarketPosition), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssPositionProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssPositionProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssPositionProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssSettlementProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssSettlementProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssSettlementProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssClosedProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssClosedProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssClosedProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssClosedLongProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssClosedLongProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssClosedLongProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssClosedShortProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssClosedShortProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssClosedShortProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTotalProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTotalProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTotalProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTotalLongProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTotalLongProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTotalLongProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTotalShortProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTotalShortProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTotalShortProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssProfitability) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssProfitability.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssProfitability), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssLongProfitability) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssLongProfitability.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssLongProfitability), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssShortProfitability) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssShortProfitability.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssShortProfitability), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAverageProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAverageProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAverageProfit), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxDrawdown) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxDrawdown.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxDrawdown), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssProfitFactor) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssProfitFactor.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssProfitFactor), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAverageDrawdown) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAverageDrawdown.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAverageDrawdown), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNTradableBars) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNTradableBars.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNTradableBars), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMinMargin) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMinMargin.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMinMargin), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxMargin) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxMargin.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxMargin), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAverageMargin) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAverageMargin.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAverageMargin), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNetStdev) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNetStdev.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNetStdev), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssWinAvgTP) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssWinAvgTP.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssWinAvgTP), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNet) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNet.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNet), 0)
             If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssSharpeRatio) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssSharpeRatio.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssSharpeRatio), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssOpenTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssOpenTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssOpenTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssClosedTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssClosedTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssClosedTrades), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTradeRecordID) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTradeRecordID.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTradeRecordID), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssPortfolioValue) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssPortfolioValue.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssPortfolioValue), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssLiquidPortfolioValue) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssLiquidPortfolioValue.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssLiquidPortfolioValue), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTotalPortfolioValue) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTotalPortfolioValue.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTotalPortfolioValue), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTransactionId) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTransactionId.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTransactionId), 0)
-            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssTransactionTimestamp) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssTransactionTimestamp.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssTransactionTimestamp), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssDD) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssDD.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssDD), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssPayoffRatio) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssPayoffRatio.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssPayoffRatio), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssProfitFactor) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssProfitFactor.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssProfitFactor), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssPercentProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssPercentProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssPercentProfit), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAvgBar) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAvgBar.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAvgBar), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxBar) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxBar.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxBar), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssWinAvgBar) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssWinAvgBar.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssWinAvgBar), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssLossAvgBar) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssLossAvgBar.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssLossAvgBar), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumTrades) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumTrades.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumTrades), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumWins) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumWins.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumWins), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumLosses) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumLosses.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumLosses), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumBreakeven) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumBreakeven.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumBreakeven), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMAXNumberOfRecords) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMAXNumberOfRecords.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMAXNumberOfRecords), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssLongestLoss) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssLongestLoss.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssLongestLoss), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAvgTrade) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAvgTrade.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAvgTrade), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxTrade) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxTrade.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxTrade), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMinTrade) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMinTrade.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMinTrade), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumUpDays) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumUpDays.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumUpDays), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumDownDays) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumDownDays.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumDownDays), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNumZeroDays) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNumZeroDays.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNumZeroDays), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAvgWinDay) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAvgWinDay.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAvgWinDay), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssAvgLossDay) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssAvgLossDay.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssAvgLossDay), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMaxDD) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMaxDD.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMaxDD), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssMinDD) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssMinDD.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssMinDD), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssNetDay) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssNetDay.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssNetDay), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssCum) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssCum.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssCum), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssCumDay) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssCumDay.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssCumDay), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssGrossProfit) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssGrossProfit.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssGrossProfit), 0)
+            If (tsRequest.IsStatisticIncluded(eTradingSystemStatistic.tssGrossLoss) = True) Then lvItem.SubItems.Add(eTradingSystemStatistic.tssGrossLoss.ToString).Text = Me.GetValueAsString(tsStatistics.Value(eTradingSystemStatistic.tssGrossLoss), 0)
 
             ' The list runs newest first with 1-based indexes, so the row for recordIndex sits at
             ' Count - recordIndex. Example: Count 25, recordIndex 25 gives position 0, and
@@ -325,4 +329,60 @@ Partial Public Class frmTradingSystem
             modErrorHandler.ShowError(Me.Name, "UpdateRecordStatistics", ex)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Builds one trades row for the named trade, with cells in the order DumpHeadersTrades builds
+    ''' the columns: Index, Timestamp, Offset, Signaled, IsActive, then Signal, Price, Quantity and
+    ''' StopLimitPrice of the entry and of each exit in definition order.
+    ''' </summary>
+    Private Function CreateListViewItem(ByVal tsTradesRow As QUAREVIATradingSystemTradesRow, ByVal tradeName As String, ByVal recordIndex As Long) As ListViewItem
+        Dim lvItem As New ListViewItem
+        Dim tsTrade As QUAREVIATradingSystemTrade = tsTradesRow.ItemByName(tradeName)
+
+        lvItem.SubItems.Add(INDEX_HEADER).Text = recordIndex.ToString
+        lvItem.SubItems.Add(TIMESTAMP_HEADER).Text = Me.GetValueAsString(tsTradesRow.Timestamp, 1)
+        lvItem.SubItems.Add(TIMESTAMP_OFFSET_HEADER).Text = Me.GetValueAsString(tsTradesRow.TimestampOffset, 0)
+        lvItem.SubItems.Add(SIGNALED_HEADER).Text = Me.GetValueAsString(tsTrade.Signaled, 0)
+        lvItem.SubItems.Add(ISACTIVE_HEADER).Text = Me.GetValueAsString(tsTrade.IsActive, 0)
+
+        With tsTrade.TradeEntry
+            lvItem.SubItems.Add(SIGNAL_HEADER).Text = Me.GetValueAsString(.Signal, 0)
+            lvItem.SubItems.Add(PRICE_HEADER).Text = Me.GetValueAsString(.Price, 0)
+            lvItem.SubItems.Add(QUANTITY_HEADER).Text = Me.GetValueAsString(.Quantity, 0)
+            lvItem.SubItems.Add(STOP_LIMIT_PRICE_HEADER).Text = Me.GetValueAsString(.StopLimitPrice, 0)
+        End With
+
+        For Each curTradeExitDefinition As QUAREVIATradeExitDefinition In tsTrade.Definition.Exits
+            With tsTrade.TradeExits.ItemByName(curTradeExitDefinition.Name)
+                lvItem.SubItems.Add(SIGNAL_HEADER).Text = Me.GetValueAsString(.Signal, 0)
+                lvItem.SubItems.Add(PRICE_HEADER).Text = Me.GetValueAsString(.Price, 0)
+                lvItem.SubItems.Add(QUANTITY_HEADER).Text = Me.GetValueAsString(.Quantity, 0)
+                lvItem.SubItems.Add(STOP_LIMIT_PRICE_HEADER).Text = Me.GetValueAsString(.StopLimitPrice, 0)
+            End With
+        Next curTradeExitDefinition
+
+        Return lvItem
+    End Function
+
+    ''' <summary>
+    ''' Rebuilds one trades row and swaps it in at that row's on-screen position, as
+    ''' UpdateRecordStatistics does for statistics. tsUpdateInfo is not read.
+    ''' </summary>
+    Private Sub UpdateRecordTrades(ByVal lv As ListView, ByVal tsTradesRow As QUAREVIATradingSystemTradesRow, ByVal tsUpdateInfo As QUAREVIA.ICQGTradingSystemUpdateInfo, ByVal recordIndex As Integer)
+        Try
+            lv.Items.Item(Me.m_CurTradingSystem.TradesRows.Count - recordIndex) = Me.CreateListViewItem(tsTradesRow, cmbTradesNames.Text, recordIndex)
+        Catch ex As Exception
+            modErrorHandler.ShowError(Me.Name, "UpdateRecordTrades", ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A value as the form shows it: N/A for one that CEL reports invalid, a date as dd/MM/yyyy
+    ''' HH:mm (with seconds and milliseconds for record timestamps), anything else as its text.
+    ''' </summary>
+    Private Function GetValueAsString(ByVal val As Object, Optional ByVal includeMilliseconds As Boolean = False) As String
+        If Not CEL.IsValid(val) Then Return "N/A"
+        If TypeOf val Is Date Then Return CDate(val).ToString(If(includeMilliseconds, "dd/MM/yyyy HH:mm:ss.fff", "dd/MM/yyyy HH:mm"))
+        Return val.ToString
+    End Function
 End Class

@@ -113,7 +113,7 @@ Public Class frmTradingSystemRequestSettings
                 nudIntradayPeriod.Value = .IntradayPeriod
                 cmbHistoricalPeriod.SelectedItem = .HistoricalPeriod
                 chkIncludeEnd.Checked = .IncludeEnd
-                nudSessionsFilter.Text = .SessionsFilter.ToString
+                nudSessionsFilter.Value = .SessionsFilter
                 cmbContinuationType.SelectedItem = .Continuation
                 chkEqualizeCloses.Checked = .EqualizeCloses
                 nudDaysBeforeExpiration.Value = .DaysBeforeExpiration

@@ -42,7 +42,6 @@ namespace QUAREVIA
 		public void RemoveTFlowBars(CQGTFlowBars quarevia_tflow_bars) => throw new NotSupportedException();
 		public void RemoveAllTFlowBars() => throw new NotSupportedException();
 		public void RequestCustomStudyDefinitions() => throw new NotSupportedException();
-		public void RequestTradingSystemDefinitions() => throw new NotSupportedException();
 		public void RequestConditionDefinitions() => throw new NotSupportedException();
 		public void RequestQFormulaDefinitions() => throw new NotSupportedException();
 		public QUAREVIACustomStudyRequest CreateCustomStudyRequest(string name_or_abbr) => throw new NotSupportedException();
@@ -53,10 +52,6 @@ namespace QUAREVIA
 		public QUAREVIACondition RequestCondition(QUAREVIAConditionRequest quarevia_condition_request) => throw new NotSupportedException();
 		public void RemoveCondition(QUAREVIACondition quarevia_condition) => throw new NotSupportedException();
 		public void RemoveAllConditions() => throw new NotSupportedException();
-		public QUAREVIATradingSystemRequest CreateTradingSystemRequest(string name_or_abbr) => throw new NotSupportedException();
-		public QUAREVIATradingSystem RequestTradingSystem(QUAREVIATradingSystemRequest quarevia_trading_system_request) => throw new NotSupportedException();
-		public void RemoveTradingSystem(QUAREVIATradingSystem quarevia_trading_system) => throw new NotSupportedException();
-		public void RemoveAllTradingSystems() => throw new NotSupportedException();
 		public QUAREVIAExpressionRequest CreateExpressionRequest() => throw new NotSupportedException();
 		public QUAREVIAExpression RequestExpression(QUAREVIAExpressionRequest quarevia_expression_request) => throw new NotSupportedException();
 		public void RemoveExpression(QUAREVIAExpression quarevia_expression) => throw new NotSupportedException();

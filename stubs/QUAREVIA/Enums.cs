@@ -70,7 +70,7 @@ namespace QUAREVIA
 	public enum eOrderSide { osdUndefined }
 	public enum eOrderSideFilter { }
 	public enum eOrderStatusFilter { osfAll }
-	public enum eOrderType { otUndefined, otStop }
+	public enum eOrderType { otUndefined, otStop, otMarket, otLimit, otStopLimit }
 	public enum eReadyStatus { }
 
 	public enum eReadyStatusCheck
@@ -114,5 +114,180 @@ namespace QUAREVIA
 	{
 		stRegular,
 		stCustom
+	}
+
+	/// <summary>Intraday is 0: 013 takes a HistoricalPeriod of 0 for an intraday request.</summary>
+	public enum eHistoricalPeriod
+	{
+		hpIntraday = 0,
+		eHP_Intraday = 0,
+		hpDaily = 1,
+		eHP_Daily = 1,
+		hpWeekly = 2,
+		eHP_Weekly = 2,
+		hpMonthly = 3,
+		eHP_Monthly = 3,
+		hpQuarterly = 4,
+		eHP_Quarterly = 4,
+		hpSemiannual = 5,
+		eHP_SemiAnnual = 5,
+		hpYearly = 6,
+		eHP_Yearly = 6,
+		hpUndefined = -1
+	}
+
+	/// <summary>The two spellings pair up in the order the request dialogs list them.</summary>
+	public enum eTimeSeriesContinuationType
+	{
+		tsctNoContinuation = 0,
+		eTSCT_None = 0,
+		tsctStandard = 1,
+		eTSCT_MaxOpenInterest = 1,
+		tsctStandardByMonth = 2,
+		eTSCT_MaxVolume = 2,
+		tsctActive = 3,
+		eTSCT_BackAdj = 3,
+		tsctActiveByMonth = 4,
+		eTSCT_ForwardAdj = 4,
+		tsctAdjusted = 5,
+		eTSCT_NonstopBackAdj = 5,
+		tsctAdjustedByMonth = 6,
+		eTSCT_NonstopForwardAdj = 6
+	}
+
+	/// <summary>A bit mask: the dialogs test the flag with And.</summary>
+	public enum eSessionFlag
+	{
+		sfDailyFromIntraday = 1,
+		eSF_DailyFromIntraday = 1
+	}
+
+	/// <summary>None, each bar (real time), each tick (recalculated per period).</summary>
+	public enum eTimeSeriesSubscriptionLevel
+	{
+		tslNone = 0,
+		eTSSL_None = 0,
+		tslEachBar = 1,
+		tssRealTime = 1,
+		eTSSL_RealTime = 1,
+		tslEachTick = 2,
+		eTSSL_Recalc = 2,
+		tsslUpdateSnapshotsPerRecalcPeriod = 2
+	}
+
+	public enum eUserFormulaParameterType
+	{
+		ufptDouble = 0,
+		eUFPT_Double = 0,
+		ufptInteger = 1
+	}
+
+	public enum eRequestStatus
+	{
+		rsSuccess = 0,
+		rsPending = 1,
+		rsFailure = 2
+	}
+
+	public enum eTradeSide
+	{
+		tsBuy = 0,
+		tsSell = 1
+	}
+
+	public enum eTradingSystemStatistic
+	{
+		tssAvgLoss,
+		tssAvgWin,
+		tssAvgTrade,
+		tssNumberOfLoses,
+		tssNumberOfTrades,
+		tssNumberOfWins,
+		tssConsecLosesNum,
+		tssConsecWinsNum,
+		tssMaximumLose,
+		tssMaximumWin,
+		tssLargestLoserTrade,
+		tssLargestWinnerTrade,
+		tssAvgBarsInWinners,
+		tssAvgBarsInLosers,
+		tssAvgNumOfBars,
+		tssAdjProfit,
+		tssAdjProfitRiskFreeRate,
+		tssAdjSrotinoRatio,
+		tssAdjSharpeRatio,
+		tssProfitFactor,
+		tssNetProfit,
+		tssROAPercent,
+		tssTscForLongs,
+		tssTscForShorts,
+		tssMaxDrawdown,
+		tssPercentProfitable,
+		tssNetStdev,
+		tssWinAvgTP,
+		tssNet,
+		tssSharpeRatio,
+		tssDD,
+		tssPayoffRatio,
+		tssPercentProfit,
+		tssAvgBar,
+		tssMaxBar,
+		tssWinAvgBar,
+		tssLossAvgBar,
+		tssNumTrades,
+		tssNumWins,
+		tssNumLosses,
+		tssNumBreakeven,
+		tssMAXNumberOfRecords,
+		tssLongestLoss,
+		tssMaxTrade,
+		tssMinTrade,
+		tssNumUpDays,
+		tssNumDownDays,
+		tssNumZeroDays,
+		tssAvgWinDay,
+		tssAvgLossDay,
+		tssMaxDD,
+		tssMinDD,
+		tssNetDay,
+		tssCum,
+		tssCumDay,
+		tssGrossProfit,
+		tssGrossLoss,
+		tssNTradedContracts,
+		tssNClosedTrades,
+		tssNClosedLongTrades,
+		tssNClosedShortTrades,
+		tssNLongEntries,
+		tssNShortEntries,
+		tssNTotalLongTrades,
+		tssNTotalShortTrades,
+		tssOpenPosition,
+		tssMarketPosition,
+		tssPositionProfit,
+		tssSettlementProfit,
+		tssClosedProfit,
+		tssClosedLongProfit,
+		tssClosedShortProfit,
+		tssTotalProfit,
+		tssTotalLongProfit,
+		tssTotalShortProfit,
+		tssProfitability,
+		tssLongProfitability,
+		tssShortProfitability,
+		tssAverageProfit,
+		tssAverageDrawdown,
+		tssNTradableBars,
+		tssMinMargin,
+		tssMaxMargin,
+		tssAverageMargin,
+		tssOpenTrades,
+		tssClosedTrades,
+		tssTradeRecordID,
+		tssPortfolioValue,
+		tssLiquidPortfolioValue,
+		tssTotalPortfolioValue,
+		tssTransactionId,
+		tssTransactionTimestamp
 	}
 }
