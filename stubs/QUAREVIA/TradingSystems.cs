@@ -686,7 +686,7 @@ namespace QUAREVIA
 							entry.RelatedExitsList.Add(exit);
 							exit.RelatedEntriesList.Add(entry);
 							double profit = (exit.Price - entry.Price) * dir * entry.Quantity * pointValue - (perTrade ? commission : commission * entry.Quantity);
-							figures.Close(dir, entry.Quantity, profit, i - entry.Bar, point.Time);
+							figures.Close(dir, profit, i - entry.Bar);
 						}
 						positions.Clear();
 						exited = true;
@@ -696,14 +696,11 @@ namespace QUAREVIA
 						trade.Entry.Fill(point.Price, quantity, definition.OrderType, dir, tickSize);
 						trade.Entry.Bar = i;
 						positions.Add(trade.Entry);
-						figures.Enter(dir, quantity, point.Time);
 					}
 					trade.IsActive = positions.Count > 0;
 				}
 				var held = open.SelectMany(o => o.Value.Select(e => (Dir: o.Key.Side == eTradeSide.tsBuy ? 1 : -1, Entry: e))).ToList();
-				figures.Mark(held.Where(h => h.Dir > 0).Sum(h => (point.Price - h.Entry.Price) * h.Entry.Quantity * pointValue),
-					held.Where(h => h.Dir < 0).Sum(h => (h.Entry.Price - point.Price) * h.Entry.Quantity * pointValue),
-					held.Sum(h => h.Dir * h.Entry.Quantity), point.Price * pointValue * 0.05);
+				figures.Mark(held.Sum(h => h.Dir * (point.Price - h.Entry.Price) * h.Entry.Quantity * pointValue), held.Sum(h => h.Dir * h.Entry.Quantity));
 				rows.Add(row);
 				records.Add(new TradingSystemStatistics(point.Time, point.Offset, figures.Copy(), m_Request));
 			}
@@ -848,55 +845,28 @@ namespace QUAREVIA
 		private const double Capital = 100000;
 		private const double Invalid = CQGCELClass.InvalidDouble;
 		internal int Position;
-		private int m_Records, m_Contracts, m_ClosedLong, m_ClosedShort, m_LongEntries, m_ShortEntries, m_LongWins, m_ShortWins, m_Losses, m_Even;
-		private int m_Streak, m_MaxWinStreak, m_MaxLossStreak, m_BarsWin, m_BarsLoss, m_Bars, m_MaxBars, m_Up, m_Down, m_Zero, m_Transactions;
-		private double m_ClosedLongProfit, m_ClosedShortProfit, m_OpenLongProfit, m_OpenShortProfit, m_GrossProfit, m_GrossLoss, m_MaxWin, m_MaxLoss;
-		private double m_Peak, m_MaxDrawdown, m_MinDrawdown = Invalid, m_SumDrawdown, m_Net, m_Sum, m_SumSq, m_SumDownSq, m_SumUp, m_SumDown;
-		private double m_Margin, m_MinMargin = Invalid, m_MaxMargin, m_SumMargin;
-		private DateTime m_LastTransaction = CQGCELClass.InvalidDate;
+		private int m_Records, m_Closed, m_Wins, m_Losses, m_Even, m_Streak, m_MaxWinStreak, m_MaxLossStreak, m_BarsWin, m_BarsLoss, m_Bars, m_MaxBars, m_Up, m_Down, m_Zero;
+		private double m_ClosedLongProfit, m_ClosedShortProfit, m_OpenProfit, m_GrossProfit, m_GrossLoss, m_MaxWin, m_MaxLoss;
+		private double m_Peak, m_MaxDrawdown, m_MinDrawdown = Invalid, m_Net, m_Sum, m_SumSq, m_SumDownSq, m_SumUp, m_SumDown;
 
-		private int Closed => m_ClosedLong + m_ClosedShort;
-		private int Wins => m_LongWins + m_ShortWins;
 		private double ClosedProfit => m_ClosedLongProfit + m_ClosedShortProfit;
-		private double Total => ClosedProfit + m_OpenLongProfit + m_OpenShortProfit;
+		private double Total => ClosedProfit + m_OpenProfit;
 		private double Drawdown => m_Peak - Total;
 
 		internal Figures Copy() => (Figures)MemberwiseClone();
 
-		internal void Enter(int dir, int quantity, DateTime time)
+		internal void Close(int dir, double profit, int bars)
 		{
-			m_Contracts += quantity;
-			m_Transactions++;
-			m_LastTransaction = time;
-			if (dir > 0)
-				m_LongEntries++;
-			else
-				m_ShortEntries++;
-		}
-
-		internal void Close(int dir, int quantity, double profit, int bars, DateTime time)
-		{
-			m_Contracts += quantity;
-			m_Transactions++;
-			m_LastTransaction = time;
+			m_Closed++;
 			m_Bars += bars;
 			m_MaxBars = Math.Max(m_MaxBars, bars);
 			if (dir > 0)
-			{
-				m_ClosedLong++;
 				m_ClosedLongProfit += profit;
-			}
 			else
-			{
-				m_ClosedShort++;
 				m_ClosedShortProfit += profit;
-			}
 			if (profit > 0)
 			{
-				if (dir > 0)
-					m_LongWins++;
-				else
-					m_ShortWins++;
+				m_Wins++;
 				m_GrossProfit += profit;
 				m_BarsWin += bars;
 				m_MaxWin = Math.Max(m_MaxWin, profit);
@@ -916,12 +886,11 @@ namespace QUAREVIA
 				m_Even++;
 		}
 
-		/// <summary>Ends a record: the open trades' profit, the position and the margin of one contract.</summary>
-		internal void Mark(double openLongProfit, double openShortProfit, int position, double contractMargin)
+		/// <summary>Ends a record: the open trades' profit and the position.</summary>
+		internal void Mark(double openProfit, int position)
 		{
 			double before = Total;
-			m_OpenLongProfit = openLongProfit;
-			m_OpenShortProfit = openShortProfit;
+			m_OpenProfit = openProfit;
 			Position = position;
 			m_Records++;
 			m_Net = Total - before;
@@ -942,56 +911,51 @@ namespace QUAREVIA
 				m_Zero++;
 			m_Peak = Math.Max(m_Peak, Total);
 			m_MaxDrawdown = Math.Max(m_MaxDrawdown, Drawdown);
-			m_SumDrawdown += Drawdown;
 			if (Drawdown > 0)
 				m_MinDrawdown = m_MinDrawdown == Invalid ? Drawdown : Math.Min(m_MinDrawdown, Drawdown);
-			m_Margin = Math.Abs(position) * contractMargin;
-			m_MaxMargin = Math.Max(m_MaxMargin, m_Margin);
-			m_MinMargin = m_MinMargin == Invalid ? m_Margin : Math.Min(m_MinMargin, m_Margin);
-			m_SumMargin += m_Margin;
 		}
 
 		private static double Ratio(double value, double count) => count != 0 ? value / count : Invalid;
 
 		internal object Value(eTradingSystemStatistic statistic)
 		{
-			double avgWin = Ratio(m_GrossProfit, Wins), avgLoss = Ratio(m_GrossLoss, m_Losses);
+			double avgWin = Ratio(m_GrossProfit, m_Wins), avgLoss = Ratio(m_GrossLoss, m_Losses);
 			double mean = m_Sum / m_Records, stdev = m_Records > 1 ? Math.Sqrt(Math.Max(0, (m_SumSq - m_Sum * mean) / (m_Records - 1))) : Invalid;
 			double sharpe = stdev > 0 ? mean / stdev * Math.Sqrt(m_Records) : Invalid;
 			double sortino = m_SumDownSq > 0 ? mean / Math.Sqrt(m_SumDownSq / m_Records) * Math.Sqrt(m_Records) : Invalid;
-			double adjusted = (Wins > 0 ? (Wins - Math.Sqrt(Wins)) * avgWin : 0) + (m_Losses > 0 ? (m_Losses + Math.Sqrt(m_Losses)) * avgLoss : 0);
+			double adjusted = (m_Wins > 0 ? (m_Wins - Math.Sqrt(m_Wins)) * avgWin : 0) + (m_Losses > 0 ? (m_Losses + Math.Sqrt(m_Losses)) * avgLoss : 0);
 			object value = statistic switch
 			{
 				tssAvgLoss => avgLoss,
 				tssAvgWin or tssWinAvgTP => avgWin,
-				tssAvgTrade or tssAverageProfit => Ratio(ClosedProfit, Closed),
+				tssAvgTrade => Ratio(ClosedProfit, m_Closed),
 				tssNumberOfLoses or tssNumLosses => m_Losses,
-				tssNumberOfTrades or tssNumTrades or tssNClosedTrades or tssClosedTrades => Closed,
-				tssNumberOfWins or tssNumWins => Wins,
+				tssNumberOfTrades or tssNumTrades => m_Closed,
+				tssNumberOfWins or tssNumWins => m_Wins,
 				tssConsecLosesNum or tssLongestLoss => m_MaxLossStreak,
 				tssConsecWinsNum => m_MaxWinStreak,
 				tssMaximumLose or tssLargestLoserTrade or tssMinTrade => m_MaxLoss,
 				tssMaximumWin or tssLargestWinnerTrade or tssMaxTrade => m_MaxWin,
-				tssAvgBarsInWinners or tssWinAvgBar => Ratio(m_BarsWin, Wins),
+				tssAvgBarsInWinners or tssWinAvgBar => Ratio(m_BarsWin, m_Wins),
 				tssAvgBarsInLosers or tssLossAvgBar => Ratio(m_BarsLoss, m_Losses),
-				tssAvgNumOfBars or tssAvgBar => Ratio(m_Bars, Closed),
+				tssAvgNumOfBars or tssAvgBar => Ratio(m_Bars, m_Closed),
 				tssMaxBar => m_MaxBars,
 				tssAdjProfit => adjusted,
 				tssAdjProfitRiskFreeRate => adjusted - Capital * 0.02 * m_Records / 252,
 				tssAdjSrotinoRatio => sortino,
 				tssAdjSharpeRatio or tssSharpeRatio => sharpe,
 				tssProfitFactor => Ratio(m_GrossProfit, -m_GrossLoss),
-				tssNetProfit or tssNet or tssCum or tssCumDay or tssTotalProfit or tssSettlementProfit => Total,
+				tssNetProfit or tssNet or tssCum or tssCumDay => Total,
 				tssROAPercent => Ratio(Total * 100, m_MaxDrawdown),
-				tssTscForLongs or tssClosedLongProfit => m_ClosedLongProfit,
-				tssTscForShorts or tssClosedShortProfit => m_ClosedShortProfit,
+				tssTscForLongs => m_ClosedLongProfit,
+				tssTscForShorts => m_ClosedShortProfit,
 				tssMaxDrawdown or tssMaxDD => m_MaxDrawdown,
-				tssPercentProfitable or tssPercentProfit or tssProfitability => Ratio(Wins * 100.0, Closed),
+				tssPercentProfitable or tssPercentProfit => Ratio(m_Wins * 100.0, m_Closed),
 				tssNetStdev => stdev,
 				tssDD => Drawdown,
 				tssPayoffRatio => avgWin != Invalid && avgLoss != Invalid ? -avgWin / avgLoss : Invalid,
 				tssNumBreakeven => m_Even,
-				tssMAXNumberOfRecords or tssNTradableBars or tssTradeRecordID => m_Records,
+				tssMAXNumberOfRecords => m_Records,
 				tssNumUpDays => m_Up,
 				tssNumDownDays => m_Down,
 				tssNumZeroDays => m_Zero,
@@ -1001,30 +965,6 @@ namespace QUAREVIA
 				tssNetDay => m_Net,
 				tssGrossProfit => m_GrossProfit,
 				tssGrossLoss => m_GrossLoss,
-				tssNTradedContracts => m_Contracts,
-				tssNClosedLongTrades => m_ClosedLong,
-				tssNClosedShortTrades => m_ClosedShort,
-				tssNLongEntries => m_LongEntries,
-				tssNShortEntries => m_ShortEntries,
-				tssNTotalLongTrades => m_LongEntries,
-				tssNTotalShortTrades => m_ShortEntries,
-				tssOpenPosition => Position,
-				tssMarketPosition => Math.Sign(Position),
-				tssPositionProfit => m_OpenLongProfit + m_OpenShortProfit,
-				tssClosedProfit => ClosedProfit,
-				tssTotalLongProfit => m_ClosedLongProfit + m_OpenLongProfit,
-				tssTotalShortProfit => m_ClosedShortProfit + m_OpenShortProfit,
-				tssLongProfitability => Ratio(m_LongWins * 100.0, m_ClosedLong),
-				tssShortProfitability => Ratio(m_ShortWins * 100.0, m_ClosedShort),
-				tssAverageDrawdown => m_SumDrawdown / m_Records,
-				tssMinMargin => m_MinMargin,
-				tssMaxMargin => m_MaxMargin,
-				tssAverageMargin => m_SumMargin / m_Records,
-				tssOpenTrades => m_LongEntries + m_ShortEntries - Closed,
-				tssPortfolioValue or tssTotalPortfolioValue => Capital + Total,
-				tssLiquidPortfolioValue => Capital + ClosedProfit,
-				tssTransactionId => m_Transactions,
-				tssTransactionTimestamp => m_LastTransaction,
 				_ => Invalid
 			};
 			return value is double d && d != Invalid ? Math.Round(d, 2) : value;
