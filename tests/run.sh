@@ -7,7 +7,7 @@ dotnet build QUAREVIA.sln -nologo -v q -clp:ErrorsOnly || exit 1
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 x=""
-[ -z "${DISPLAY:-}" ] && x="xvfb-run -a"
+[ -z "${DISPLAY:-}" ] && x="xvfb-run -a -n $((100 + $$ % 800))"
 passed=0 failed=0 status=0
 for dll in tests/VbTests/bin/Debug/VbTests.dll tests/CsTests/bin/Debug/CsTests.dll; do
   out=$(cd "$(dirname "$dll")" && timeout 1800 $x mono "$runner" "$(basename "$dll")" -parallel none -noshadow 2>&1)

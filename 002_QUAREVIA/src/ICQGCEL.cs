@@ -726,4 +726,6 @@ public interface ICQGCEL
 	QUAREVIATicksCollection AllTicks { get; }
 
 	bool OTPRequired { get; }
+
+	QUAREVIATradingSystems AllTradingSystems { get; }
 }

@@ -83,14 +83,14 @@ Public Class OrderPropertiesTests
         Assert.False(Ctl(Of Button)(m_Form, "btnQuery").Enabled)
 
         LogOn("trader2")
-        Assert.Equal(3, Ctl(Of ComboBox)(m_Form, "cmbAccounts").Items.Count)
+        Assert.Equal(4, Ctl(Of ComboBox)(m_Form, "cmbAccounts").Items.Count)
     End Sub
 
     <Fact>
     Public Sub Accounts_AreListedAndTheFirstChosen()
         LogOn("trader")
         Dim accounts As ComboBox = Ctl(Of ComboBox)(m_Form, "cmbAccounts")
-        Assert.Equal({"100101", "100102", "200311"}, accounts.Items.Cast(Of String)().Select(Function(s) s.Substring(0, 6)).ToArray())
+        Assert.Equal({"100101", "100102", "200311", "300417"}, accounts.Items.Cast(Of String)().Select(Function(s) s.Substring(0, 6)).ToArray())
         Assert.StartsWith("100101".PadRight(35) & "Demo Trader One".PadRight(35) & "DT1-0001", accounts.Text)
         Assert.True(Ctl(Of Button)(m_Form, "btnFilter").Enabled)
     End Sub
