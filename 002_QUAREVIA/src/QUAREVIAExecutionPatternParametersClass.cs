@@ -35,5 +35,7 @@ namespace QUAREVIA
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(3)]
         public virtual extern void Remove([In][MarshalAs(UnmanagedType.Struct)] object index_);
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIAExecutionPatternParameter this[object index_] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 }

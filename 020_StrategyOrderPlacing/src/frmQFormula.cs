@@ -47,6 +47,17 @@ namespace StrategyOrderPlacing
 
         #endregion
 
+        #region Constructor
+
+        public frmQFormula(QUAREVIA.CQGCEL cel)
+        {
+            InitializeComponent();
+            m_CEL = cel;
+            m_CEL.QFormulaDefinitionsResolved += new _ICQGCELEvents_QFormulaDefinitionsResolvedEventHandler(cel_QFormulaDefinitionsResolved);
+        }
+
+        #endregion
+
         #region QFormulaDefinitionName, QFormulaDefinitionExecutionPattern - properties
 
         /// <summary>

@@ -41,7 +41,6 @@ namespace QUAREVIA
 		public void RequestCustomStudyDefinitions() => throw new NotSupportedException();
 		public void RequestTradingSystemDefinitions() => throw new NotSupportedException();
 		public void RequestConditionDefinitions() => throw new NotSupportedException();
-		public void RequestQFormulaDefinitions() => throw new NotSupportedException();
 		public QUAREVIACustomStudyRequest CreateCustomStudyRequest(string name_or_abbr) => throw new NotSupportedException();
 		public QUAREVIACustomStudy RequestCustomStudy(QUAREVIACustomStudyRequest quarevia_custom_study_request) => throw new NotSupportedException();
 		public void RemoveCustomStudy(QUAREVIACustomStudy quarevia_custom_study) => throw new NotSupportedException();
@@ -70,7 +69,6 @@ namespace QUAREVIA
 		public QUAREVIABarsTimestamps RequestBarsTimestamps(QUAREVIATimedBarsRequest quarevia_timestamps_request) => throw new NotSupportedException();
 		public QUAREVIAAccounts CreateAccountsCollection() => throw new NotSupportedException();
 		public QUAREVIAStrategyDefinition DefineStrategy(string request_string_) => throw new NotSupportedException();
-		public QUAREVIAExecutionPattern CreateExecutionPattern(QUAREVIAStrategyDefinition quarevia_definition, eOrderType order_type) => throw new NotSupportedException();
 		public QUAREVIAOrder CreateStrategyOrder(eOrderType order_type, QUAREVIAStrategyDefinition quarevia_definition, QUAREVIAAccount quarevia_account, QUAREVIAAccounts quarevia_accounts, int order_quantity, eOrderSide order_side, double limit_price, double stop_price, string ue_name_part) => throw new NotSupportedException();
 		public void RequestTradableExchanges(int gw_account_id) => throw new NotSupportedException();
 		public QUAREVIAHistoricalSessionsRequest CreateHistoricalSessionsRequest() => throw new NotSupportedException();

@@ -43,7 +43,7 @@ namespace QUAREVIA
 
 	public enum eDOMUpdatesMode { }
 	public enum eDataSubscriptionLevel { }
-	public enum eExecutionPatternParameterType { }
+	public enum eExecutionPatternParameterType { eppt_Bool, eppt_Double, eppt_Int32, eppt_String, eppt_Object, eppt_Collection, eppt_CollectionItem }
 	public enum eGWEnvChangeCode { }
 	public enum eICConnectionStatus { }
 	/// <summary>Bit flags that the type masks combine; each spelling of a type has its value.</summary>
@@ -141,5 +141,31 @@ namespace QUAREVIA
 		osSigningPending,
 		osUnknown,
 		osLocalPlacePending
+	}
+
+	/// <summary>An order's property; the spellings of 011, 014 and 020 share the values.</summary>
+	public enum eOrderProperty
+	{
+		opGWOrderID,
+		opAccount,
+		opInstrument,
+		opType,
+		opSide,
+		opQuantity,
+		opLimitPrice,
+		opStopPrice,
+		opDuration,
+		opStatus,
+		opFilledQuantity,
+		opPlaceTime,
+		opUEName,
+		opLocalState,
+		opEvent,
+		oeOrderQty = opQuantity,
+		oeLimitPrice = opLimitPrice,
+		oeStopPrice = opStopPrice,
+		eOrderProperty_Quantity = opQuantity,
+		eOrderProperty_LimitPrice = opLimitPrice,
+		eOrderProperty_StopPrice = opStopPrice
 	}
 }

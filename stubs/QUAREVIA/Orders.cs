@@ -78,7 +78,7 @@ namespace QUAREVIA
 	internal sealed partial class Order : QUAREVIAOrder
 	{
 		private readonly CQGCELClass m_Engine;
-		private readonly int m_Lots;
+		private int m_Lots;
 
 		internal Order(CQGCELClass engine, QUAREVIAAccount account, string instrumentName, eOrderType type, eOrderSide side, int lots, double limitPrice, double stopPrice, string ueName)
 		{
@@ -102,15 +102,13 @@ namespace QUAREVIA
 		public eOrderSide Side { get; }
 		public int Quantity => Side == eOrderSide.osdSell ? -m_Lots : m_Lots;
 		public int FilledQuantity { get; internal set; }
-		public double LimitPrice { get; }
-		public double StopPrice { get; }
+		public double LimitPrice { get; internal set; }
+		public double StopPrice { get; internal set; }
 		public DateTime PlaceTime { get; internal set; } = CQGCELClass.InvalidDate;
 		public string UEName { get; }
 		public string GUID { get; } = Guid.NewGuid().ToString("B");
 
 		public void Place() => m_Engine.Place(this);
-		public QUAREVIAOrderModify PrepareModify() => throw new NotSupportedException();
-		public void Modify(QUAREVIAOrderModify quarevia_order_modify) => throw new NotSupportedException();
 		public void Cancel() => throw new NotSupportedException();
 		public void Activate() => throw new NotSupportedException();
 		public void SendCareOrderAck() => throw new NotSupportedException();

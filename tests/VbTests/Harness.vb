@@ -18,6 +18,11 @@ Public Module Harness
     ''' posts its events through (the test runner installs its own).
     ''' </summary>
     Public Function Start(Of T As {Form, New})() As T
+        Return Start(Function() New T())
+    End Function
+
+    ''' <summary>The same for a form that create makes (a dialog opened on what the program has).</summary>
+    Public Function Start(Of T As Form)(create As Func(Of T)) As T
         Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         If s_Guard Is Nothing Then
             ' A box that no test waits for is closed and kept, so that it can't hang the run.
@@ -35,7 +40,7 @@ Public Module Harness
             s_Guard.Start()
         End If
         Unexpected.Clear()
-        Dim form As New T()
+        Dim form As T = create()
         form.Show()
         Return form
     End Function

@@ -1,0 +1,92 @@
+// Stand-in for the platform's API engine: modifying a working order. PrepareModify hands out the
+// properties that the order's type lets change (the quantity; the limit price of a limit order,
+// the stop price of a stop order, both of a stop limit order); Modify applies the values set on
+// them and reports the changed order with OrderChanged.
+using System;
+using System.Collections.Generic;
+using System.Linq;
+
+namespace QUAREVIA
+{
+	public partial interface QUAREVIAOrderModify
+	{
+		/// <summary>The properties that may change; null for one the order doesn't let change.</summary>
+		QUAREVIAOrderProperties Properties { get; }
+	}
+
+	public partial class CQGCELClass
+	{
+		internal void RaiseOrderChanged(Order order) => Raise(() => OrderChanged?.Invoke(eChangeType.ctChanged, order, null, null, null));
+	}
+
+	internal sealed partial class Order
+	{
+		public QUAREVIAOrderModify PrepareModify()
+		{
+			if (GWStatus != eOrderStatus.osPending)
+				throw new InvalidOperationException("Only a working order can be modified.");
+			var properties = new List<QUAREVIAOrderProperty> { new OrderProperty(eOrderProperty.opQuantity, "Quantity", Quantity) };
+			if (m_Engine.IsValid(LimitPrice))
+				properties.Add(new OrderProperty(eOrderProperty.opLimitPrice, "Limit Price", LimitPrice));
+			if (m_Engine.IsValid(StopPrice))
+				properties.Add(new OrderProperty(eOrderProperty.opStopPrice, "Stop Price", StopPrice));
+			return new OrderModify(new OrderProperties(properties));
+		}
+
+		public void Modify(QUAREVIAOrderModify quarevia_order_modify)
+		{
+			QUAREVIAOrderProperties changes = quarevia_order_modify.Properties;
+			m_Lots = Math.Abs(Convert.ToInt32(changes[eOrderProperty.opQuantity].Value));
+			LimitPrice = Convert.ToDouble(changes[eOrderProperty.opLimitPrice]?.Value ?? LimitPrice);
+			StopPrice = Convert.ToDouble(changes[eOrderProperty.opStopPrice]?.Value ?? StopPrice);
+			m_Engine.RaiseOrderChanged(this);
+		}
+	}
+
+	internal sealed class OrderModify : QUAREVIAOrderModify
+	{
+		internal OrderModify(QUAREVIAOrderProperties properties)
+		{
+			Properties = properties;
+		}
+
+		public QUAREVIAOrderProperties Properties { get; }
+	}
+
+	// The order's properties, as the order queries (011) declare them too: keep one copy at merge.
+	public partial interface QUAREVIAOrderProperties : ICQGOrderProperties
+	{
+		/// <summary>The property of that type; null when the order has none.</summary>
+		QUAREVIAOrderProperty this[eOrderProperty property_] { get; }
+	}
+
+	public partial interface QUAREVIAOrderProperty
+	{
+		eOrderProperty Type { get; }
+		string Name { get; }
+		object Value { get; set; }
+	}
+
+	internal sealed class OrderProperties : Items<QUAREVIAOrderProperty>, QUAREVIAOrderProperties
+	{
+		internal OrderProperties(IEnumerable<QUAREVIAOrderProperty> items) : base(items)
+		{
+		}
+
+		public QUAREVIAOrderProperty this[eOrderProperty property_] => m_Items.FirstOrDefault(p => p.Type == property_);
+	}
+
+	internal sealed class OrderProperty : QUAREVIAOrderProperty
+	{
+		internal OrderProperty(eOrderProperty type, string name, object value)
+		{
+			Type = type;
+			Name = name;
+			Value = value;
+		}
+
+		public eOrderProperty Type { get; }
+		public string Name { get; }
+		public object Value { get; set; }
+	}
+}
