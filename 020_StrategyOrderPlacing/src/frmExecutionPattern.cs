@@ -153,7 +153,7 @@ namespace StrategyOrderPlacing
 			else
 				((QUAREVIA.QUAREVIAExecutionPatternParameters)((QUAREVIA.QUAREVIAExecutionPatternParameter)
 					FindParameterPath(parentNode)).Parameters).Remove(toRemove);
-			tvPatternTree.Nodes.Remove(selectedNode);
+			selectedNode.Remove();
 		}
 
 		private void btnRemoveAll_Click(object sender, EventArgs e)

@@ -140,6 +140,8 @@ namespace CsTests
 			tree.SelectedNode = tree.Nodes[0].Nodes[0];
 			Click(form, "btnRemove");
 			Assert.Equal(new object[] { 2, 0, null }, new object[] { pattern.Parameters.Count, pattern.Parameters["Legs"].Parameters.Count, pattern.Parameters["Wait"] });
+			Assert.Equal(new[] { "Legs : _Collection : ", "Slices : _Int32 : 3" }, tree.Nodes[0].Nodes.Cast<TreeNode>().Select(n => n.Text));
+			Assert.Empty(tree.Nodes[0].Nodes[0].Nodes);
 			Click(form, "btnRemoveAll");
 			Assert.Equal(new[] { 0, 0 }, new[] { pattern.Parameters.Count, tree.Nodes[0].Nodes.Count });
 		}

@@ -66,6 +66,7 @@ Public Class OrderPlacingSampleTests
         Open(eOrderType.otStopLimit, 1, 6800, 6810)
         Click(m_Form, "btnOK")
         Assert.False(m_Form.Visible)
+        EngineOf(m_Form).Shutdown()
         Open(eOrderType.otLimit, 1, 6800, 0)
         Scroll("vsbLimitPrice", ScrollEventType.SmallDecrement)
         Click(m_Form, "btnCancel")
