@@ -43,7 +43,7 @@ namespace QUAREVIA
 
 	public enum eDOMUpdatesMode { }
 	public enum eDataSubscriptionLevel { }
-	public enum eExecutionPatternParameterType { }
+	public enum eExecutionPatternParameterType { eppt_Bool, eppt_Double, eppt_Int32, eppt_String, eppt_Object, eppt_Collection, eppt_CollectionItem }
 	public enum eGWEnvChangeCode { }
 	public enum eICConnectionStatus { }
 	/// <summary>Bit flags that the type masks combine; each spelling of a type has its value.</summary>

@@ -150,7 +150,7 @@ namespace QUAREVIA
 	internal sealed partial class Order : QUAREVIAOrder
 	{
 		private readonly CQGCELClass m_Engine;
-		private readonly int m_Lots;
+		private int m_Lots;
 		private List<Transaction> m_Transactions = new List<Transaction>();
 		private readonly List<Fill> m_Fills = new List<Fill>();
 
@@ -177,7 +177,7 @@ namespace QUAREVIA
 		public int Quantity => Side == eOrderSide.osdSell ? -m_Lots : m_Lots;
 		public int FilledQuantity { get; internal set; }
 		public double LimitPrice { get; internal set; }
-		public double StopPrice { get; }
+		public double StopPrice { get; internal set; }
 		public DateTime PlaceTime { get; internal set; } = CQGCELClass.InvalidDate;
 		public string UEName { get; }
 		public string GUID { get; } = Guid.NewGuid().ToString("B");
@@ -225,8 +225,6 @@ namespace QUAREVIA
 		}
 
 		public void Place() => m_Engine.Place(this);
-		public QUAREVIAOrderModify PrepareModify() => throw new NotSupportedException();
-		public void Modify(QUAREVIAOrderModify quarevia_order_modify) => throw new NotSupportedException();
 		public void Cancel() => throw new NotSupportedException();
 		public void Activate() => throw new NotSupportedException();
 		public void SendCareOrderAck() => throw new NotSupportedException();
