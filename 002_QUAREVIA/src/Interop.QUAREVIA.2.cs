@@ -1,3 +1,5 @@
+using System.Runtime.CompilerServices;
+
 namespace QUAREVIA {
     /// <summary>
     /// Fields are laid out in declaration order with 8-byte packing so the managed copy matches the
@@ -295,6 +297,8 @@ namespace QUAREVIA {
             "")]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern System.Collections.IEnumerator GetEnumerator();
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern string this[int index] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 
     [System.Runtime.InteropServices.ComImport()]
@@ -308,6 +312,9 @@ namespace QUAREVIA {
             "")]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern System.Collections.IEnumerator GetEnumerator();
+        public virtual extern System.DateTime Timestamp { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern object this[int index] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 
     [System.Runtime.InteropServices.ComImport()]
@@ -327,6 +334,8 @@ namespace QUAREVIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.CompilerServices.SpecialName()]
         public virtual extern QUAREVIA.QUAREVIACustomStudy get_ItemById([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string id_);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern QUAREVIA.QUAREVIACustomStudy ItemById(string id_);
     }
 
     /// <summary>
@@ -365,6 +374,16 @@ namespace QUAREVIA {
         [System.Runtime.InteropServices.DispIdAttribute(11)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern int IndexForDate([System.Runtime.InteropServices.InAttribute()] System.DateTime date_);
+        public virtual extern string Id { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIA.QUAREVIACurves this[int index] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIA.Tags Tag { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIA.QUAREVIACustomStudyRequest Request { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIA.QUAREVIAError LastError { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIA.eRequestStatus Status { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern System.DateTime StartTimestamp { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern System.DateTime EndTimestamp { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIA.QUAREVIACurveHeaders CurveHeaders { [MethodImpl(MethodImplOptions.InternalCall)] get; }
     }
 
     [System.Runtime.InteropServices.ComImport()]
@@ -394,6 +413,8 @@ namespace QUAREVIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.CompilerServices.SpecialName()]
         public virtual extern QUAREVIA.QUAREVIACustomStudyDefinition get_ItemByAbbreviation([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string custom_study_abbreviation);
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern QUAREVIA.QUAREVIACustomStudyDefinition ItemByName(string custom_study_name);
     }
 
     /// <summary>
@@ -415,6 +436,22 @@ namespace QUAREVIA {
         [System.Runtime.InteropServices.DispIdAttribute(16)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern bool IsCurveIncluded([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object curve_key);
+        public virtual extern QUAREVIA.QUAREVIACustomStudyDefinition Definition { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern QUAREVIA.Tags Parameter { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern string BaseExpression { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern object RangeStart { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern object RangeEnd { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern int IntradayPeriod { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern QUAREVIA.eHistoricalPeriod HistoricalPeriod { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern bool UpdatesEnabled { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern bool IncludeEnd { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern object SessionsFilter { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern QUAREVIA.eTimeSeriesContinuationType Continuation { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern bool EqualizeCloses { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern int DaysBeforeExpiration { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern QUAREVIA.eSessionFlag SessionFlags { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern QUAREVIA.eTimeSeriesSubscriptionLevel SubscriptionLevel { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern int RecalcPeriod { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
     }
 
     /// <summary>

@@ -41,14 +41,9 @@ namespace QUAREVIA
 		public CQGTFlowBars RequestTFlowBars(CQGTFlowBarsRequest quarevia_tflow_bars_request) => throw new NotSupportedException();
 		public void RemoveTFlowBars(CQGTFlowBars quarevia_tflow_bars) => throw new NotSupportedException();
 		public void RemoveAllTFlowBars() => throw new NotSupportedException();
-		public void RequestCustomStudyDefinitions() => throw new NotSupportedException();
 		public void RequestTradingSystemDefinitions() => throw new NotSupportedException();
 		public void RequestConditionDefinitions() => throw new NotSupportedException();
 		public void RequestQFormulaDefinitions() => throw new NotSupportedException();
-		public QUAREVIACustomStudyRequest CreateCustomStudyRequest(string name_or_abbr) => throw new NotSupportedException();
-		public QUAREVIACustomStudy RequestCustomStudy(QUAREVIACustomStudyRequest quarevia_custom_study_request) => throw new NotSupportedException();
-		public void RemoveCustomStudy(QUAREVIACustomStudy quarevia_custom_study) => throw new NotSupportedException();
-		public void RemoveAllCustomStudies() => throw new NotSupportedException();
 		public QUAREVIAConditionRequest CreateConditionRequest(string condition_name) => throw new NotSupportedException();
 		public QUAREVIACondition RequestCondition(QUAREVIAConditionRequest quarevia_condition_request) => throw new NotSupportedException();
 		public void RemoveCondition(QUAREVIACondition quarevia_condition) => throw new NotSupportedException();

@@ -115,4 +115,78 @@ namespace QUAREVIA
 		stRegular,
 		stCustom
 	}
+
+	public enum eRequestStatus
+	{
+		rsSuccess = 0,
+		rsDone = 0,
+		rsPending = 1,
+		rsFailed = 2
+	}
+
+	/// <summary>Each part's list of periods in the same order; hpUndefined for none.</summary>
+	public enum eHistoricalPeriod
+	{
+		hpUndefined = 0,
+		hpIntraday = 1,
+		eHP_Intraday = 1,
+		hpDaily = 2,
+		eHP_Daily = 2,
+		hpWeekly = 3,
+		eHP_Weekly = 3,
+		hpMonthly = 4,
+		eHP_Monthly = 4,
+		hpQuarterly = 5,
+		eHP_Quarterly = 5,
+		hpSemiannual = 6,
+		eHP_SemiAnnual = 6,
+		hpYearly = 7,
+		eHP_Yearly = 7
+	}
+
+	/// <summary>The two parts' lists (010 and 004) pair up by position and by what they enable.</summary>
+	public enum eTimeSeriesContinuationType
+	{
+		eTSCT_None = 0,
+		tsctNoContinuation = 0,
+		eTSCT_MaxOpenInterest = 1,
+		tsctStandard = 1,
+		eTSCT_MaxVolume = 2,
+		tsctStandardByMonth = 2,
+		eTSCT_BackAdj = 3,
+		tsctActive = 3,
+		eTSCT_ForwardAdj = 4,
+		tsctActiveByMonth = 4,
+		eTSCT_NonstopBackAdj = 5,
+		tsctAdjusted = 5,
+		eTSCT_NonstopForwardAdj = 6,
+		tsctAdjustedByMonth = 6
+	}
+
+	/// <summary>A bit mask: the parts test it with And.</summary>
+	public enum eSessionFlag
+	{
+		sfDailyFromIntraday = 1,
+		eSF_DailyFromIntraday = 1
+	}
+
+	/// <summary>None, real time (each bar), and snapshots per recalc period (each tick), the level that has a recalc period.</summary>
+	public enum eTimeSeriesSubscriptionLevel
+	{
+		eTSSL_None = 0,
+		tslNone = 0,
+		eTSSL_RealTime = 1,
+		tslEachBar = 1,
+		tssRealTime = 1,
+		eTSSL_Recalc = 2,
+		tslEachTick = 2,
+		tsslUpdateSnapshotsPerRecalcPeriod = 2
+	}
+
+	public enum eUserFormulaParameterType
+	{
+		ufptInteger = 0,
+		ufptDouble = 1,
+		eUFPT_Double = 1
+	}
 }
