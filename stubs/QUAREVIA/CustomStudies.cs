@@ -422,10 +422,10 @@ namespace QUAREVIA
 		public DateTime EndTimestamp => Count > 0 ? Records[Count - 1].Timestamp : CQGCELClass.InvalidDate;
 		public QUAREVIACurveHeaders CurveHeaders => new CurveHeaders(Req.Def.Curves);
 
-		/// <summary>The index of the record whose bar holds the date; invalid outside StartTimestamp..EndTimestamp.</summary>
+		/// <summary>The index of the record whose bar holds the date; invalid before the first bar or after the last.</summary>
 		public int IndexForDate(DateTime date_)
 		{
-			if (Count == 0 || date_ < StartTimestamp || date_ > EndTimestamp)
+			if (Count == 0 || date_ < StartTimestamp || date_ >= Req.Step(EndTimestamp, 1))
 				return CQGCELClass.InvalidInt;
 			return Records.FindLastIndex(r => r.Timestamp <= date_);
 		}

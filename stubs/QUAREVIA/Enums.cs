@@ -116,10 +116,11 @@ namespace QUAREVIA
 		stCustom
 	}
 
+	/// <summary>rsDone (004) is rsSuccess, declared first so that Mono names the value rsSuccess.</summary>
 	public enum eRequestStatus
 	{
-		rsSuccess = 0,
 		rsDone = 0,
+		rsSuccess = 0,
 		rsPending = 1,
 		rsFailed = 2
 	}
