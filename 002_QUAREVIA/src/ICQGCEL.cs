@@ -728,4 +728,6 @@ public interface ICQGCEL
 	bool OTPRequired { get; }
 
 	QUAREVIATradingSystems AllTradingSystems { get; }
+
+	QUAREVIACustomStudies AllCustomStudies { get; }
 }

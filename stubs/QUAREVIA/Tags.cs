@@ -4,8 +4,8 @@ using System.Collections.Generic;
 namespace QUAREVIA
 {
 	/// <summary>
-	/// The Tag property of a request's answer: VB reads and writes x.Tag(name), C# x.Tag[name]. A
-	/// name never set gives null.
+	/// Values kept under names (the Tag of a request's answer, a request's parameters): VB reads
+	/// and writes x.Tag(name), C# x.Tag[name]. A name never set gives null.
 	/// </summary>
 	public sealed class Tags
 	{

@@ -323,9 +323,9 @@ namespace QUAREVIA
 		internal TradingSystemDefinitions(IEnumerable<QUAREVIATradingSystemDefinition> items) : base(items, d => d.Name) { }
 	}
 
-	internal sealed class TSParameterDefinitions : TSNamed<QUAREVIAParameterDefinition>, QUAREVIAParameterDefinitions
+	internal sealed class ParameterDefinitions : TSNamed<QUAREVIAParameterDefinition>, QUAREVIAParameterDefinitions
 	{
-		internal TSParameterDefinitions(IEnumerable<QUAREVIAParameterDefinition> items) : base(items, p => p.Name) { }
+		internal ParameterDefinitions(IEnumerable<QUAREVIAParameterDefinition> items) : base(items, p => p.Name) { }
 	}
 
 	internal sealed class TradeDefinitions : TSNamed<QUAREVIATradingSystemTradeDefinition>, QUAREVIATradingSystemTradeDefinitions
@@ -371,7 +371,7 @@ namespace QUAREVIA
 			Abbreviation = f[1];
 			Commission = double.Parse(f[2], CultureInfo.InvariantCulture);
 			CommissionType = f[3];
-			ParameterDefinitions = new TSParameterDefinitions(market.Rows("tsparam").Where(p => p[0] == Name).Select(p => new TSParameterDefinition(p)));
+			ParameterDefinitions = new ParameterDefinitions(market.Rows("tsparam").Where(p => p[0] == Name).Select(p => new ParameterDefinition(p)));
 			TradeDefinitions = new TradeDefinitions(market.Rows("tstrade").Where(t => t[0] == Name)
 				.Select(t => new TradeDefinition(t, market.Rows("tsexit").Where(x => x[0] == Name && x[1] == t[1]))));
 		}
@@ -385,9 +385,9 @@ namespace QUAREVIA
 	}
 
 	/// <summary>A "tsparam" record: definition, name, type, default value, comment.</summary>
-	internal sealed class TSParameterDefinition : QUAREVIAParameterDefinition
+	internal sealed class ParameterDefinition : QUAREVIAParameterDefinition
 	{
-		internal TSParameterDefinition(string[] f)
+		internal ParameterDefinition(string[] f)
 		{
 			Name = f[1];
 			Type = (eUserFormulaParameterType)Enum.Parse(typeof(eUserFormulaParameterType), f[2]);
