@@ -722,4 +722,6 @@ public interface ICQGCEL
 	QUAREVIAAccounts Accounts { get; }
 
 	QUAREVIAInstruments Instruments { get; }
+
+	QUAREVIAConditions AllConditions { get; }
 }

@@ -108,7 +108,7 @@ Public Class frmConditionRequestSettings
             chkUpdatesEnabled.Checked = m_ConditionRequest.UpdatesEnabled
 
             chkIncludeEnd.Checked = m_ConditionRequest.IncludeEnd
-            nudSessionsFilter.Text = m_ConditionRequest.SessionsFilter.ToString
+            nudSessionsFilter.Value = m_ConditionRequest.SessionsFilter
 
             cmbContinuationType.SelectedItem = m_ConditionRequest.Continuation
             chkEqualizeCloses.Checked = m_ConditionRequest.EqualizeCloses

@@ -43,16 +43,11 @@ namespace QUAREVIA
 		public void RemoveAllTFlowBars() => throw new NotSupportedException();
 		public void RequestCustomStudyDefinitions() => throw new NotSupportedException();
 		public void RequestTradingSystemDefinitions() => throw new NotSupportedException();
-		public void RequestConditionDefinitions() => throw new NotSupportedException();
 		public void RequestQFormulaDefinitions() => throw new NotSupportedException();
 		public QUAREVIACustomStudyRequest CreateCustomStudyRequest(string name_or_abbr) => throw new NotSupportedException();
 		public QUAREVIACustomStudy RequestCustomStudy(QUAREVIACustomStudyRequest quarevia_custom_study_request) => throw new NotSupportedException();
 		public void RemoveCustomStudy(QUAREVIACustomStudy quarevia_custom_study) => throw new NotSupportedException();
 		public void RemoveAllCustomStudies() => throw new NotSupportedException();
-		public QUAREVIAConditionRequest CreateConditionRequest(string condition_name) => throw new NotSupportedException();
-		public QUAREVIACondition RequestCondition(QUAREVIAConditionRequest quarevia_condition_request) => throw new NotSupportedException();
-		public void RemoveCondition(QUAREVIACondition quarevia_condition) => throw new NotSupportedException();
-		public void RemoveAllConditions() => throw new NotSupportedException();
 		public QUAREVIATradingSystemRequest CreateTradingSystemRequest(string name_or_abbr) => throw new NotSupportedException();
 		public QUAREVIATradingSystem RequestTradingSystem(QUAREVIATradingSystemRequest quarevia_trading_system_request) => throw new NotSupportedException();
 		public void RemoveTradingSystem(QUAREVIATradingSystem quarevia_trading_system) => throw new NotSupportedException();

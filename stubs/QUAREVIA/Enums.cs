@@ -115,4 +115,84 @@ namespace QUAREVIA
 		stRegular,
 		stCustom
 	}
+
+	/// <summary>Intraday is 0: 013 shows the intraday period when HistoricalPeriod is 0.</summary>
+	public enum eHistoricalPeriod
+	{
+		hpIntraday = 0,
+		eHP_Intraday = 0,
+		hpDaily = 1,
+		eHP_Daily = 1,
+		hpWeekly = 2,
+		eHP_Weekly = 2,
+		hpMonthly = 3,
+		eHP_Monthly = 3,
+		hpQuarterly = 4,
+		eHP_Quarterly = 4,
+		hpSemiannual = 5,
+		eHP_SemiAnnual = 5,
+		hpYearly = 6,
+		eHP_Yearly = 6,
+		hpUndefined = 7
+	}
+
+	/// <summary>
+	/// The two dialogs (004, 010) list seven types in the same places and enable their options by
+	/// place: the first three none, the next two Equalize Closes, the last two both.
+	/// </summary>
+	public enum eTimeSeriesContinuationType
+	{
+		tsctNoContinuation = 0,
+		eTSCT_None = 0,
+		tsctStandard = 1,
+		eTSCT_MaxOpenInterest = 1,
+		tsctStandardByMonth = 2,
+		eTSCT_MaxVolume = 2,
+		tsctActive = 3,
+		eTSCT_BackAdj = 3,
+		tsctActiveByMonth = 4,
+		eTSCT_ForwardAdj = 4,
+		tsctAdjusted = 5,
+		eTSCT_NonstopBackAdj = 5,
+		tsctAdjustedByMonth = 6,
+		eTSCT_NonstopForwardAdj = 6
+	}
+
+	public enum eSessionFlag
+	{
+		sfDailyFromIntraday = 1,
+		eSF_DailyFromIntraday = 1
+	}
+
+	public enum eUserFormulaParameterType
+	{
+		ufptDouble = 0,
+		eUFPT_Double = 0
+	}
+
+	/// <summary>
+	/// The level with a recalc period has every name that a part tests to show that period (004
+	/// tssRealTime, 005 tsslUpdateSnapshotsPerRecalcPeriod, 010 tslEachTick) and the names its
+	/// dialogs enable the period for (tslEachTick, eTSSL_Recalc).
+	/// </summary>
+	public enum eTimeSeriesSubscriptionLevel
+	{
+		tslNone = 0,
+		eTSSL_None = 0,
+		tslEachBar = 1,
+		eTSSL_RealTime = 1,
+		tslEachTick = 2,
+		eTSSL_Recalc = 2,
+		tssRealTime = 2,
+		tsslUpdateSnapshotsPerRecalcPeriod = 2
+	}
+
+	/// <summary>004 fills a finished system's results on rsDone and enables them on rsSuccess.</summary>
+	public enum eRequestStatus
+	{
+		rsSuccess = 0,
+		rsDone = 0,
+		rsPending = 1,
+		rsFailed = 2
+	}
 }
