@@ -187,11 +187,14 @@ namespace QUAREVIA
 		tsslUpdateSnapshotsPerRecalcPeriod = 2
 	}
 
-	/// <summary>004 fills a finished system's results on rsDone and enables them on rsSuccess.</summary>
+	/// <summary>
+	/// 004 fills a finished system's results on rsDone and enables them on rsSuccess. A value's
+	/// name is its second spelling (Enum.ToString's search), so success shows as rsSuccess.
+	/// </summary>
 	public enum eRequestStatus
 	{
-		rsSuccess = 0,
 		rsDone = 0,
+		rsSuccess = 0,
 		rsPending = 1,
 		rsFailed = 2
 	}
