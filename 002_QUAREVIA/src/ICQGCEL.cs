@@ -730,4 +730,6 @@ public interface ICQGCEL
 	QUAREVIATradingSystems AllTradingSystems { get; }
 
 	QUAREVIACustomStudies AllCustomStudies { get; }
+
+	QUAREVIAConditions AllConditions { get; }
 }

@@ -33,11 +33,6 @@ namespace QUAREVIA
 		public CQGTFlowBars RequestTFlowBars(CQGTFlowBarsRequest quarevia_tflow_bars_request) => throw new NotSupportedException();
 		public void RemoveTFlowBars(CQGTFlowBars quarevia_tflow_bars) => throw new NotSupportedException();
 		public void RemoveAllTFlowBars() => throw new NotSupportedException();
-		public void RequestConditionDefinitions() => throw new NotSupportedException();
-		public QUAREVIAConditionRequest CreateConditionRequest(string condition_name) => throw new NotSupportedException();
-		public QUAREVIACondition RequestCondition(QUAREVIAConditionRequest quarevia_condition_request) => throw new NotSupportedException();
-		public void RemoveCondition(QUAREVIACondition quarevia_condition) => throw new NotSupportedException();
-		public void RemoveAllConditions() => throw new NotSupportedException();
 		public QUAREVIAExpressionRequest CreateExpressionRequest() => throw new NotSupportedException();
 		public QUAREVIAExpression RequestExpression(QUAREVIAExpressionRequest quarevia_expression_request) => throw new NotSupportedException();
 		public void RemoveExpression(QUAREVIAExpression quarevia_expression) => throw new NotSupportedException();
