@@ -409,9 +409,8 @@ namespace AutoTrader
 				{
 					if (tradeExit.Signal)
 					{
-						// Exits are given the trade's own side, as returned by
-						// modCommon.TradeSideToOrderSide. They are not given the opposite side.
-						PlaceOrderBySignal(tradeExit.Definition.OrderType, tradeExit.Quantity, tradeExit.Price, tradeExit.StopLimitPrice, modCommon.TradeSideToOrderSide(tradingSystemTrade.Definition.Side));
+						// An exit closes the trade's entries, so it takes the side opposite the trade's.
+						PlaceOrderBySignal(tradeExit.Definition.OrderType, tradeExit.Quantity, tradeExit.Price, tradeExit.StopLimitPrice, modCommon.TradeSideToOrderSide(tradingSystemTrade.Definition.Side == QUAREVIA.eTradeSide.tsBuy ? QUAREVIA.eTradeSide.tsSell : QUAREVIA.eTradeSide.tsBuy));
 					}
 				}
 			}

@@ -41,9 +41,9 @@ namespace AutoTrader
 				m_AutoTraderCollection.Remove(i);
 			}
 			
-			// If no system has a tag equal to row, tmpDel stays 0 and the first trading system is
-			// the one removed.
-			int tmpDel = 0;
+			// If no system has a tag equal to row (a row whose request was cancelled), none is
+			// removed.
+			int tmpDel = -1;
 			for (int i = 0; i <= m_CEL.AllTradingSystems.Count - 1; i++)
 			{
 				QUAREVIA.QUAREVIATradingSystem trSys = m_CEL.AllTradingSystems[i];
@@ -58,7 +58,10 @@ namespace AutoTrader
 				}
 			}
 			
-			m_CEL.RemoveTradingSystem(m_CEL.AllTradingSystems[tmpDel]);
+			if (tmpDel >= 0)
+			{
+				m_CEL.RemoveTradingSystem(m_CEL.AllTradingSystems[tmpDel]);
+			}
 		}
 		
 		public void AddItem(int row)

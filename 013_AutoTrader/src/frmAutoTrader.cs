@@ -564,6 +564,35 @@ namespace AutoTrader
         #endregion
 
 
+        private void frmAutoTrader_Load(object sender, System.EventArgs e)
+        {
+            try
+            {
+                CEL = new QUAREVIA.CQGCELClass();
+                // Orders are created with a positive quantity and their side.
+                CEL.APIConfiguration.UseOrderSide = true;
+
+                CEL.DataConnectionStatusChanged += CEL_DataConnectionStatusChanged;
+                CEL.GWConnectionStatusChanged += CEL_GWConnectionStatusChanged;
+                CEL.AccountChanged += CEL_AccountChanged;
+                CEL.DataError += CEL_DataError;
+                CEL.OrderChanged += CEL_OrderChanged;
+                CEL.TradingSystemDefinitionsResolved += CEL_TradingSystemDefinitionsResolved;
+                CEL.TradingSystemResolved += CEL_TradingSystemResolved;
+                CEL.TradingSystemAddNotification += CEL_TradingSystemAddNotification;
+                CEL.TradingSystemUpdateNotification += CEL_TradingSystemUpdateNotification;
+                CEL.InstrumentResolved += CEL_InstrumentResolved;
+
+                g_ATC = new AutoTraderCollection(CEL, lvAutoTrader, lvOrders);
+                m_LogonName = "";
+                CEL.Startup();
+            }
+            catch (Exception exc)
+            {
+                modErrorHandler.ShowError(nameof(frmAutoTrader), nameof(frmAutoTrader_Load), exc);
+            }
+        }
+
         private void frmAutoTrader_Closing(object sender, System.ComponentModel.CancelEventArgs e)
         {
             if (CEL != null)
@@ -859,6 +888,13 @@ namespace AutoTrader
                 CheckState new_state = e.NewValue;
                 g_ATC.CheckBoxClicked(e.Index, ref new_state);
                 e.NewValue = new_state;
+                // Mono's ListView takes the clicked value whatever NewValue says, so a refused
+                // check is undone once this event is over.
+                if (new_state == e.CurrentValue)
+                {
+                    int index = e.Index;
+                    BeginInvoke(new MethodInvoker(() => lvAutoTrader.Items[index].Checked = new_state == CheckState.Checked));
+                }
             }
         }
 

@@ -8,7 +8,6 @@ namespace QUAREVIA
 	{
 		public CQGCELConfiguration get_Configuration() => throw new NotSupportedException();
 		public void set_Configuration(ref CQGCELConfiguration pVal) => throw new NotSupportedException();
-		public void NewInstrument(string symbol_) => throw new NotSupportedException();
 		public void CancelAllOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, bool from_all_traders, bool parked_, eOrderSide order_side) => throw new NotSupportedException();
 		public void ActivateAllOrders(QUAREVIAAccount quarevia_account, QUAREVIAInstrument quarevia_instrument, bool from_all_traders, eOrderSide order_side) => throw new NotSupportedException();
 		public void RequestDataSources() => throw new NotSupportedException();

@@ -44,9 +44,11 @@ namespace QUAREVIA
 			m_Started = true;
 			m_Environment.LineTime = LineTimeNow();
 			m_Environment.DataConnectionStatus = eConnectionStatus.csConnectionUp;
-			// The gateway session is the platform's, up already, unless the program sets its own
-			// default position subscription: such a program logs on to the gateway itself.
+			// The gateway session is the platform's, up already under its user's name, unless the
+			// program sets its own default position subscription: such a program logs on itself.
 			m_Environment.GWConnectionStatus = m_Config.DefPositionSubscriptionLevel == ePositionSubscriptionLevel.pslNone ? eConnectionStatus.csConnectionUp : eConnectionStatus.csNotLoggedOn;
+			if (m_Environment.GWConnectionStatus == eConnectionStatus.csConnectionUp)
+				m_Environment.GWLogonName = "demo";
 			m_Timer = new System.Windows.Forms.Timer { Interval = TimerInterval };
 			m_Timer.Tick += (s, e) => OnTimer();
 			m_Timer.Start();

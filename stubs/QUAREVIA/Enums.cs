@@ -465,4 +465,12 @@ namespace QUAREVIA
 		tssGrossProfit,
 		tssGrossLoss
 	}
+
+	/// <summary>Where an order is in its life: on its way to the order server, working there, or done.</summary>
+	public enum eOrderState
+	{
+		osInTransit,
+		osActive,
+		osCompleted
+	}
 }
