@@ -113,9 +113,9 @@ namespace CsTests
 			Trades.Items[0].Checked = true;
 			int start = int.Parse(Trades.Items[0].SubItems[2].Text);
 			Assert.True(PumpUntil(() => Orders.Items.Count >= 4, 30000), "orders: " + Orders.Items.Count);
-			Pump(300);
 			Trades.Items[0].Checked = false;
 			Assert.Equal(int.Parse(Trades.Items[0].SubItems[2].Text) - start, OrderedPosition());
+			Pump(300);
 			string[] order = Cells(Orders.Items[0]);
 			Assert.Equal(new[] { "Alpha", "Demo Trader Two", "F.US.EPH27" }, order.Take(3));
 			Assert.StartsWith("AUTOTRADE", order[11]);
@@ -130,7 +130,7 @@ namespace CsTests
 		{
 			Add("Alpha", false);
 			Add("Beta", false, "CLE");
-			Assert.Equal(new[] { "Please specify item to remove." }.Select(t => "Item is not specified: " + t), AnswerDialogs(() => Click(m_Form, "btnRemove")));
+			Assert.Equal(new[] { "Item is not specified: Please specify item to remove." }, AnswerDialogs(() => Click(m_Form, "btnRemove")));
 			Trades.Items[0].Selected = true;
 			Click(m_Form, "btnRemove");
 			Assert.Equal("Beta", Trades.Items.Cast<ListViewItem>().Single().SubItems[4].Text);
