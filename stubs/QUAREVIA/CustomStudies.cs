@@ -252,13 +252,12 @@ namespace QUAREVIA
 		internal CustomStudyRequest(CustomStudyDefinition definition)
 		{
 			Def = definition;
-			foreach (QUAREVIAParameterDefinition parameter in definition.ParameterDefinitions)
-				Parameter[parameter.Name] = parameter.DefaultValue;
+			Parameter = new Tags(definition.ParameterDefinitions);
 		}
 
 		internal CustomStudyDefinition Def { get; }
 		public QUAREVIACustomStudyDefinition Definition => Def;
-		public Tags Parameter { get; } = new Tags();
+		public Tags Parameter { get; }
 		public string BaseExpression { get; set; } = "";
 		public object RangeStart { get; set; } = 0;
 		public object RangeEnd { get; set; } = -10;

@@ -15,10 +15,10 @@ using static QUAREVIA.eTradingSystemStatistic;
 
 namespace QUAREVIA
 {
-	/// <summary>An indexed property (Tag(name), Parameter(name), ItemByName(name)) as an object with a default indexer.</summary>
+	/// <summary>An indexed property (ItemByName(name)) as an object with a default indexer.</summary>
 	public interface QUAREVIAIndexedProperty<T>
 	{
-		T this[string name] { get; set; }
+		T this[string name] { get; }
 	}
 
 	public partial interface QUAREVIATradingSystemDefinitions : IEnumerable
@@ -93,7 +93,7 @@ namespace QUAREVIA
 	public partial interface QUAREVIATradingSystemRequest
 	{
 		QUAREVIATradingSystemDefinition Definition { get; }
-		QUAREVIAIndexedProperty<object> Parameter { get; }
+		Tags Parameter { get; }
 		object get_Parameter(string name);
 		string BaseExpression { get; set; }
 		object RangeStart { get; set; }
@@ -120,7 +120,7 @@ namespace QUAREVIA
 		QUAREVIATradingSystemDefinition Definition { get; }
 		eRequestStatus Status { get; }
 		QUAREVIAError LastError { get; }
-		QUAREVIAIndexedProperty<object> Tag { get; }
+		Tags Tag { get; }
 		object get_Tag(string name);
 		void set_Tag(string name, object value);
 		QUAREVIATradingSystemStatisticsCollection Statistics { get; }
@@ -311,11 +311,7 @@ namespace QUAREVIA
 
 		internal void Add(T item) => m_Items.Add(item);
 
-		T QUAREVIAIndexedProperty<T>.this[string name]
-		{
-			get => m_Items.FirstOrDefault(i => m_Name(i) == name);
-			set => throw new NotSupportedException();
-		}
+		T QUAREVIAIndexedProperty<T>.this[string name] => m_Items.FirstOrDefault(i => m_Name(i) == name);
 	}
 
 	internal sealed class TradingSystemDefinitions : TSNamed<QUAREVIATradingSystemDefinition>, QUAREVIATradingSystemDefinitions
@@ -336,30 +332,6 @@ namespace QUAREVIA
 	internal sealed class ExitDefinitions : TSNamed<QUAREVIATradeExitDefinition>, QUAREVIATradeExitDefinitions
 	{
 		internal ExitDefinitions(IEnumerable<QUAREVIATradeExitDefinition> items) : base(items, x => x.Name) { }
-	}
-
-	/// <summary>Values by name (tags, parameters): Nothing, or the fallback, for a name never set.</summary>
-	internal sealed class TSNamedValues : QUAREVIAIndexedProperty<object>
-	{
-		private readonly Dictionary<string, object> m_Values = new Dictionary<string, object>();
-		private readonly Func<string, object> m_Fallback;
-
-		internal TSNamedValues(Func<string, object> fallback = null)
-		{
-			m_Fallback = fallback;
-		}
-
-		public object this[string name]
-		{
-			get => m_Values.TryGetValue(name, out object value) ? value : m_Fallback?.Invoke(name);
-			set
-			{
-				if (value == null)
-					m_Values.Remove(name);
-				else
-					m_Values[name] = value;
-			}
-		}
 	}
 
 	/// <summary>A definition from its "tsdef" record: name, abbreviation, commission, commission type.</summary>
@@ -448,16 +420,16 @@ namespace QUAREVIA
 	internal sealed class TradingSystemRequest : QUAREVIATradingSystemRequest
 	{
 		private readonly HashSet<eTradingSystemStatistic> m_Statistics = new HashSet<eTradingSystemStatistic>((eTradingSystemStatistic[])Enum.GetValues(typeof(eTradingSystemStatistic)));
-		private readonly TSNamedValues m_Parameters;
+		private readonly Tags m_Parameters;
 
 		internal TradingSystemRequest(QUAREVIATradingSystemDefinition definition)
 		{
 			Definition = definition;
-			m_Parameters = new TSNamedValues(name => definition.ParameterDefinitions.ItemByName[name]?.DefaultValue);
+			m_Parameters = new Tags(definition.ParameterDefinitions);
 		}
 
 		public QUAREVIATradingSystemDefinition Definition { get; }
-		public QUAREVIAIndexedProperty<object> Parameter => m_Parameters;
+		public Tags Parameter => m_Parameters;
 		public object get_Parameter(string name) => m_Parameters[name];
 		public string BaseExpression { get; set; } = "";
 		public object RangeStart { get; set; } = 0;
@@ -511,7 +483,7 @@ namespace QUAREVIA
 		private const int MaxBars = 10000;
 		private readonly CQGCELClass m_CEL;
 		private readonly TradingSystemRequest m_Request;
-		private readonly TSNamedValues m_Tags = new TSNamedValues();
+		private readonly Tags m_Tags = new Tags();
 		private readonly List<(DateTime Time, int Offset, double Price)> m_Points = new List<(DateTime, int, double)>();
 		private MarketInstrument m_Instrument;
 		private bool m_Sliding;
@@ -530,7 +502,7 @@ namespace QUAREVIA
 		public QUAREVIATradingSystemDefinition Definition => m_Request.Definition;
 		public eRequestStatus Status { get; private set; } = eRequestStatus.rsPending;
 		public QUAREVIAError LastError { get; private set; }
-		public QUAREVIAIndexedProperty<object> Tag => m_Tags;
+		public Tags Tag => m_Tags;
 		public object get_Tag(string name) => m_Tags[name];
 		public void set_Tag(string name, object value) => m_Tags[name] = value;
 		public QUAREVIATradingSystemStatisticsCollection Statistics { get; private set; } = new StatisticsRecords(new QUAREVIATradingSystemStatistics[0]);

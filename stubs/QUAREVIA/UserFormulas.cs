@@ -11,7 +11,7 @@ namespace QUAREVIA
 	/// <summary>The settings that the requests of conditions, custom studies and trading systems share.</summary>
 	public interface IUserFormulaRequest
 	{
-		UserFormulaParameters Parameter { get; }
+		Tags Parameter { get; }
 		string BaseExpression { get; set; }
 		object RangeStart { get; set; }
 		object RangeEnd { get; set; }
@@ -28,24 +28,6 @@ namespace QUAREVIA
 		int RecalcPeriod { get; set; }
 	}
 
-	/// <summary>A request's parameter values by name (Parameter(name)); one not set answers its default.</summary>
-	public sealed class UserFormulaParameters
-	{
-		private readonly QUAREVIAParameterDefinitions m_Definitions;
-		private readonly Dictionary<string, object> m_Values = new Dictionary<string, object>();
-
-		internal UserFormulaParameters(QUAREVIAParameterDefinitions definitions)
-		{
-			m_Definitions = definitions;
-		}
-
-		public object this[string name]
-		{
-			get => m_Values.TryGetValue(name, out object value) ? value : m_Definitions.ItemByName[name]?.DefaultValue;
-			set => m_Values[name] = value;
-		}
-	}
-
 	/// <summary>
 	/// A request's settings with their defaults. Its range is in bars of its period, numbered from
 	/// Epoch: an Integer is an offset from the current bar (0, -1 ...), a Date the bar holding it.
@@ -57,10 +39,10 @@ namespace QUAREVIA
 
 		protected UserFormulaRequest(QUAREVIAParameterDefinitions definitions)
 		{
-			Parameter = new UserFormulaParameters(definitions);
+			Parameter = new Tags(definitions);
 		}
 
-		public UserFormulaParameters Parameter { get; }
+		public Tags Parameter { get; }
 		public string BaseExpression { get; set; } = "";
 		public object RangeStart { get; set; } = 0;
 		public object RangeEnd { get; set; } = -10;
