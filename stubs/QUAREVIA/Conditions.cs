@@ -167,14 +167,42 @@ namespace QUAREVIA
 		public QUAREVIAParameterDefinitions ParameterDefinitions { get; }
 	}
 
+	/// <summary>
+	/// A request with the shared defaults. Its range is in bars of its period, numbered from
+	/// Epoch: an Integer is an offset from the current bar (0, -1 ...), a Date the bar holding it.
+	/// </summary>
 	internal sealed class ConditionRequest : UserFormulaRequest, QUAREVIAConditionRequest
 	{
+		internal static readonly DateTime Epoch = new DateTime(2000, 1, 3);
+		private static readonly int[] s_PeriodDays = { 1, 1, 7, 30, 91, 182, 365, 1 };
+
 		internal ConditionRequest(ConditionDefinition definition) : base(definition.ParameterDefinitions)
 		{
 			Definition = definition;
 		}
 
 		public QUAREVIAConditionDefinition Definition { get; }
+
+		/// <summary>Minutes in a bar: the intraday period, or the days of the historical period.</summary>
+		internal int BarMinutes => HistoricalPeriod == eHistoricalPeriod.hpIntraday ? Math.Max(1, IntradayPeriod) : 1440 * s_PeriodDays[(int)HistoricalPeriod];
+
+		internal long Bar(DateTime time) => (long)Math.Floor((time - Epoch).TotalMinutes / BarMinutes);
+
+		internal DateTime BarTime(long bar) => Epoch.AddMinutes(bar * BarMinutes);
+
+		/// <summary>The first and last bar of the range at that line time, none past the current bar.</summary>
+		internal void Range(DateTime now, out long first, out long last)
+		{
+			long current = Bar(now);
+			long start = RangeStart is DateTime s ? Bar(s) : current + Convert.ToInt64(RangeStart);
+			long end = RangeEnd is DateTime e ? Bar(IncludeEnd ? e : e.AddTicks(-1)) : current + Convert.ToInt64(RangeEnd);
+			first = Math.Min(start, end);
+			last = Math.Min(current, Math.Max(start, end));
+		}
+
+		/// <summary>The close of a bar of the instrument; the current bar's is its price at that line time.</summary>
+		internal double Close(MarketInstrument instrument, long bar, DateTime now) =>
+			instrument.PriceAt(Math.Min((bar + 1) * BarMinutes - 1, (long)(now - Epoch).TotalMinutes));
 	}
 
 	internal sealed class ConditionsCollection : List<Condition>, QUAREVIAConditions

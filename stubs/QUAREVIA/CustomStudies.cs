@@ -33,24 +33,9 @@ namespace QUAREVIA
 		string Name { get; }
 	}
 
-	public partial interface QUAREVIACustomStudyRequest
+	public partial interface QUAREVIACustomStudyRequest : IUserFormulaRequest
 	{
 		QUAREVIACustomStudyDefinition Definition { get; }
-		Tags Parameter { get; }
-		string BaseExpression { get; set; }
-		object RangeStart { get; set; }
-		object RangeEnd { get; set; }
-		int IntradayPeriod { get; set; }
-		eHistoricalPeriod HistoricalPeriod { get; set; }
-		bool UpdatesEnabled { get; set; }
-		bool IncludeEnd { get; set; }
-		object SessionsFilter { get; set; }
-		eTimeSeriesContinuationType Continuation { get; set; }
-		bool EqualizeCloses { get; set; }
-		int DaysBeforeExpiration { get; set; }
-		eSessionFlag SessionFlags { get; set; }
-		eTimeSeriesSubscriptionLevel SubscriptionLevel { get; set; }
-		int RecalcPeriod { get; set; }
 	}
 
 	public partial interface QUAREVIACustomStudies
@@ -241,62 +226,29 @@ namespace QUAREVIA
 		public string Name { get; }
 	}
 
-	/// <summary>
-	/// A request with the engine's defaults: the definition's default parameters, the last 11 bars
-	/// of one minute (range 0 to -10: 0 is the current bar, -n the bar n back), updates on.
-	/// </summary>
-	internal sealed class CustomStudyRequest : QUAREVIACustomStudyRequest
+	/// <summary>A request with the shared defaults; updates on, real time.</summary>
+	internal sealed class CustomStudyRequest : UserFormulaRequest, QUAREVIACustomStudyRequest
 	{
-		private int m_IntradayPeriod = 1;
-
-		internal CustomStudyRequest(CustomStudyDefinition definition)
+		internal CustomStudyRequest(CustomStudyDefinition definition) : base(definition.ParameterDefinitions)
 		{
 			Def = definition;
-			Parameter = new Tags(definition.ParameterDefinitions);
+			UpdatesEnabled = true;
+			IncludeEnd = true;
+			SubscriptionLevel = eTimeSeriesSubscriptionLevel.eTSSL_RealTime;
+			RecalcPeriod = 1;
 		}
 
 		internal CustomStudyDefinition Def { get; }
 		public QUAREVIACustomStudyDefinition Definition => Def;
-		public Tags Parameter { get; }
-		public string BaseExpression { get; set; } = "";
-		public object RangeStart { get; set; } = 0;
-		public object RangeEnd { get; set; } = -10;
 
 		/// <summary>Setting it asks for intraday bars of that many minutes.</summary>
-		public int IntradayPeriod
+		public override int IntradayPeriod
 		{
-			get => m_IntradayPeriod;
+			get => base.IntradayPeriod;
 			set
 			{
-				m_IntradayPeriod = value;
+				base.IntradayPeriod = value;
 				HistoricalPeriod = eHistoricalPeriod.hpIntraday;
-			}
-		}
-
-		public eHistoricalPeriod HistoricalPeriod { get; set; } = eHistoricalPeriod.hpIntraday;
-		public bool UpdatesEnabled { get; set; } = true;
-		public bool IncludeEnd { get; set; } = true;
-		public object SessionsFilter { get; set; } = 0;
-		public eTimeSeriesContinuationType Continuation { get; set; }
-		public bool EqualizeCloses { get; set; }
-		public int DaysBeforeExpiration { get; set; }
-		public eSessionFlag SessionFlags { get; set; }
-		public eTimeSeriesSubscriptionLevel SubscriptionLevel { get; set; } = eTimeSeriesSubscriptionLevel.eTSSL_RealTime;
-		public int RecalcPeriod { get; set; } = 1;
-
-		/// <summary>The start of the bar n bars after (n < 0: before) the bar that starts at t.</summary>
-		internal DateTime Step(DateTime t, int n)
-		{
-			switch (HistoricalPeriod)
-			{
-				case eHistoricalPeriod.hpIntraday:
-					return t.AddMinutes((double)n * IntradayPeriod);
-				case eHistoricalPeriod.hpDaily:
-					return t.AddDays(n);
-				case eHistoricalPeriod.hpWeekly:
-					return t.AddDays(7.0 * n);
-				default:
-					return t.AddMonths(n * Months);
 			}
 		}
 
@@ -315,8 +267,6 @@ namespace QUAREVIA
 					return new DateTime(t.Year, (t.Month - 1) / Months * Months + 1, 1);
 			}
 		}
-
-		private int Months => HistoricalPeriod == eHistoricalPeriod.hpMonthly ? 1 : HistoricalPeriod == eHistoricalPeriod.hpQuarterly ? 3 : HistoricalPeriod == eHistoricalPeriod.hpSemiannual ? 6 : 12;
 	}
 
 	internal sealed class CustomStudies : QUAREVIACustomStudies

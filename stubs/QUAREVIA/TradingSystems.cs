@@ -90,24 +90,10 @@ namespace QUAREVIA
 		bool AllowMoreThanOnce { get; }
 	}
 
-	public partial interface QUAREVIATradingSystemRequest
+	public partial interface QUAREVIATradingSystemRequest : IUserFormulaRequest
 	{
 		QUAREVIATradingSystemDefinition Definition { get; }
-		Tags Parameter { get; }
 		object get_Parameter(string name);
-		string BaseExpression { get; set; }
-		object RangeStart { get; set; }
-		object RangeEnd { get; set; }
-		int IntradayPeriod { get; set; }
-		eHistoricalPeriod HistoricalPeriod { get; set; }
-		bool IncludeEnd { get; set; }
-		object SessionsFilter { get; set; }
-		eTimeSeriesContinuationType Continuation { get; set; }
-		bool EqualizeCloses { get; set; }
-		int DaysBeforeExpiration { get; set; }
-		eSessionFlag SessionFlags { get; set; }
-		eTimeSeriesSubscriptionLevel SubscriptionLevel { get; set; }
-		int RecalcPeriod { get; set; }
 		bool IsStatisticIncluded(eTradingSystemStatistic statistic);
 		void ExcludeAllStatistics();
 		void IncludeStatistic(eTradingSystemStatistic statistic);
@@ -417,39 +403,26 @@ namespace QUAREVIA
 		internal string Rule { get; }
 	}
 
-	internal sealed class TradingSystemRequest : QUAREVIATradingSystemRequest
+	/// <summary>A request with the shared defaults; bars of five minutes, each bar sent.</summary>
+	internal sealed class TradingSystemRequest : UserFormulaRequest, QUAREVIATradingSystemRequest
 	{
 		private readonly HashSet<eTradingSystemStatistic> m_Statistics = new HashSet<eTradingSystemStatistic>((eTradingSystemStatistic[])Enum.GetValues(typeof(eTradingSystemStatistic)));
-		private readonly Tags m_Parameters;
 
-		internal TradingSystemRequest(QUAREVIATradingSystemDefinition definition)
+		internal TradingSystemRequest(QUAREVIATradingSystemDefinition definition) : base(definition.ParameterDefinitions)
 		{
 			Definition = definition;
-			m_Parameters = new Tags(definition.ParameterDefinitions);
+			IntradayPeriod = 5;
+			SubscriptionLevel = eTimeSeriesSubscriptionLevel.tslEachBar;
 		}
 
 		public QUAREVIATradingSystemDefinition Definition { get; }
-		public Tags Parameter => m_Parameters;
-		public object get_Parameter(string name) => m_Parameters[name];
-		public string BaseExpression { get; set; } = "";
-		public object RangeStart { get; set; } = 0;
-		public object RangeEnd { get; set; } = -10;
-		public int IntradayPeriod { get; set; } = 5;
-		public eHistoricalPeriod HistoricalPeriod { get; set; } = eHistoricalPeriod.hpIntraday;
-		public bool IncludeEnd { get; set; }
-		public object SessionsFilter { get; set; } = 0;
-		public eTimeSeriesContinuationType Continuation { get; set; } = eTimeSeriesContinuationType.tsctNoContinuation;
-		public bool EqualizeCloses { get; set; }
-		public int DaysBeforeExpiration { get; set; }
-		public eSessionFlag SessionFlags { get; set; }
-		public eTimeSeriesSubscriptionLevel SubscriptionLevel { get; set; } = eTimeSeriesSubscriptionLevel.tslEachBar;
-		public int RecalcPeriod { get; set; }
+		public object get_Parameter(string name) => Parameter[name];
 		public bool IsStatisticIncluded(eTradingSystemStatistic statistic) => m_Statistics.Contains(statistic);
 		public void ExcludeAllStatistics() => m_Statistics.Clear();
 		public void IncludeStatistic(eTradingSystemStatistic statistic) => m_Statistics.Add(statistic);
 
 		/// <summary>A parameter's value as a number, the given value where it has none.</summary>
-		internal double Number(string name, double otherwise) => m_Parameters[name] is object value ? Convert.ToDouble(value, CultureInfo.InvariantCulture) : otherwise;
+		internal double Number(string name, double otherwise) => Parameter[name] is object value ? Convert.ToDouble(value, CultureInfo.InvariantCulture) : otherwise;
 	}
 
 	internal sealed class TradingSystemInfo : QUAREVIATradingSystemAddInfo, QUAREVIATradingSystemRemoveInfo, QUAREVIATradingSystemUpdateInfo
@@ -509,9 +482,8 @@ namespace QUAREVIA
 		public QUAREVIATradingSystemTradesRows TradesRows { get; private set; } = new TradesRecords(new QUAREVIATradingSystemTradesRow[0]);
 
 		private int Minutes => Math.Max(1, m_Request.IntradayPeriod);
-		private int Months => m_Request.HistoricalPeriod switch { hpMonthly => 1, hpQuarterly => 3, hpSemiannual => 6, _ => 12 };
 		/// <summary>The minutes of a bar (of an average one for months).</summary>
-		private double Span => m_Request.HistoricalPeriod switch { hpIntraday => Minutes, hpDaily => 1440, hpWeekly => 10080, _ => 43830.0 * Months };
+		private double Span => m_Request.HistoricalPeriod switch { hpIntraday => Minutes, hpDaily => 1440, hpWeekly => 10080, _ => 43830.0 * m_Request.Months };
 
 		/// <summary>The records of the requested range for the instrument, or the error for an unknown symbol.</summary>
 		internal void Resolve(MarketInstrument instrument)
@@ -529,7 +501,7 @@ namespace QUAREVIA
 			m_Sliding = !(m_Request.RangeStart is DateTime) && !(m_Request.RangeEnd is DateTime);
 			m_Live = last == 0 && m_Request.SubscriptionLevel != eTimeSeriesSubscriptionLevel.tslNone;
 			for (int k = first; k <= last; k++)
-				m_Points.Add((BarAt(latest, k), 0, Price(BarAt(latest, k), 0)));
+				m_Points.Add((m_Request.Step(latest, k), 0, Price(m_Request.Step(latest, k), 0)));
 			Recalculate();
 			Status = eRequestStatus.rsSuccess;
 		}
@@ -543,7 +515,7 @@ namespace QUAREVIA
 			if (!m_Live || Status != eRequestStatus.rsSuccess)
 				return;
 			var forming = m_Points[m_Points.Count - 1];
-			DateTime next = BarAt(forming.Time, 1);
+			DateTime next = m_Request.Step(forming.Time, 1);
 			if (next <= BarStart(m_CEL.Environment.LineTime))
 			{
 				if (m_Sliding)
@@ -586,15 +558,7 @@ namespace QUAREVIA
 			hpIntraday => t.Date.AddMinutes(Math.Floor(t.TimeOfDay.TotalMinutes / Minutes) * Minutes),
 			hpDaily => t.Date,
 			hpWeekly => t.Date.AddDays(-(int)t.DayOfWeek),
-			_ => new DateTime(t.Year, (t.Month - 1) / Months * Months + 1, 1)
-		};
-
-		private DateTime BarAt(DateTime bar, int k) => m_Request.HistoricalPeriod switch
-		{
-			hpIntraday => bar.AddMinutes((double)k * Minutes),
-			hpDaily => bar.AddDays(k),
-			hpWeekly => bar.AddDays(7.0 * k),
-			_ => bar.AddMonths(k * Months)
+			_ => new DateTime(t.Year, (t.Month - 1) / m_Request.Months * m_Request.Months + 1, 1)
 		};
 
 		/// <summary>The instrument's price in a bar: its walk's at the bar, moved by a few ticks at each later tick.</summary>
@@ -616,7 +580,7 @@ namespace QUAREVIA
 			int lookback = Math.Min(Math.Max(Math.Max(fast, slow), 1), 1000);
 			var sums = new List<double> { 0 };
 			for (int j = lookback; j > 0; j--)
-				sums.Add(sums[sums.Count - 1] + Price(BarAt(m_Points[0].Time, -j), 0));
+				sums.Add(sums[sums.Count - 1] + Price(m_Request.Step(m_Points[0].Time, -j), 0));
 			foreach (var point in m_Points)
 				sums.Add(sums[sums.Count - 1] + point.Price);
 			double Average(int end, int n) => (sums[end + 1] - sums[end + 1 - n]) / n;

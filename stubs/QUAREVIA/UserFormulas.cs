@@ -1,10 +1,7 @@
 // Stand-in for the platform's API engine: what the requests of user formulas (conditions, custom
-// studies, trading systems) share: the request's settings and the bars that its range covers.
+// studies, trading systems) share: the request's settings and the steps from bar to bar.
 using System;
-using System.Collections;
-using System.Collections.Generic;
-using System.Globalization;
-using System.Linq;
+using static QUAREVIA.eHistoricalPeriod;
 
 namespace QUAREVIA
 {
@@ -29,14 +26,12 @@ namespace QUAREVIA
 	}
 
 	/// <summary>
-	/// A request's settings with their defaults. Its range is in bars of its period, numbered from
-	/// Epoch: an Integer is an offset from the current bar (0, -1 ...), a Date the bar holding it.
+	/// A request's settings with the defaults the requests share (each sets its own others): its
+	/// parameters (those never set answer their defaults), the last 11 bars of one minute (range 0
+	/// to -10: 0 is the current bar, -n the bar n back).
 	/// </summary>
 	internal abstract class UserFormulaRequest : IUserFormulaRequest
 	{
-		internal static readonly DateTime Epoch = new DateTime(2000, 1, 3);
-		private static readonly int[] s_PeriodDays = { 1, 1, 7, 30, 91, 182, 365, 1 };
-
 		protected UserFormulaRequest(QUAREVIAParameterDefinitions definitions)
 		{
 			Parameter = new Tags(definitions);
@@ -46,7 +41,7 @@ namespace QUAREVIA
 		public string BaseExpression { get; set; } = "";
 		public object RangeStart { get; set; } = 0;
 		public object RangeEnd { get; set; } = -10;
-		public int IntradayPeriod { get; set; } = 1;
+		public virtual int IntradayPeriod { get; set; } = 1;
 		public eHistoricalPeriod HistoricalPeriod { get; set; }
 		public bool UpdatesEnabled { get; set; }
 		public bool IncludeEnd { get; set; }
@@ -58,25 +53,16 @@ namespace QUAREVIA
 		public eTimeSeriesSubscriptionLevel SubscriptionLevel { get; set; }
 		public int RecalcPeriod { get; set; }
 
-		/// <summary>Minutes in a bar: the intraday period, or the days of the historical period.</summary>
-		internal int BarMinutes => HistoricalPeriod == eHistoricalPeriod.hpIntraday ? Math.Max(1, IntradayPeriod) : 1440 * s_PeriodDays[(int)HistoricalPeriod];
+		/// <summary>The months of a bar of a monthly, quarterly, semiannual or yearly period.</summary>
+		internal int Months => HistoricalPeriod switch { hpMonthly => 1, hpQuarterly => 3, hpSemiannual => 6, _ => 12 };
 
-		internal long Bar(DateTime time) => (long)Math.Floor((time - Epoch).TotalMinutes / BarMinutes);
-
-		internal DateTime BarTime(long bar) => Epoch.AddMinutes(bar * BarMinutes);
-
-		/// <summary>The first and last bar of the range at that line time, none past the current bar.</summary>
-		internal void Range(DateTime now, out long first, out long last)
+		/// <summary>The start of the bar n bars after (n < 0: before) the bar that starts at t.</summary>
+		internal DateTime Step(DateTime t, int n) => HistoricalPeriod switch
 		{
-			long current = Bar(now);
-			long start = RangeStart is DateTime s ? Bar(s) : current + Convert.ToInt64(RangeStart);
-			long end = RangeEnd is DateTime e ? Bar(IncludeEnd ? e : e.AddTicks(-1)) : current + Convert.ToInt64(RangeEnd);
-			first = Math.Min(start, end);
-			last = Math.Min(current, Math.Max(start, end));
-		}
-
-		/// <summary>The close of a bar of the instrument; the current bar's is its price at that line time.</summary>
-		internal double Close(MarketInstrument instrument, long bar, DateTime now) =>
-			instrument.PriceAt(Math.Min((bar + 1) * BarMinutes - 1, (long)(now - Epoch).TotalMinutes));
+			hpIntraday => t.AddMinutes((double)n * Math.Max(1, IntradayPeriod)),
+			hpDaily => t.AddDays(n),
+			hpWeekly => t.AddDays(7.0 * n),
+			_ => t.AddMonths(n * Months)
+		};
 	}
 }
