@@ -97,6 +97,9 @@ namespace QUAREVIA
 			m_Context.Post(_ => { if (m_Started) raise(); }, null);
 		}
 
+		/// <summary>Raises an event of a request's answer only while the answer is kept (not removed by then).</summary>
+		internal void RaiseWhile(Func<bool> kept, Action raise) => Raise(() => { if (kept()) raise(); });
+
 		/// <summary>Raises DataError for a request the engine can't serve.</summary>
 		internal void RaiseDataError(int code, string description)
 		{

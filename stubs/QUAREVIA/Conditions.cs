@@ -97,10 +97,7 @@ namespace QUAREVIA
 		}
 
 		/// <summary>Raises an event of a condition unless the condition is removed by then.</summary>
-		private void RaiseFor(Condition condition, Action raise)
-		{
-			Raise(() => { if (m_Conditions.Contains(condition)) raise(); });
-		}
+		private void RaiseFor(Condition condition, Action raise) => RaiseWhile(() => m_Conditions.Contains(condition), raise);
 
 		/// <summary>Recalculates each resolved condition with updates enabled and tells the changes.</summary>
 		private void UpdateConditions()

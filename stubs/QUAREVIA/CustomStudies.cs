@@ -155,14 +155,7 @@ namespace QUAREVIA
 		}
 
 		/// <summary>Raises a study's event only while the study is still there.</summary>
-		private void RaiseFor(CustomStudy study, Action raise)
-		{
-			Raise(() =>
-			{
-				if (m_CustomStudies.Contains(study))
-					raise();
-			});
-		}
+		private void RaiseFor(CustomStudy study, Action raise) => RaiseWhile(() => m_CustomStudies.Contains(study), raise);
 
 		private CustomStudyDefinitions CustomStudyDefinitionsOfMarket()
 		{

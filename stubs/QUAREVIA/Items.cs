@@ -18,5 +18,13 @@ namespace QUAREVIA
 		public T this[int index] => m_Items[index];
 
 		public IEnumerator GetEnumerator() => m_Items.GetEnumerator();
+
+		internal void Add(T item) => m_Items.Add(item);
+
+		internal bool Remove(T item) => m_Items.Remove(item);
+
+		internal bool Contains(T item) => m_Items.Contains(item);
+
+		internal void Clear() => m_Items.Clear();
 	}
 }

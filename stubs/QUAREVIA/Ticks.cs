@@ -70,10 +70,8 @@ namespace QUAREVIA
 			// Once per engine: the new ticks of the notify requests on every timer tick.
 			Tick -= AddLiveTicks;
 			Tick += AddLiveTicks;
-			Raise(() =>
+			RaiseFor(ticks, () =>
 			{
-				if (!m_AllTicks.Contains(ticks))
-					return;
 				ticks.Resolve(Market, m_Environment.LineTime);
 				TicksResolved?.Invoke(ticks, ticks.LastError);
 			});
@@ -90,9 +88,12 @@ namespace QUAREVIA
 			{
 				int added = ticks.AddUpTo(m_Environment.LineTime);
 				if (added > 0)
-					Raise(() => { if (m_AllTicks.Contains(ticks)) TicksAdded?.Invoke(ticks, added); });
+					RaiseFor(ticks, () => TicksAdded?.Invoke(ticks, added));
 			}
 		}
+
+		/// <summary>Raises an event of a tick request's answer unless it is removed by then.</summary>
+		private void RaiseFor(Ticks ticks, Action raise) => RaiseWhile(() => m_AllTicks.Contains(ticks), raise);
 
 		private sealed class TicksRequest : QUAREVIATicksRequest
 		{
@@ -112,14 +113,6 @@ namespace QUAREVIA
 		}
 
 		public QUAREVIATicks ItemById(string id) => m_Items.FirstOrDefault(t => t.Id == id);
-
-		internal void Add(Ticks ticks) => m_Items.Add(ticks);
-
-		internal bool Contains(Ticks ticks) => m_Items.Contains(ticks);
-
-		internal void Remove(Ticks ticks) => m_Items.Remove(ticks);
-
-		internal void Clear() => m_Items.Clear();
 
 		internal List<Ticks> ToList() => new List<Ticks>(m_Items);
 	}

@@ -241,10 +241,8 @@ namespace QUAREVIA
 			var system = new TradingSystem(this, (TradingSystemRequest)quarevia_trading_system_request, ++m_TradingSystemNumber);
 			m_TradingSystems.Add(system);
 			Tick += system.OnTick;
-			Raise(() =>
+			RaiseFor(system, () =>
 			{
-				if (!m_TradingSystems.Contains(system))
-					return;
 				system.Resolve(Market.FindInstrument(system.Request.BaseExpression));
 				TradingSystemResolved?.Invoke(system, system.LastError);
 			});
@@ -263,24 +261,17 @@ namespace QUAREVIA
 				RemoveTradingSystem(system);
 		}
 
-		/// <summary>Raises a notification of a system's records, unless it was removed meanwhile.</summary>
-		internal void RaiseTradingSystemChange(TradingSystem system, Action raise)
-		{
-			Raise(() =>
-			{
-				if (m_TradingSystems.Contains(system))
-					raise();
-			});
-		}
+		/// <summary>Raises an event of a system, unless it was removed meanwhile.</summary>
+		private void RaiseFor(TradingSystem system, Action raise) => RaiseWhile(() => m_TradingSystems.Contains(system), raise);
 
 		internal void RaiseTradingSystemAdd(TradingSystem system, int index) =>
-			RaiseTradingSystemChange(system, () => TradingSystemAddNotification?.Invoke(system, new TradingSystemInfo(index)));
+			RaiseFor(system, () => TradingSystemAddNotification?.Invoke(system, new TradingSystemInfo(index)));
 
 		internal void RaiseTradingSystemRemove(TradingSystem system, int index) =>
-			RaiseTradingSystemChange(system, () => TradingSystemRemoveNotification?.Invoke(system, new TradingSystemInfo(index)));
+			RaiseFor(system, () => TradingSystemRemoveNotification?.Invoke(system, new TradingSystemInfo(index)));
 
 		internal void RaiseTradingSystemUpdate(TradingSystem system, int index) =>
-			RaiseTradingSystemChange(system, () => TradingSystemUpdateNotification?.Invoke(system, new TradingSystemInfo(index)));
+			RaiseFor(system, () => TradingSystemUpdateNotification?.Invoke(system, new TradingSystemInfo(index)));
 	}
 
 	/// <summary>A list whose items are also found by name: ItemByName(name), Nothing for an unknown name.</summary>
@@ -294,8 +285,6 @@ namespace QUAREVIA
 		}
 
 		public QUAREVIAIndexedProperty<T> ItemByName => this;
-
-		internal void Add(T item) => m_Items.Add(item);
 
 		T QUAREVIAIndexedProperty<T>.this[string name] => m_Items.FirstOrDefault(i => m_Name(i) == name);
 	}
@@ -441,9 +430,6 @@ namespace QUAREVIA
 		{
 		}
 
-		internal void Add(TradingSystem system) => m_Items.Add(system);
-		internal bool Remove(TradingSystem system) => m_Items.Remove(system);
-		internal bool Contains(TradingSystem system) => m_Items.Contains(system);
 		public QUAREVIATradingSystem ItemById(string id) => m_Items.FirstOrDefault(s => s.Id == id);
 	}
 
@@ -718,8 +704,6 @@ namespace QUAREVIA
 	internal sealed class TradeEntries : Items<QUAREVIATradeEntry>, QUAREVIATradeEntries
 	{
 		internal TradeEntries() : base(new QUAREVIATradeEntry[0]) { }
-
-		internal void Add(QUAREVIATradeEntry entry) => m_Items.Add(entry);
 	}
 
 	/// <summary>An entry's or exit's order in a record: set only when it signaled.</summary>
