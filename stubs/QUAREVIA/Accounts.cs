@@ -35,7 +35,7 @@ namespace QUAREVIA
 				return;
 			}
 			m_Accounts = new AccountsCollection(Market.Rows("account").Select(r => new Account(r)));
-			QUAREVIAAccount first = m_Accounts.Count > 0 ? m_Accounts.ItemByIndex(0) : null;
+			QUAREVIAAccount first = m_Accounts.Count > 0 ? m_Accounts.get_ItemByIndex(0) : null;
 			Raise(() => AccountChanged?.Invoke(eAccountChangeType.actAccounts, first, null));
 		}
 	}
@@ -48,8 +48,6 @@ namespace QUAREVIA
 
 		/// <summary>The account with that gateway id; null when there is none.</summary>
 		public new QUAREVIAAccount this[int gw_account_id] => m_Items.FirstOrDefault(a => a.GWAccountID == gw_account_id);
-
-		internal QUAREVIAAccount ItemByIndex(int index) => base[index];
 	}
 
 	/// <summary>One account from the fields: gateway id, gateway name, FCM id, FCM account id.</summary>

@@ -17,6 +17,8 @@ namespace QUAREVIA
 
 		public T this[int index] => m_Items[index];
 
+		public T get_ItemByIndex(int index_) => m_Items[index_];
+
 		public IEnumerator GetEnumerator() => m_Items.GetEnumerator();
 
 		internal void Add(T item) => m_Items.Add(item);

@@ -289,8 +289,6 @@ namespace QUAREVIA
 		internal ModifiedProperties(IEnumerable<QUAREVIAModifiedProperty> items) : base(items)
 		{
 		}
-
-		public QUAREVIAModifiedProperty get_ItemByIndex(int index_) => this[index_];
 	}
 
 	internal sealed class ModifiedProperty : QUAREVIAModifiedProperty
@@ -312,8 +310,6 @@ namespace QUAREVIA
 		internal Fills(IEnumerable<QUAREVIAFill> items) : base(items)
 		{
 		}
-
-		public QUAREVIAFill get_ItemByIndex(int index_) => this[index_];
 	}
 
 	/// <summary>A fill of one leg, with the one gateway trade that made it; Lots is signed.</summary>
@@ -355,8 +351,6 @@ namespace QUAREVIA
 		internal GWTrades(IEnumerable<CQGGWTrade> items) : base(items)
 		{
 		}
-
-		public CQGGWTrade get_ItemByIndex(int index_) => this[index_];
 	}
 
 	/// <summary>A trade of the gateway; a market order's trade took the market (aggressive).</summary>
