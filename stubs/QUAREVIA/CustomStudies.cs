@@ -6,7 +6,6 @@
 using System;
 using System.Collections;
 using System.Collections.Generic;
-using System.Globalization;
 using System.Linq;
 
 namespace QUAREVIA
@@ -219,7 +218,7 @@ namespace QUAREVIA
 		public string Name { get; }
 	}
 
-	/// <summary>A request with the shared defaults; updates on, real time.</summary>
+	/// <summary>A request with the shared defaults; updates on, real time, a date end's bar included.</summary>
 	internal sealed class CustomStudyRequest : UserFormulaRequest, QUAREVIACustomStudyRequest
 	{
 		internal CustomStudyRequest(CustomStudyDefinition definition) : base(definition.ParameterDefinitions)
