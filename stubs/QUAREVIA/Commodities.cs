@@ -42,7 +42,7 @@ namespace QUAREVIA
 		public void RequestCommodityInstruments(string commodity_name, eInstrumentType instrument_types, bool tradable_only)
 		{
 			var tradable = Market.Rows("tradable").SelectMany(r => r[1].Split(',')).ToList();
-			var names = new Names(Market.Rows("instrument").Select(r => new MarketInstrument(r))
+			var names = new Names(Market.Instruments
 				.Where(i => string.Equals(i.Commodity, commodity_name, StringComparison.OrdinalIgnoreCase) && (i.Type & instrument_types) != 0 && (!tradable_only || tradable.Contains(i.Commodity)))
 				.Select(i => i.FullName));
 			Raise(() => CommodityInstrumentsResolved?.Invoke(commodity_name, instrument_types, names));

@@ -9,9 +9,7 @@ namespace QUAREVIA
 	{
 		public void RequestCustomSessions()
 		{
-			var collection = new SessionsCollection(Market.Rows("session")
-				.GroupBy(r => r[0])
-				.Select(g => new Sessions(g.Key, (eSessionType)Enum.Parse(typeof(eSessionType), g.First()[1]), g.Select(r => new Session(r.Skip(2).ToArray())))));
+			var collection = new SessionsCollection(Market.Rows("session").GroupBy(r => r[0]).Select(g => Sessions.Of(g.Key, g.ToList())));
 			Raise(() => CustomSessionsResolved?.Invoke(collection, null));
 		}
 	}
@@ -33,6 +31,13 @@ namespace QUAREVIA
 
 		public string Name { get; }
 		public eSessionType Type { get; }
+
+		/// <summary>The sessions collection of that name from its "session" records, each session with the collection's type.</summary>
+		internal static Sessions Of(string name, System.Collections.Generic.IList<string[]> rows)
+		{
+			eSessionType type = rows.Count > 0 ? (eSessionType)Enum.Parse(typeof(eSessionType), rows[0][1]) : eSessionType.stRegular;
+			return new Sessions(name, type, rows.Select(r => new Session(r.Skip(2).ToArray()) { Type = type }));
+		}
 	}
 
 	/// <summary>

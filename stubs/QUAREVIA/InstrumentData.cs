@@ -100,16 +100,10 @@ namespace QUAREVIA
 		public CQGDOMQuotes DOMAsks { get; private set; } = new DOMQuotes(new QUAREVIAQuote[0]);
 		public CQGDOMQuotes DOMBids { get; private set; } = new DOMQuotes(new QUAREVIAQuote[0]);
 
-		/// <summary>The sessions collection the market's instrument record names.</summary>
-		public QUAREVIASessions Sessions
-		{
-			get
-			{
-				var rows = Engine.Market.Rows("session").Where(r => r[0] == Market.SessionsName).ToList();
-				eSessionType type = rows.Count > 0 ? (eSessionType)Enum.Parse(typeof(eSessionType), rows[0][1]) : eSessionType.stRegular;
-				return new Sessions(Market.SessionsName, type, rows.Select(r => new Session(r.Skip(2).ToArray()) { Type = type }));
-			}
-		}
+		private QUAREVIASessions m_Sessions;
+
+		/// <summary>The sessions collection the market's instrument record names, read once.</summary>
+		public QUAREVIASessions Sessions => m_Sessions ?? (m_Sessions = QUAREVIA.Sessions.Of(Market.SessionsName, Engine.Market.Rows("session").Where(r => r[0] == Market.SessionsName).ToList()));
 
 		/// <summary>Takes the options of the request that subscribed the instrument and fills what they ask for.</summary>
 		internal void TakeOptions(QUAREVIAInstrumentSubscriptionRequest request)

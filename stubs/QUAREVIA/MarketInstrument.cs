@@ -1,6 +1,7 @@
 // Stand-in for the platform's API engine: the instruments of its market, from the market file's
 // "instrument" records, and how a symbol resolves to one of them.
 using System;
+using System.Collections.Generic;
 using System.Globalization;
 using System.Linq;
 
@@ -48,6 +49,11 @@ namespace QUAREVIA
 
 	internal sealed partial class Market
 	{
+		private List<MarketInstrument> m_Instruments;
+
+		/// <summary>The market file's instruments, in file order, read once.</summary>
+		internal IReadOnlyList<MarketInstrument> Instruments => m_Instruments ?? (m_Instruments = Rows("instrument").Select(r => new MarketInstrument(r)).ToList());
+
 		/// <summary>
 		/// The instrument a symbol names: its full name, or its commodity (the first instrument of
 		/// the commodity in the file, the front contract). Null for a symbol the market doesn't know.
@@ -57,8 +63,7 @@ namespace QUAREVIA
 			if (string.IsNullOrWhiteSpace(symbol))
 				return null;
 			string s = symbol.Trim().ToUpperInvariant();
-			var all = Rows("instrument").Select(r => new MarketInstrument(r)).ToList();
-			return all.FirstOrDefault(i => i.FullName.ToUpperInvariant() == s) ?? all.FirstOrDefault(i => i.Commodity.ToUpperInvariant() == s);
+			return Instruments.FirstOrDefault(i => i.FullName.ToUpperInvariant() == s) ?? Instruments.FirstOrDefault(i => i.Commodity.ToUpperInvariant() == s);
 		}
 	}
 }
