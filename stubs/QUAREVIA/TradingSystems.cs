@@ -38,21 +38,6 @@ namespace QUAREVIA
 		QUAREVIATradingSystemTradeDefinitions TradeDefinitions { get; }
 	}
 
-	public interface QUAREVIAParameterDefinitions : IEnumerable
-	{
-		int Count { get; }
-		QUAREVIAParameterDefinition this[int index] { get; }
-		QUAREVIAIndexedProperty<QUAREVIAParameterDefinition> ItemByName { get; }
-	}
-
-	public interface QUAREVIAParameterDefinition
-	{
-		string Name { get; }
-		string Comment { get; }
-		eUserFormulaParameterType Type { get; }
-		object DefaultValue { get; }
-	}
-
 	public interface QUAREVIATradingSystemTradeDefinitions : IEnumerable
 	{
 		int Count { get; }
@@ -294,11 +279,6 @@ namespace QUAREVIA
 		internal TradingSystemDefinitions(IEnumerable<QUAREVIATradingSystemDefinition> items) : base(items, d => d.Name) { }
 	}
 
-	internal sealed class ParameterDefinitions : TSNamed<QUAREVIAParameterDefinition>, QUAREVIAParameterDefinitions
-	{
-		internal ParameterDefinitions(IEnumerable<QUAREVIAParameterDefinition> items) : base(items, p => p.Name) { }
-	}
-
 	internal sealed class TradeDefinitions : TSNamed<QUAREVIATradingSystemTradeDefinition>, QUAREVIATradingSystemTradeDefinitions
 	{
 		internal TradeDefinitions(IEnumerable<QUAREVIATradingSystemTradeDefinition> items) : base(items, t => t.Name) { }
@@ -329,23 +309,6 @@ namespace QUAREVIA
 		public string CommissionType { get; }
 		public QUAREVIAParameterDefinitions ParameterDefinitions { get; }
 		public QUAREVIATradingSystemTradeDefinitions TradeDefinitions { get; }
-	}
-
-	/// <summary>A "tsparam" record: definition, name, type, default value, comment.</summary>
-	internal sealed class ParameterDefinition : QUAREVIAParameterDefinition
-	{
-		internal ParameterDefinition(string[] f)
-		{
-			Name = f[1];
-			Type = (eUserFormulaParameterType)Enum.Parse(typeof(eUserFormulaParameterType), f[2]);
-			DefaultValue = Type == eUserFormulaParameterType.ufptDouble ? (object)double.Parse(f[3], CultureInfo.InvariantCulture) : int.Parse(f[3], CultureInfo.InvariantCulture);
-			Comment = f[4];
-		}
-
-		public string Name { get; }
-		public string Comment { get; }
-		public eUserFormulaParameterType Type { get; }
-		public object DefaultValue { get; }
 	}
 
 	/// <summary>

@@ -1,10 +1,29 @@
 // Stand-in for the platform's API engine: what the requests of user formulas (conditions, custom
-// studies, trading systems) share: the request's settings and the steps from bar to bar.
+// studies, trading systems) share: the parameter definitions of a definition, the request's
+// settings and the steps from bar to bar.
 using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Globalization;
 using static QUAREVIA.eHistoricalPeriod;
 
 namespace QUAREVIA
 {
+	public interface QUAREVIAParameterDefinitions : IEnumerable
+	{
+		int Count { get; }
+		QUAREVIAParameterDefinition this[int index] { get; }
+		QUAREVIAIndexedProperty<QUAREVIAParameterDefinition> ItemByName { get; }
+	}
+
+	public interface QUAREVIAParameterDefinition
+	{
+		string Name { get; }
+		string Comment { get; }
+		eUserFormulaParameterType Type { get; }
+		object DefaultValue { get; }
+	}
+
 	/// <summary>The settings that the requests of conditions, custom studies and trading systems share.</summary>
 	public interface IUserFormulaRequest
 	{
@@ -64,5 +83,27 @@ namespace QUAREVIA
 			hpWeekly => t.AddDays(7.0 * n),
 			_ => t.AddMonths(n * Months)
 		};
+	}
+
+	internal sealed class ParameterDefinitions : TSNamed<QUAREVIAParameterDefinition>, QUAREVIAParameterDefinitions
+	{
+		internal ParameterDefinitions(IEnumerable<QUAREVIAParameterDefinition> items) : base(items, p => p.Name) { }
+	}
+
+	/// <summary>A parameter record ("parameter", "customstudyparameter", "tsparam"): definition, name, type, default value, comment.</summary>
+	internal sealed class ParameterDefinition : QUAREVIAParameterDefinition
+	{
+		internal ParameterDefinition(string[] f)
+		{
+			Name = f[1];
+			Type = (eUserFormulaParameterType)Enum.Parse(typeof(eUserFormulaParameterType), f[2]);
+			DefaultValue = Type == eUserFormulaParameterType.ufptDouble ? (object)double.Parse(f[3], CultureInfo.InvariantCulture) : int.Parse(f[3], CultureInfo.InvariantCulture);
+			Comment = f[4];
+		}
+
+		public string Name { get; }
+		public string Comment { get; }
+		public eUserFormulaParameterType Type { get; }
+		public object DefaultValue { get; }
 	}
 }
