@@ -279,7 +279,7 @@ Public Class frmCustomStudy
                 endIndex = m_CurCustomStudy.IndexForDate([end])
                 ' Both looked-up indices must be valid, and the same 500-record span limit applies
                 ' as for the index interval.
-                If (start > [end] Or Not (CEL.IsValid(startIndex) And CEL.IsValid(endIndex)) Or endIndex - startIndex >= MAX_INDEX_INTERVAL) Then
+                If (start > [end] OrElse Not (CEL.IsValid(startIndex) And CEL.IsValid(endIndex)) OrElse endIndex - startIndex >= MAX_INDEX_INTERVAL) Then
                     MessageBox.Show("The start time must be earlier than the end time and their" & System.Environment.NewLine & "range must indicate to no more than " & MAX_INDEX_INTERVAL & " records.", "Incorrect range", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return
                 End If

@@ -207,6 +207,14 @@ Public Class frmTicks
     End Sub
     '-----------------------------------------------------------------------------------------------
 
+    Private Sub llWeb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llWeb.LinkClicked
+        Try
+            System.Diagnostics.Process.Start("iexplore.exe", "http://www.quarevia.com/Products/QUAREVIA-API.aspx")
+        Catch ex As Exception
+            Call ShowError("frmTicks", "llWeb_LinkClicked", ex)
+        End Try
+    End Sub
+
     Private Sub txtTagName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTagName.KeyDown
         Try
             ' A blank or whitespace-only name is ignored. Enter here reads the tag into the value

@@ -193,7 +193,7 @@ Public Class frmCondition
                 ' returned results.
                 intervalsOkFlag = Not CType(CEL.IsValid(intStart) And CEL.IsValid(intEnd), Boolean)
                 'Validate range.
-                If ((strtRange > endRange) Or (intervalsOkFlag) Or ((intEnd - intStart) >= MAX_INDEX_INTERVAL)) Then
+                If ((strtRange > endRange) OrElse (intervalsOkFlag) OrElse ((intEnd - intStart) >= MAX_INDEX_INTERVAL)) Then
                     MessageBox.Show("The start time must be earlier than the end time and their" & Environment.NewLine & _
                     "range must indicate to no more than " & MAX_INDEX_INTERVAL & " records.", "Incorrect range", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub

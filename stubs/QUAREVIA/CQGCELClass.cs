@@ -3,6 +3,7 @@
 // Startup and Shutdown, the environment, IsValid, the posting of events and the timer that drives
 // what the platform would push by itself. The other CQGCELClass files add the requests of each area.
 using System;
+using System.IO;
 using System.Threading;
 using System.Windows.Forms;
 
@@ -39,9 +40,20 @@ namespace QUAREVIA
 		{
 			if (m_Started)
 				return;
-			Market = Market.Load();
 			m_Context = SynchronizationContext.Current ?? new WindowsFormsSynchronizationContext();
 			m_Started = true;
+			try
+			{
+				Market = Market.Load();
+			}
+			catch (Exception ex) when (ex is IOException || ex is UnauthorizedAccessException)
+			{
+				// Without its market the engine is as the platform whose client isn't running: the
+				// data connection stays down, DataError (code 125) tells why, and nothing is served.
+				Market = new Market();
+				RaiseDataError(125, "The market data can't be read: " + ex.Message);
+				return;
+			}
 			m_Environment.LineTime = LineTimeNow();
 			m_Environment.DataConnectionStatus = eConnectionStatus.csConnectionUp;
 			// The gateway session is the platform's, up already under its user's name, unless the
@@ -90,21 +102,21 @@ namespace QUAREVIA
 
 		/// <summary>
 		/// Raises an event after the call that caused it has returned, on the thread that called
-		/// Startup. Nothing is raised once the engine is shut down.
+		/// Startup. Nothing is raised while the data connection is down or once the engine is shut down.
 		/// </summary>
 		internal void Raise(Action raise)
 		{
-			m_Context.Post(_ => { if (m_Started) raise(); }, null);
+			m_Context.Post(_ => { if (m_Started && m_Environment.DataConnectionStatus == eConnectionStatus.csConnectionUp) raise(); }, null);
 		}
 
 		/// <summary>Raises an event of a request's answer only while the answer is kept (not removed by then).</summary>
 		internal void RaiseWhile(Func<bool> kept, Action raise) => Raise(() => { if (kept()) raise(); });
 
-		/// <summary>Raises DataError for a request the engine can't serve.</summary>
+		/// <summary>Raises DataError for a request the engine can't serve, also while the data connection is down.</summary>
 		internal void RaiseDataError(int code, string description)
 		{
 			var error = new Error(code, description);
-			Raise(() => DataError?.Invoke(error, description));
+			m_Context.Post(_ => { if (m_Started) DataError?.Invoke(error, description); }, null);
 		}
 
 		/// <summary>The line time in the time zone the program configured.</summary>

@@ -1,8 +1,8 @@
 // Stand-in for the platform's API engine: orders. CreateOrder makes an order of an account for an
 // instrument; Place sends it through the states that the order server reports, each change with
 // OrderChanged: in transit, then working, a market order filled at the instrument's price, an
-// order for no lots rejected. The order keeps every change as a transaction (the properties it
-// changed) and every fill with its gateway trades.
+// order for no lots or without a price that its type needs rejected. The order keeps every change
+// as a transaction (the properties it changed) and every fill with its gateway trades.
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -101,7 +101,8 @@ namespace QUAREVIA
 
 		/// <summary>
 		/// Sends the order: it is in transit at once; the order server then rejects an order for
-		/// no lots, fills a market order and keeps any other working.
+		/// no lots or without a valid price that its type needs, fills a market order and keeps
+		/// any other working.
 		/// </summary>
 		internal void Place(Order order)
 		{
@@ -112,9 +113,13 @@ namespace QUAREVIA
 				DateTime now = LineTimeNow();
 				QUAREVIAError error = null;
 				Fill fill = null;
-				if (order.Quantity == 0)
+				string reject = order.Quantity == 0 ? "The quantity must be positive."
+					: (order.Type == eOrderType.otLimit || order.Type == eOrderType.otStopLimit) && !IsValid(order.LimitPrice) ? "The limit price is not valid."
+					: (order.Type == eOrderType.otStop || order.Type == eOrderType.otStopLimit) && !IsValid(order.StopPrice) ? "The stop price is not valid."
+					: null;
+				if (reject != null)
 				{
-					error = new Error(OrderRejectedCode, "The quantity must be positive.");
+					error = new Error(OrderRejectedCode, reject);
 					order.Change(now, eOrderStatus.osRejected, rejectReason: error.Description);
 				}
 				else if (order.Type == eOrderType.otMarket)

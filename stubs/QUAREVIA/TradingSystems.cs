@@ -5,6 +5,7 @@
 // above the one of Slow bars, a sell trade when it crosses below; an exit closes the trade's open
 // entries by its rule (target or stop: Target or Stop ticks from the entry price; cross: the
 // opposite crossing). Each record holds the trades' signals and the running statistics of all trades.
+// The history server sends some bars of a live system late: the timer inserts them one a tick.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -163,7 +164,10 @@ namespace QUAREVIA
 		QUAREVIAIndexedProperty<QUAREVIATradeExit> ItemByName { get; }
 	}
 
-	/// <summary>Price, Quantity and StopLimitPrice are valid only when Signal is set; StopLimitPrice only for a stop-limit order.</summary>
+	/// <summary>
+	/// Price, Quantity and StopLimitPrice are valid only when Signal is set: Price is the limit (the
+	/// signal's price for a market or stop order), StopLimitPrice the stop of a stop or stop-limit order.
+	/// </summary>
 	public interface QUAREVIATradeEntry
 	{
 		QUAREVIATradeEntryDefinition Definition { get; }
@@ -257,6 +261,9 @@ namespace QUAREVIA
 
 		internal void RaiseTradingSystemUpdate(TradingSystem system, int index) =>
 			RaiseFor(system, () => TradingSystemUpdateNotification?.Invoke(system, new TradingSystemInfo(index)));
+
+		internal void RaiseTradingSystemInsert(TradingSystem system, int index) =>
+			RaiseFor(system, () => TradingSystemInsertNotification?.Invoke(system, new TradingSystemInfo(index)));
 	}
 
 	/// <summary>A list whose items are also found by name: ItemByName(name), Nothing for an unknown name.</summary>
@@ -377,7 +384,7 @@ namespace QUAREVIA
 		internal double Number(string name, double otherwise) => Parameter[name] is object value ? Convert.ToDouble(value, CultureInfo.InvariantCulture) : otherwise;
 	}
 
-	internal sealed class TradingSystemInfo : QUAREVIATradingSystemAddInfo, QUAREVIATradingSystemRemoveInfo, QUAREVIATradingSystemUpdateInfo
+	internal sealed class TradingSystemInfo : QUAREVIATradingSystemAddInfo, QUAREVIATradingSystemRemoveInfo, QUAREVIATradingSystemUpdateInfo, QUAREVIATradingSystemInsertInfo
 	{
 		internal TradingSystemInfo(int index)
 		{
@@ -407,6 +414,8 @@ namespace QUAREVIA
 		private readonly TradingSystemRequest m_Request;
 		private readonly Tags m_Tags = new Tags();
 		private readonly List<(DateTime Time, int Offset, double Price)> m_Points = new List<(DateTime, int, double)>();
+		/// <summary>The bars of a live system that the history server sends late, oldest first.</summary>
+		private readonly List<DateTime> m_Late = new List<DateTime>();
 		private MarketInstrument m_Instrument;
 		private bool m_Sliding;
 		private bool m_Live;
@@ -450,24 +459,43 @@ namespace QUAREVIA
 			m_Sliding = !(m_Request.RangeStart is DateTime) && !(m_Request.RangeEnd is DateTime);
 			m_Live = last == 0 && m_Request.SubscriptionLevel != eTimeSeriesSubscriptionLevel.tslNone;
 			for (int k = first; k <= last; k++)
-				m_Points.Add((m_Request.Step(latest, k), 0, Price(m_Request.Step(latest, k), 0)));
+			{
+				DateTime bar = m_Request.Step(latest, k);
+				if (m_Live && k < last && Market.Noise(Market.Seed(m_Instrument.FullName), WalkStep(bar)) < 0.125)
+					m_Late.Add(bar);
+				else
+					m_Points.Add((bar, 0, Price(bar, 0)));
+			}
 			Recalculate();
 			Status = eRequestStatus.rsSuccess;
 		}
 
 		/// <summary>
-		/// The timer: a new bar adds a record (a range of bar counts drops its oldest bar first);
-		/// within the forming bar each tick adds a record (tick level) or updates the bar's one.
+		/// The timer: a late bar comes in first, inserting its record; then a new bar adds a record
+		/// (a range of bar counts drops its oldest bar first); within the forming bar each tick adds
+		/// a record (tick level) or updates the bar's one.
 		/// </summary>
 		internal void OnTick()
 		{
 			if (!m_Live || Status != eRequestStatus.rsSuccess)
 				return;
+			if (m_Late.Count > 0)
+			{
+				DateTime late = m_Late[0];
+				m_Late.RemoveAt(0);
+				int index = m_Points.FindIndex(p => p.Time > late);
+				m_Points.Insert(index, (late, 0, Price(late, 0)));
+				Recalculate();
+				m_CEL.RaiseTradingSystemInsert(this, index);
+				return;
+			}
 			var forming = m_Points[m_Points.Count - 1];
 			DateTime next = m_Request.Step(forming.Time, 1);
 			if (next <= BarStart(m_CEL.Environment.LineTime))
 			{
-				if (m_Sliding)
+				if (m_Sliding && m_Late.Count > 0 && m_Late[0] < m_Points[0].Time)
+					m_Late.RemoveAt(0);
+				else if (m_Sliding)
 				{
 					DateTime oldest = m_Points[0].Time;
 					m_Points.RemoveAll(p => p.Time == oldest);
@@ -510,10 +538,13 @@ namespace QUAREVIA
 			_ => new DateTime(t.Year, (t.Month - 1) / m_Request.Months * m_Request.Months + 1, 1)
 		};
 
+		/// <summary>The step of the instrument's price walk at a bar.</summary>
+		private long WalkStep(DateTime bar) => (long)Math.Round((bar - new DateTime(2000, 1, 1)).TotalMinutes / Span);
+
 		/// <summary>The instrument's price in a bar: its walk's at the bar, moved by a few ticks at each later tick.</summary>
 		private double Price(DateTime bar, int tick)
 		{
-			long step = (long)Math.Round((bar - new DateTime(2000, 1, 1)).TotalMinutes / Span);
+			long step = WalkStep(bar);
 			double ticks = tick == 0 ? 0 : Math.Round((Market.Noise(Market.Seed(m_Instrument.FullName), step * 7919 + tick) - 0.5) * 8);
 			return Math.Round(m_Instrument.PriceAt(step) + ticks * m_Instrument.TickSize, 10);
 		}
@@ -559,7 +590,7 @@ namespace QUAREVIA
 						trade.Exits.Add(exit);
 						if (exited || positions.Count == 0)
 							continue;
-						double average = positions.Average(e => e.Price);
+						double average = positions.Average(e => e.Level);
 						double level = exitDefinition.Rule == "target" ? average + dir * target * tickSize : average - dir * stop * tickSize;
 						bool fire = exitDefinition.Rule == "cross" ? (dir > 0 ? down : up)
 							: exitDefinition.Rule == "target" ? dir * (point.Price - level) >= 0 : dir * (point.Price - level) <= 0;
@@ -570,7 +601,7 @@ namespace QUAREVIA
 						{
 							entry.RelatedExitsList.Add(exit);
 							exit.RelatedEntriesList.Add(entry);
-							double profit = (exit.Price - entry.Price) * dir * entry.Quantity * pointValue - (perTrade ? commission : commission * entry.Quantity);
+							double profit = (exit.Level - entry.Level) * dir * entry.Quantity * pointValue - (perTrade ? commission : commission * entry.Quantity);
 							figures.Close(dir, profit, i - entry.Bar);
 						}
 						positions.Clear();
@@ -585,7 +616,7 @@ namespace QUAREVIA
 					trade.IsActive = positions.Count > 0;
 				}
 				var held = open.SelectMany(o => o.Value.Select(e => (Dir: o.Key.Side == eTradeSide.tsBuy ? 1 : -1, Entry: e))).ToList();
-				figures.Mark(held.Sum(h => h.Dir * (point.Price - h.Entry.Price) * h.Entry.Quantity * pointValue), held.Sum(h => h.Dir * h.Entry.Quantity));
+				figures.Mark(held.Sum(h => h.Dir * (point.Price - h.Entry.Level) * h.Entry.Quantity * pointValue), held.Sum(h => h.Dir * h.Entry.Quantity));
 				rows.Add(row);
 				records.Add(new TradingSystemStatistics(point.Time, point.Offset, figures.Copy(), m_Request));
 			}
@@ -683,14 +714,21 @@ namespace QUAREVIA
 		public int Quantity { get; private set; } = CQGCELClass.InvalidInt;
 		public double StopLimitPrice { get; private set; } = CQGCELClass.InvalidDouble;
 
-		/// <summary>Signals an order of that many contracts at the price; a stop-limit order's limit is 2 ticks beyond its stop.</summary>
-		internal void Fill(double price, int quantity, eOrderType orderType, int orderDir, double tickSize)
+		/// <summary>The price the signal fired at: a stop or stop-limit order's stop, any other's limit or market price.</summary>
+		internal double Level { get; private set; }
+
+		/// <summary>
+		/// Signals an order of that many contracts at the level: Price holds the limit (a stop-limit
+		/// order's is 2 ticks beyond its stop), StopLimitPrice a stop or stop-limit order's stop.
+		/// </summary>
+		internal void Fill(double level, int quantity, eOrderType orderType, int orderDir, double tickSize)
 		{
 			Signal = true;
-			Price = price;
+			Level = level;
+			Price = orderType == eOrderType.otStopLimit ? Math.Round(level + orderDir * 2 * tickSize, 10) : level;
 			Quantity = quantity;
-			if (orderType == eOrderType.otStopLimit)
-				StopLimitPrice = Math.Round(price + orderDir * 2 * tickSize, 10);
+			if (orderType == eOrderType.otStop || orderType == eOrderType.otStopLimit)
+				StopLimitPrice = level;
 		}
 	}
 

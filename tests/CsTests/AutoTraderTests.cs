@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using QUAREVIA;
@@ -110,6 +111,8 @@ namespace CsTests
 		{
 			Add("Alpha", signals);
 			Assert.True(PumpUntil(() => Trades.Items[0].SubItems[9].Text != "" && Trades.Items[0].SubItems[2].Text != ""));
+			var placed = new List<QUAREVIAOrder>();
+			EngineOf(m_Form).OrderChanged += (change, o, old, fill, error) => placed.Add(o);
 			Trades.Items[0].Checked = true;
 			int start = int.Parse(Trades.Items[0].SubItems[2].Text);
 			Assert.True(PumpUntil(() => Orders.Items.Count >= 4, 30000), "orders: " + Orders.Items.Count);
@@ -122,6 +125,13 @@ namespace CsTests
 			Assert.NotEqual("N/A", order[6]);
 			if (!signals)
 				Assert.All(Orders.Items.Cast<ListViewItem>(), o => Assert.Equal(new[] { "otMarket", "osFilled" }, new[] { o.SubItems[7].Text, o.SubItems[9].Text }));
+			else
+			{
+				// A signal gives a stop order its stop, and a stop-limit order its limit beyond its stop.
+				Assert.Contains(placed, o => o.Type == eOrderType.otStopLimit);
+				Assert.All(placed, o => Assert.NotEqual(eOrderStatus.osRejected, o.GWStatus));
+				Assert.All(placed.Where(o => o.Type == eOrderType.otStopLimit), o => Assert.True((o.LimitPrice - o.StopPrice) * o.Quantity > 0));
+			}
 			Assert.Empty(Unexpected);
 		}
 

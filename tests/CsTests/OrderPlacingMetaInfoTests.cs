@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
 using System.Windows.Forms;
 using QUAREVIA;
 using Xunit;
@@ -67,6 +68,17 @@ namespace CsTests
 			Assert.True(PumpUntil(() => Ctl<Label>(m_Form, "lblStatus").Text == "osFilled"));
 			Assert.NotEqual(id, Ctl<Label>(m_Form, "lblGWOrderID").Text);
 			Assert.Equal(1, m_Order.FilledQuantity);
+		}
+
+		[Fact]
+		public void Place_WithoutAPriceItsTypeNeeds_IsRejected()
+		{
+			Place("EP", eOrderType.otLimit, 1, eOrderSide.osdBuy);
+			Assert.True(PumpUntil(() => m_Changes.Count == 2));
+			Assert.Equal("osRejected", Ctl<Label>(m_Form, "lblStatus").Text);
+			Place("EP", eOrderType.otStop, 1, eOrderSide.osdBuy, stop: "abc");
+			Assert.True(PumpUntil(() => m_Changes.Count == 2));
+			Assert.Equal(new object[] { "osRejected", "The stop price is not valid." }, new object[] { Ctl<Label>(m_Form, "lblStatus").Text, m_Order.Transactions.Cast<QUAREVIATransaction>().Last().RejectReason });
 		}
 
 		[Fact]

@@ -210,7 +210,7 @@ Public Class ConditionTests
         Assert.Equal(Expected(c, 0, c.Count - 1), Rows("lvShownCondition"))
         Dim start = Ctl(Of DateTimePicker)(m_Form, "dtpStartRange")
         start.Value = start.Value.AddDays(-1)
-        Assert.Single(AnswerDialogs(Sub() Click(m_Form, "btnShow")))
+        Assert.Equal({"Incorrect range"}, AnswerDialogs(Sub() Click(m_Form, "btnShow")).Select(Function(b) b.Split(":"c)(0)))
     End Sub
 
     <Fact>

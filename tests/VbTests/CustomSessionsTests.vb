@@ -44,13 +44,22 @@ Public Class CustomSessionsTests
     End Sub
 
     <Fact>
-    Public Sub DataError_ShowsTheHintForItsCode()
-        Dim engine As QUAREVIA.CQGCELClass = EngineOf(m_Form)
-        Dim boxes = AnswerDialogs(Sub()
-                                      engine.RaiseDataError(125, "No connection.")
-                                      PumpUntil(Function() False, 500)
-                                  End Sub)
-        Assert.Equal({"CustomSessions: No connection. Turn on QUAREVIA Client and restart the application."}, boxes)
+    Public Sub NoMarketFile_ShowsTheDataErrorWithTheHintForItsCode()
+        Dim file As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(QUAREVIA.CQGCELClass).Assembly.Location), "market.txt")
+        Dim form As frmCustomSessions = Nothing
+        IO.File.Move(file, file & ".away")
+        Try
+            Dim boxes = AnswerDialogs(Sub()
+                                          form = Start(Of frmCustomSessions)()
+                                          PumpUntil(Function() False, 500)
+                                      End Sub)
+            Assert.Single(boxes)
+            Assert.Matches("^CustomSessions: The market data can't be read: .+ Turn on QUAREVIA Client and restart the application\.$", boxes(0))
+            Assert.False(Ctl(Of Button)(form, "btnQueryCustomSessions").Enabled)
+        Finally
+            IO.File.Move(file & ".away", file)
+            If form IsNot Nothing Then form.Dispose()
+        End Try
     End Sub
 
     <Fact>

@@ -161,7 +161,7 @@ Public Class CustomStudyTests
         Click(m_Form, "btnShow")
         Assert.Equal({"11", "10", "9"}, shown.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
         Ctl(Of DateTimePicker)(m_Form, "dtpEndRange").Value = study.EndTimestamp.AddMinutes(5)
-        Assert.Single(AnswerDialogs(Sub() Click(m_Form, "btnShow")))
+        Assert.Equal("Incorrect range", AnswerDialogs(Sub() Click(m_Form, "btnShow")).Single().Split(":"c)(0))
         Assert.Equal(0, shown.Items.Count)
     End Sub
 

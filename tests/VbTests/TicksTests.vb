@@ -175,6 +175,11 @@ Public Class TicksTests
     End Sub
 
     <Fact>
+    Public Sub WebLink_OpensTheProductPage()
+        Assert.Equal("http://www.quarevia.com/Products/QUAREVIA-API.aspx", ClickLink(m_Form, "llWeb"))
+    End Sub
+
+    <Fact>
     Public Sub Close_ShutsTheEngineDown()
         Dim engine As CQGCEL = m_Form.CEL
         m_Form.Close()

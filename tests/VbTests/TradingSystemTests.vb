@@ -136,16 +136,21 @@ Public Class TradingSystemTests
     <Fact>
     Public Sub Notifications_RedrawTheLastRecords()
         LoadDefinitions()
-        Request("EP")
+        Request("EP", Sub(f) Ctl(Of NumericUpDown)(f, "nudEndRange").Value = -80)
+        ' The late bars' records are inserted one a tick, each insert redrawn, up to the 81 bars of the range.
+        Dim count As Integer = Engine().AllTradingSystems(0).Statistics.Count
+        Assert.True(count < 80)
+        Assert.True(PumpUntil(Function() Cells("lvStatistics", 0)(1) = CStr(count + 1)))
+        Assert.True(PumpUntil(Function() Cells("lvTrades", 0)(1) = "81" AndAlso Cells("lvStatistics", 0)(1) = "81", 20000))
         ' Each bar: every tick updates the forming bar's row in place.
         Dim statistics As ListView = Ctl(Of ListView)(m_Form, "lvStatistics")
         Dim trades As ListView = Ctl(Of ListView)(m_Form, "lvTrades")
         Dim firstStatistics As ListViewItem = statistics.Items(0), firstTrades As ListViewItem = trades.Items(0)
         Assert.True(PumpUntil(Function() statistics.Items(0) IsNot firstStatistics AndAlso trades.Items(0) IsNot firstTrades))
-        Assert.Equal("41", Cells("lvTrades", 0)(1))
+        Assert.Equal("81", Cells("lvTrades", 0)(1))
         ' Each tick: every tick adds a record of the forming bar, with the next offset.
         Request("EP", Sub(f) Level(f, eTimeSeriesSubscriptionLevel.tslEachTick))
-        Assert.True(PumpUntil(Function() Cells("lvTrades", 0)(1) = "42" AndAlso Cells("lvStatistics", 0)(1) = "42"))
+        Assert.True(PumpUntil(Function() Cells("lvTrades", 0)(1) = "42" AndAlso Cells("lvStatistics", 0)(1) = "42", 20000))
         Assert.Equal("1", Cells("lvTrades", 0)(3))
         Assert.Equal("41", Cells("lvStatistics", 1)(1))
         Assert.Empty(Unexpected)
