@@ -493,9 +493,7 @@ namespace QUAREVIA
 			DateTime next = m_Request.Step(forming.Time, 1);
 			if (next <= BarStart(m_CEL.Environment.LineTime))
 			{
-				if (m_Sliding && m_Late.Count > 0 && m_Late[0] < m_Points[0].Time)
-					m_Late.RemoveAt(0);
-				else if (m_Sliding)
+				if (m_Sliding)
 				{
 					DateTime oldest = m_Points[0].Time;
 					m_Points.RemoveAll(p => p.Time == oldest);
