@@ -138,9 +138,9 @@ Public Class frmSymbolResolution
                 If m_CEL.Accounts.Count <> 0 Then
                     For Each fuAccount As QUAREVIAAccount In m_CEL.Accounts
                         Dim itm As String
-                        ' The pad lines up the column where GWAccountID starts, and the space
-                        ' before it lets btnGetCommodities_Click parse it back.
-                        itm = (fuAccount.FcmAccountID).PadRight(17) & " " & CStr(fuAccount.GWAccountID)
+                        ' The 18-character pad fixes the column where GWAccountID starts, and
+                        ' btnGetCommodities_Click parses it back from there.
+                        itm = (fuAccount.FcmAccountID).PadRight(18) & CStr(fuAccount.GWAccountID)
                         lstAccounts.Items.Add(itm)
                         ' Every account starts checked, so a plain Get Commodities sends the
                         ' single request for all accounts.
@@ -198,10 +198,11 @@ Public Class frmSymbolResolution
                 m_CEL.RequestTradableCommodities(0)
             Else
                 For i As Integer = 0 To lstAccounts.CheckedItems.Count - 1
-                    ' Parsing starts at the last space, the one CEL_AccountChanged puts before
-                    ' the GW ID, and CInt accepts the leading space. Example: "ABC" padded to 17,
-                    ' a space and "1234" gives " 1234" and then 1234.
-                    m_CEL.RequestTradableCommodities(CInt(Mid(lstAccounts.CheckedItems(i).ToString, InStrRev(lstAccounts.CheckedItems(i).ToString, " "))))
+                    ' Mid is 1-based, so parsing starts at character 18. That is the last padding
+                    ' space added by PadRight(18) in CEL_AccountChanged, and CInt accepts the
+                    ' leading space. Example: "ABC" padded to 18 plus "1234" gives " 1234" and
+                    ' then 1234. This holds only while FcmAccountID is at most 17 characters.
+                    m_CEL.RequestTradableCommodities(CInt(Mid(lstAccounts.CheckedItems(i).ToString, 18)))
                 Next i
             End If
         Catch ex As Exception

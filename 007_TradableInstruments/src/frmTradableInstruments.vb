@@ -136,8 +136,8 @@ Public Class frmTradableInstruments
                 End If
                 For Each acct As QUAREVIAAccount In m_CEL.Accounts
                     ' The fixed width of 18, shown in the Courier New font, lines up the two
-                    ' columns, and btnGetCommodities_Click reads the GW ID back from the last space.
-                    Dim str As String = acct.FcmAccountID.PadRight(17) & " " & acct.GWAccountID
+                    ' columns, and btnGetCommodities_Click reads the GW ID back from column 18.
+                    Dim str As String = acct.FcmAccountID.PadRight(18) & acct.GWAccountID
 
                     Me.lstAccounts.Items.Add(str)
                     ' Every account starts checked, so Get Symbols by default sends the single
@@ -351,11 +351,11 @@ Public Class frmTradableInstruments
                 m_CEL.RequestTradableCommodities(0)
             Else
                 For i As Integer = 0 To lstAccounts.CheckedItems.Count - 1
-                    ' Items are built as FcmAccountID.PadRight(17) & " " & GWAccountID, so text
-                    ' from the last space holds that space and then the GW ID. CInt ignores the
-                    ' leading space. Example: "ABC" padded to 17, a space and "1234" gives " 1234",
-                    ' then 1234.
-                    m_CEL.RequestTradableCommodities(CInt(Mid(Me.lstAccounts.CheckedItems.Item(i).ToString, InStrRev(Me.lstAccounts.CheckedItems.Item(i).ToString, " "))))
+                    ' Items are built as FcmAccountID.PadRight(18) & GWAccountID, and Mid is
+                    ' 1-based, so text from column 18 holds the last padding space and then the GW
+                    ' ID. CInt ignores the leading space. Example: "ABC" padded to 18 plus "1234"
+                    ' gives " 1234", then 1234.
+                    m_CEL.RequestTradableCommodities(CInt(Mid(Me.lstAccounts.CheckedItems.Item(i).ToString, 18)))
                 Next
             End If
         Catch ex As Exception

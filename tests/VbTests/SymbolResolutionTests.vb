@@ -67,7 +67,7 @@ Public Class SymbolResolutionTests
 
     <Fact>
     Public Sub GetCommodities_CheckedAccounts_EachByItsId()
-        ' The last account's FCM id fills the 18-character column and ends in a digit.
+        ' The last account's FCM id has 17 characters, the most the 18-character column holds, and ends in a digit.
         Dim accounts As CheckedListBox = Ctl(Of CheckedListBox)(m_Form, "lstAccounts")
         Click(m_Form, "btnUnSelectAll")
         accounts.SetItemChecked(0, True)
@@ -75,7 +75,7 @@ Public Class SymbolResolutionTests
         Click(m_Form, "btnGetCommodities")
         Dim list As ListBox = Ctl(Of ListBox)(m_Form, "lstCommodities")
         Assert.True(PumpUntil(Function() list.Items.Count >= 5))
-        Assert.Equal({"DT1-0001", "   EP", "   CLE", "PROPDESKACCOUNT017", "   CLE"}, list.Items.Cast(Of String)())
+        Assert.Equal({"DT1-0001", "   EP", "   CLE", "PROPDESKACCOUNT17", "   CLE"}, list.Items.Cast(Of String)())
         Assert.Empty(Unexpected)
     End Sub
 

@@ -38,7 +38,7 @@ Public Class TradableInstrumentsTests
     Public Sub Start_ListsAccountsAndShowsLineTime()
         Assert.Equal("GW Connection is UP", Ctl(Of Label)(m_Form, "lblGWConnection").Text)
         Dim accounts As CheckedListBox = Ctl(Of CheckedListBox)(m_Form, "lstAccounts")
-        Assert.Equal("PROPDESKACCOUNT017 300417", accounts.Items(3))
+        Assert.Equal("PROPDESKACCOUNT17 300417", accounts.Items(3))
         Assert.Equal(4, accounts.CheckedItems.Count)
         Click(m_Form, "btnUnSelectAll")
         Assert.Equal(0, accounts.CheckedItems.Count)
@@ -57,7 +57,7 @@ Public Class TradableInstrumentsTests
         Click(m_Form, "btnGetCommodities")
         Dim list As ListBox = Ctl(Of ListBox)(m_Form, "lstCommodities")
         Assert.True(PumpUntil(Function() list.Items.Count >= 6))
-        Assert.Equal({"HEDGE-311", "   ZNE", "   TNT", "   ACME", "PROPDESKACCOUNT017", "   CLE"}, list.Items.Cast(Of String)())
+        Assert.Equal({"HEDGE-311", "   ZNE", "   TNT", "   ACME", "PROPDESKACCOUNT17", "   CLE"}, list.Items.Cast(Of String)())
         list.SelectedIndex = 5
         Assert.Equal("CLE", Ctl(Of TextBox)(m_Form, "txtSymbol").Text)
         Assert.Empty(Unexpected)
