@@ -1,5 +1,3 @@
-Imports QUAREVIA
-
 ''' <summary>
 ''' Dialog that edits a custom study request in place: its controls start from the request, and
 ''' OK writes them back into it. CustomStudyRequest, and LineTime for the date ranges, must be set

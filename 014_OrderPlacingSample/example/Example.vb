@@ -1,6 +1,3 @@
-Imports QUAREVIA
-Imports OrderPlacingSample.OrderPlacingSample
-
 ''' <summary>
 ''' Does the part of the missing main form that frmModify needs: starts the engine, waits for the
 ''' account, resolves an instrument, places a working limit order and opens frmModify on it. Each
