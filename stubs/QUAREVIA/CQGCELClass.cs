@@ -33,7 +33,7 @@ namespace QUAREVIA
 		public bool IsStarted => m_Started;
 
 		/// <summary>Milliseconds between two timer ticks.</summary>
-		public static int TimerInterval { get; set; } = 500;
+		private const int TimerInterval = 500;
 
 		public void Startup()
 		{

@@ -118,11 +118,11 @@ namespace QUAREVIA
 			return double.TryParse(display_price, NumberStyles.Float, CultureInfo.InvariantCulture, out double price) ? price : CQGCELClass.InvalidDouble;
 		}
 
-		public double GetNearestTradeablePrice(double price_) => Math.Round(price_ / Market.TickSize) * Market.TickSize;
+		public double GetNearestTradeablePrice(double price_) => throw new NotSupportedException();
 
 		public double GetTickSizeFor(double Price) => Market.TickSize;
 
-		public double GetTickValueFor(double Price) => Market.TickValue;
+		public double GetTickValueFor(double Price) => throw new NotSupportedException();
 
 		private int Decimals
 		{

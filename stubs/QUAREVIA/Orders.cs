@@ -338,9 +338,9 @@ namespace QUAREVIA
 		public string get_Currency(int leg_) => m_Trade.Currency;
 		public eOrderSide get_Side(int leg_) => m_Trade.Side;
 		public bool get_Aggressive(int leg_) => m_Trade.Aggressive;
-		public string get_GWTradeId(int leg_) => m_Trade.Id;
 		public string get_DisplayPrice(int leg_) => m_Trade.DisplayPrice;
-		public int get_GWTradesCount(int leg_) => 1;
+		public string get_GWTradeId(int leg_) => throw new NotSupportedException();
+		public int get_GWTradesCount(int leg_) => throw new NotSupportedException();
 		public DateTime get_StatementDate(int leg_) => throw new NotSupportedException();
 		public DateTime get_ExchangeTradeDate(int leg_) => throw new NotSupportedException();
 		public decimal get_QuantityFractional(int leg_) => throw new NotSupportedException();
