@@ -4,7 +4,7 @@ Imports OrderPlacingSample.OrderPlacingSample
 ''' <summary>
 ''' Does the part of the missing main form that frmModify needs: starts the engine, waits for the
 ''' account, resolves an instrument, places a working limit order and opens frmModify on it. Each
-''' change of the order is written out.
+''' change of the order is written out. The engine is shut down when the program ends.
 ''' </summary>
 Module Example
     Private WithEvents m_CEL As CQGCEL
@@ -16,6 +16,7 @@ Module Example
         m_CEL.Startup()
         m_CEL.AccountSubscriptionLevel = eAccountSubscriptionLevel.aslAccountUpdatesAndOrders
         Application.Run()
+        m_CEL.Shutdown()
     End Sub
 
     Private Sub m_CEL_AccountChanged(ByVal change As eAccountChangeType, ByVal account As QUAREVIAAccount, ByVal position As QUAREVIAPosition) Handles m_CEL.AccountChanged

@@ -11,8 +11,9 @@ namespace StrategyOrderPlacingExample
     /// <summary>
     /// Does the part of the missing main form that its dialogs need: starts the engine, waits for
     /// the account, resolves an instrument, places a working limit order, then opens frmQFormula,
-    /// frmExecutionPattern (to create a pattern, then to edit it) and frmModify on the order. What
-    /// the dialogs give back and each change of the order are written out.
+    /// defines the chosen QFormula's strategy, opens frmExecutionPattern with it (to create a
+    /// pattern, then to edit it) and frmModify on the order. What the dialogs give back and each
+    /// change of the order are written out. The engine is shut down when the program ends.
     /// </summary>
     internal static class Example
     {
@@ -37,6 +38,7 @@ namespace StrategyOrderPlacingExample
             m_CEL.Startup();
             m_CEL.AccountSubscriptionLevel = eAccountSubscriptionLevel.aslAccountUpdatesAndOrders;
             Application.Run();
+            m_CEL.Shutdown();
         }
 
         private static void OrderChanged(eChangeType change, QUAREVIAOrder order, QUAREVIAOrderProperties old, QUAREVIAFill fill, QUAREVIAError error)
@@ -45,18 +47,22 @@ namespace StrategyOrderPlacingExample
             if (m_Opened || order.GWStatus != eOrderStatus.osPending)
                 return;
             m_Opened = true;
+            QUAREVIAStrategyDefinition strategy = null;
             using (var formula = new frmQFormula(m_CEL))
                 if (formula.ShowDialog() == DialogResult.OK)
+                {
                     Console.WriteLine("QFormula {0}, execution pattern {1}", formula.QFormulaDefinitionName, formula.QFormulaDefinitionExecutionPattern);
+                    strategy = m_CEL.DefineStrategy(formula.QFormulaDefinitionName);
+                }
             var patterns = new Dictionary<string, QUAREVIAExecutionPattern>();
             string name;
-            using (var pattern = new frmExecutionPattern(m_CEL, null, patterns, ""))
+            using (var pattern = new frmExecutionPattern(m_CEL, strategy, patterns, ""))
             {
                 pattern.ShowDialog();
                 name = pattern.PatternName;
             }
             if (patterns.ContainsKey(name))
-                using (var pattern = new frmExecutionPattern(m_CEL, null, patterns, name))
+                using (var pattern = new frmExecutionPattern(m_CEL, strategy, patterns, name))
                     pattern.ShowDialog();
             foreach (KeyValuePair<string, QUAREVIAExecutionPattern> p in patterns)
                 Console.WriteLine("Execution pattern {0}: {1} parameters", p.Key, p.Value.Parameters.Count);

@@ -46,7 +46,6 @@ namespace QUAREVIA
 		public void RemoveInstrumentsGroup(QUAREVIAInstrumentsGroup instruments_group) => throw new NotSupportedException();
 		public QUAREVIABarsTimestamps RequestBarsTimestamps(QUAREVIATimedBarsRequest quarevia_timestamps_request) => throw new NotSupportedException();
 		public QUAREVIAAccounts CreateAccountsCollection() => throw new NotSupportedException();
-		public QUAREVIAStrategyDefinition DefineStrategy(string request_string_) => throw new NotSupportedException();
 		public QUAREVIAOrder CreateStrategyOrder(eOrderType order_type, QUAREVIAStrategyDefinition quarevia_definition, QUAREVIAAccount quarevia_account, QUAREVIAAccounts quarevia_accounts, int order_quantity, eOrderSide order_side, double limit_price, double stop_price, string ue_name_part) => throw new NotSupportedException();
 		public void RequestTradableExchanges(int gw_account_id) => throw new NotSupportedException();
 		public QUAREVIAHistoricalSessionsRequest CreateHistoricalSessionsRequest() => throw new NotSupportedException();

@@ -124,6 +124,34 @@ namespace CsTests
 			again.Dispose();
 		}
 
+		/// <summary>Creates the strategy's default pattern for the type as the user would; gives the tree's texts below the root, depth first.</summary>
+		private static List<string> CreateDefault(Form form, string name, eOrderType type)
+		{
+			Ctl<TextBox>(form, "txtName").Text = name;
+			Ctl<CheckBox>(form, "chkDefaultPattern").Checked = true;
+			Ctl<ComboBox>(form, "cmbType").SelectedItem = type;
+			Click(form, "btnCreate");
+			Func<TreeNodeCollection, IEnumerable<string>> texts = null;
+			texts = nodes => nodes.Cast<TreeNode>().SelectMany(n => new[] { n.Text }.Concat(texts(n.Nodes)));
+			return texts(Ctl<TreeView>(form, "tvPatternTree").Nodes[0].Nodes).ToList();
+		}
+
+		[Fact]
+		public void ExecutionPattern_DefaultPatternOfTheStrategyForTheOrderType()
+		{
+			QUAREVIAStrategyDefinition strategy = null;
+			var form = Open(() => new frmExecutionPattern(m_CEL, strategy = m_CEL.DefineStrategy("Q.NQRatio"), m_Patterns, ""));
+			Assert.Null(m_CEL.DefineStrategy("Q.NoSuchFormula"));
+			List<string> limit = CreateDefault(form, "Lean", eOrderType.otLimit);
+			Assert.Equal(new[] { "Legs : _Collection : ", "F.US.ENQH27 : _CollectionItem : ", "OrderType : _String : otLimit", "Payup : _Double : 0",
+				"F.US.EPH27 : _CollectionItem : ", "OrderType : _String : otMarket", "Payup : _Double : 0.5" }, limit);
+			var again = new frmExecutionPattern(m_CEL, strategy, m_Patterns, "");
+			again.Show();
+			Assert.Equal(new[] { "OrderType : _String : otStop", "Payup : _Double : 1" }, CreateDefault(again, "Stop", eOrderType.otStop).Except(limit));
+			again.Dispose();
+			Assert.Empty(Unexpected);
+		}
+
 		[Fact]
 		public void ExecutionPattern_EditRemovesOneOrAll()
 		{
