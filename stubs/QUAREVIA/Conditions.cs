@@ -258,7 +258,7 @@ namespace QUAREVIA
 			var results = new List<ConditionResult>();
 			for (long bar = first; bar <= last; bar++)
 			{
-				if (Market.Noise(Market.Seed(m_Instrument.FullName), bar) < 0.125 && !m_Delivered.Contains(bar))
+				if (m_Instrument.SendsLate(bar) && !m_Delivered.Contains(bar))
 				{
 					if (!sendLateBar)
 						continue;

@@ -45,6 +45,9 @@ namespace QUAREVIA
 
 		/// <summary>The instrument's price at a step of its walk (a minute, a tick number...).</summary>
 		internal double PriceAt(long step) => Market.Price(FullName, BasePrice, TickSize, step);
+
+		/// <summary>Whether the history server sends the instrument's bar at that step of its walk late (one bar in eight).</summary>
+		internal bool SendsLate(long step) => Market.Noise(Market.Seed(FullName), step) < 0.125;
 	}
 
 	internal sealed partial class Market

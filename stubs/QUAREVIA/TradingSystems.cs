@@ -461,7 +461,7 @@ namespace QUAREVIA
 			for (int k = first; k <= last; k++)
 			{
 				DateTime bar = m_Request.Step(latest, k);
-				if (m_Live && k < last && Market.Noise(Market.Seed(m_Instrument.FullName), WalkStep(bar)) < 0.125)
+				if (m_Live && k < last && m_Instrument.SendsLate(WalkStep(bar)))
 					m_Late.Add(bar);
 				else
 					m_Points.Add((bar, 0, Price(bar, 0)));
