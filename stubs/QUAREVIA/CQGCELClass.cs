@@ -75,8 +75,9 @@ namespace QUAREVIA
 			if (!m_Started)
 				return;
 			m_Started = false;
-			m_Timer.Stop();
-			m_Timer.Dispose();
+			// Startup makes no timer when it can't read the market.
+			m_Timer?.Stop();
+			m_Timer?.Dispose();
 			m_Timer = null;
 			m_Environment.DataConnectionStatus = eConnectionStatus.csConnectionDown;
 			m_Environment.GWConnectionStatus = eConnectionStatus.csConnectionDown;

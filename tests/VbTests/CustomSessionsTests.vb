@@ -56,6 +56,14 @@ Public Class CustomSessionsTests
             Assert.Single(boxes)
             Assert.Matches("^CustomSessions: The market data can't be read: .+ Turn on QUAREVIA Client and restart the application\.$", boxes(0))
             Assert.False(Ctl(Of Button)(form, "btnQueryCustomSessions").Enabled)
+            ' Closing then shuts the engine down with no exception (the message loop would catch it) and no box.
+            Dim thrown As New List(Of Exception)
+            Dim onThrow As New Threading.ThreadExceptionEventHandler(Sub(s, e) thrown.Add(e.Exception))
+            AddHandler Application.ThreadException, onThrow
+            Dim closingBoxes = AnswerDialogs(Sub() form.Close())
+            RemoveHandler Application.ThreadException, onThrow
+            Assert.Empty(closingBoxes)
+            Assert.Empty(thrown)
         Finally
             IO.File.Move(file & ".away", file)
             If form IsNot Nothing Then form.Dispose()

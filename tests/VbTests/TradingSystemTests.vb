@@ -174,21 +174,29 @@ Public Class TradingSystemTests
         Ctl(Of DateTimePicker)(m_Form, "dtpEndRangeStatistics").Value = system.Statistics(11).Timestamp
         Click(m_Form, "btnShowStatistics")
         Assert.Equal({"11", "12"}, Ctl(Of ListView)(m_Form, "lvShownStatistics").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
-        ' Trades 1 to 41; the relations of the last row whose Long entry an exit closed.
+        ' Trades 1 to 41 of the trade (Long or Short, as the day's prices cross) whose entry an exit
+        ' closed last; the relations of that row.
+        Dim trade As String = Nothing, index As Integer = -1
+        For i As Integer = 0 To 40
+            For Each name As String In {"Long", "Short"}
+                If system.TradesRows(i).ItemByName(name).TradeEntry.RelatedExits.Count > 0 Then trade = name : index = i
+            Next
+        Next
+        Assert.NotNull(trade)
         tabs.SelectedTab = Ctl(Of TabPage)(m_Form, "tpTrades")
+        Ctl(Of ComboBox)(m_Form, "cmbTradesNames").SelectedItem = trade
         Ctl(Of NumericUpDown)(m_Form, "nudEndTrades").Value = 41
         Click(m_Form, "btnShowTrades")
         Dim shown As ListView = Ctl(Of ListView)(m_Form, "lvShownTrades")
         Assert.Equal(41, shown.Items.Count)
-        Dim index As Integer = Enumerable.Range(0, 41).Last(Function(i) system.TradesRows(i).ItemByName("Long").TradeEntry.RelatedExits.Count > 0)
-        Dim exit1 As QUAREVIATradeExit = system.TradesRows(index).ItemByName("Long").TradeEntry.RelatedExits(0)
+        Dim exit1 As QUAREVIATradeExit = system.TradesRows(index).ItemByName(trade).TradeEntry.RelatedExits(0)
         shown.Items(index).Selected = True
-        Assert.Equal({"", exit1.Trade.Timestamp.ToString("dd/MM/yyyy HH:mm:ss.fff"), "0", "Long - " & exit1.Definition.Name}, Cells("lvShownTradesRelations", 0))
+        Assert.Equal({"", exit1.Trade.Timestamp.ToString("dd/MM/yyyy HH:mm:ss.fff"), "0", trade & " - " & exit1.Definition.Name}, Cells("lvShownTradesRelations", 0))
         ' The exit's item lists the entry back.
         Dim exitRow As Integer = shown.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(2).Text = exit1.Trade.Timestamp.ToString("dd/MM/yyyy HH:mm:ss.fff")).Index
-        Ctl(Of ComboBox)(m_Form, "cmbShownTradeItems").SelectedItem = "Long - " & exit1.Definition.Name
+        Ctl(Of ComboBox)(m_Form, "cmbShownTradeItems").SelectedItem = trade & " - " & exit1.Definition.Name
         shown.Items(exitRow).Selected = True
-        Assert.Equal({"", shown.Items(index).SubItems(2).Text, "0", "Long"}, Cells("lvShownTradesRelations", 0))
+        Assert.Equal({"", shown.Items(index).SubItems(2).Text, "0", trade}, Cells("lvShownTradesRelations", 0))
     End Sub
 
     <Fact>
