@@ -159,7 +159,11 @@ Public Class TradingSystemTests
     <Fact>
     Public Sub Show_ListsTheChosenRecordsAndARowsRelations()
         LoadDefinitions()
-        Request("EP", Sub(f) Level(f, eTimeSeriesSubscriptionLevel.tslNone))
+        ' 200 bars: the day's prices cross more than once in them.
+        Request("EP", Sub(f)
+                          Level(f, eTimeSeriesSubscriptionLevel.tslNone)
+                          Ctl(Of NumericUpDown)(f, "nudEndRange").Value = -199
+                      End Sub)
         Dim system As QUAREVIATradingSystem = Engine().AllTradingSystems(0)
         Dim tabs As TabControl = Ctl(Of TabControl)(m_Form, "tcTradingSystem")
         tabs.SelectedTab = Ctl(Of TabPage)(m_Form, "tpStatistics")
@@ -174,10 +178,10 @@ Public Class TradingSystemTests
         Ctl(Of DateTimePicker)(m_Form, "dtpEndRangeStatistics").Value = system.Statistics(11).Timestamp
         Click(m_Form, "btnShowStatistics")
         Assert.Equal({"11", "12"}, Ctl(Of ListView)(m_Form, "lvShownStatistics").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
-        ' Trades 1 to 41 of the trade (Long or Short, as the day's prices cross) whose entry an exit
-        ' closed last; the relations of that row.
+        ' Trades 1 to 200 of the trade (Long or Short) whose entry an exit closed last; the relations
+        ' of that row.
         Dim trade As String = Nothing, index As Integer = -1
-        For i As Integer = 0 To 40
+        For i As Integer = 0 To 199
             For Each name As String In {"Long", "Short"}
                 If system.TradesRows(i).ItemByName(name).TradeEntry.RelatedExits.Count > 0 Then trade = name : index = i
             Next
@@ -185,10 +189,10 @@ Public Class TradingSystemTests
         Assert.NotNull(trade)
         tabs.SelectedTab = Ctl(Of TabPage)(m_Form, "tpTrades")
         Ctl(Of ComboBox)(m_Form, "cmbTradesNames").SelectedItem = trade
-        Ctl(Of NumericUpDown)(m_Form, "nudEndTrades").Value = 41
+        Ctl(Of NumericUpDown)(m_Form, "nudEndTrades").Value = 200
         Click(m_Form, "btnShowTrades")
         Dim shown As ListView = Ctl(Of ListView)(m_Form, "lvShownTrades")
-        Assert.Equal(41, shown.Items.Count)
+        Assert.Equal(200, shown.Items.Count)
         Dim exit1 As QUAREVIATradeExit = system.TradesRows(index).ItemByName(trade).TradeEntry.RelatedExits(0)
         shown.Items(index).Selected = True
         Assert.Equal({"", exit1.Trade.Timestamp.ToString("dd/MM/yyyy HH:mm:ss.fff"), "0", trade & " - " & exit1.Definition.Name}, Cells("lvShownTradesRelations", 0))
