@@ -344,7 +344,7 @@ namespace StrategyOrderPlacing
 				case "object":
 				case "collection":
 				case "collectionitem":
-					return (QUAREVIA.eExecutionPatternParameterType)Enum.Parse(typeof(QUAREVIA.eExecutionPatternParameterType), "eppt" + typeStr, true);
+					return (QUAREVIA.eExecutionPatternParameterType)Enum.Parse(typeof(QUAREVIA.eExecutionPatternParameterType), "eppt_" + typeStr, true);
 				default:
 					throw new ArgumentException("Unknown parameter type.", "typeStr");
 			}
