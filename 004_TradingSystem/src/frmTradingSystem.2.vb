@@ -219,25 +219,26 @@ Partial Public Class frmTradingSystem
     Private Sub btnRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRequest.Click
         Try
             '
-            Dim frm As New frmTradingSystemRequestSettings
-            '
-            Dim trading_system_request As QUAREVIATradingSystemRequest
-            trading_system_request = CEL.CreateTradingSystemRequest(CStr(txtTradingSystemName.Text))
-            '
-            trading_system_request.SessionsFilter = 31
-            frm.TradingSystemRequest = trading_system_request
-            frm.LineTime = CEL.Environment.LineTime
-            '
-            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                Dim trading_system As QUAREVIATradingSystem
-                ' The returned system's Id is the key that cmbTradingSystem_SelectedIndexChanged
-                ' later passes to AllTradingSystems.ItemById. Selecting the new last item makes it
-                ' current at once, and its data is redrawn when CEL_TradingSystemResolved arrives.
-                trading_system = CEL.RequestTradingSystem(trading_system_request)
-                cmbTradingSystem.Items.Add(trading_system.Id)
-                cmbTradingSystem.SelectedIndex = cmbTradingSystem.Items.Count - 1
-                ChangeControlsStatuses()
-            End If
+            Using frm As New frmTradingSystemRequestSettings
+                '
+                Dim trading_system_request As QUAREVIATradingSystemRequest
+                trading_system_request = CEL.CreateTradingSystemRequest(CStr(txtTradingSystemName.Text))
+                '
+                trading_system_request.SessionsFilter = 31
+                frm.TradingSystemRequest = trading_system_request
+                frm.LineTime = CEL.Environment.LineTime
+                '
+                If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    Dim trading_system As QUAREVIATradingSystem
+                    ' The returned system's Id is the key that cmbTradingSystem_SelectedIndexChanged
+                    ' later passes to AllTradingSystems.ItemById. Selecting the new last item makes it
+                    ' current at once, and its data is redrawn when CEL_TradingSystemResolved arrives.
+                    trading_system = CEL.RequestTradingSystem(trading_system_request)
+                    cmbTradingSystem.Items.Add(trading_system.Id)
+                    cmbTradingSystem.SelectedIndex = cmbTradingSystem.Items.Count - 1
+                    ChangeControlsStatuses()
+                End If
+            End Using
         Catch ex As Exception
             ShowError("frmTradingSystem", "btnRequest_Click", ex)
         End Try
@@ -321,7 +322,7 @@ Partial Public Class frmTradingSystem
 
     Private Sub cmbShownTradeItems_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbShownTradeItems.SelectedIndexChanged
         Try
-            If cmbTradeItems.SelectedIndex > -1 Then
+            If cmbShownTradeItems.SelectedIndex > -1 Then
                 DumpTradeItemRelations(lvShownTrades, lvShownTradesRelations, cmbShownTradeItems)
             End If
         Catch ex As Exception
