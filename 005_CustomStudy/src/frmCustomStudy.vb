@@ -226,7 +226,7 @@ Public Class frmCustomStudy
                 Dim parameterDefinition As QUAREVIAParameterDefinition = m_CustomStudyDefinitions.ItemByName(cmbDefinition.Text).ParameterDefinitions.ItemByName(cmbParameter.Text)
                 lblParameterComment.Text = parameterDefinition.Comment
                 lblParameterType.Text = parameterDefinition.Type.ToString()
-                lblParameterDefaultValue.Text = parameterDefinition.DefaultValue.ToString()
+                lblParameterDefaultValue.Text = If(parameterDefinition.DefaultValue Is Nothing, "", parameterDefinition.DefaultValue.ToString())
             Else
                 lblParameterComment.Text = ""
                 lblParameterType.Text = ""
@@ -530,10 +530,10 @@ Public Class frmCustomStudy
     Private Sub CEL_CustomStudyUpdated(ByVal quarevia_custom_study As QUAREVIACustomStudy, ByVal index_ As Integer) Handles CEL.CustomStudyUpdated
         Try
             If quarevia_custom_study.Id = m_CurCustomStudy.Id Then
-                ' Only indices above Count - MAX_NUMBER_OF_RECORDS are redrawn. For example, with
-                ' Count 12 only index_ 8 to 11 pass. Records outside the last-records view are not
+                ' Only indices from Count - MAX_NUMBER_OF_RECORDS up are redrawn. For example, with
+                ' Count 12 only index_ 7 to 11 pass. Records outside the last-records view are not
                 ' touched.
-                If index_ > m_CurCustomStudy.Count - MAX_NUMBER_OF_RECORDS Then
+                If index_ >= m_CurCustomStudy.Count - MAX_NUMBER_OF_RECORDS Then
                     UpdateRecord(lvCustomStudy, m_CurCustomStudy.Item(index_), index_ + 1)
                 End If
             End If
