@@ -33,6 +33,14 @@ Public Class frmCIT
             ErrorHandler.HandleError("frmCIT", "frmCIT_Load", ex)
         End Try
     End Sub
+    Private Sub frmCIT_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Try
+            ' Releasing the shared object also detaches the WithEvents handler.
+            m_CEL = Nothing
+        Catch ex As System.Exception
+            ErrorHandler.HandleError("frmCIT", "frmCIT_FormClosed", ex)
+        End Try
+    End Sub
     Private Sub btnGetResolution_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetResolution.Click
         Try
             ' The dialog closes right after sending and does not wait for any reply.
