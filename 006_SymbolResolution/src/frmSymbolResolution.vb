@@ -287,7 +287,7 @@ Public Class frmSymbolResolution
 
     Private Sub txtCommodity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCommodity.TextChanged
         Try
-            Call SetSecondColButtonsStatuses(True)
+            Call SetSecondColButtonsStatuses(txtCommodity.Enabled)
         Catch ex As Exception
             ErrorHandler.HandleError("frmSymbolResolution", "txtCommodity_TextChanged", ex)
         End Try
