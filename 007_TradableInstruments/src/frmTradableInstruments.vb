@@ -245,9 +245,9 @@ Public Class frmTradableInstruments
                              And chkTreasuries.Checked And chkOther.Checked
 
 
-            ' Enabled here from the mask alone; the symbol text is checked only in
-            ' SetSecondColButtonsStatuses.
-            btnGetResolution.Enabled = CBool(m_InstrumentType)
+            ' Enabled here from the mask, the symbol text and txtSymbol.Enabled, which follows
+            ' the data connection state.
+            btnGetResolution.Enabled = CBool(m_InstrumentType) And txtSymbol.Enabled And Len(Trim(txtSymbol.Text)) > 0
         Catch ex As Exception
             ErrorHandler.HandleError("frmCIT", "ReCheck", ex)
         End Try
@@ -490,7 +490,7 @@ Public Class frmTradableInstruments
 
     Private Sub txtSymbol_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSymbol.TextChanged
         Try
-            SetSecondColButtonsStatuses(True)
+            SetSecondColButtonsStatuses(txtSymbol.Enabled)
         Catch ex As Exception
             ErrorHandler.HandleError("frmTradableInstruments", "txtSymbol_TextChanged", ex)
         End Try
