@@ -44,6 +44,17 @@ Public Class frmTicksRequestSettings
     Try
       ' Items must exist before the request's TickFilter can be selected.
       InitTickFilter()
+      txtSymbol.Text = m_TicksRequest.Symbol
+      Select Case m_TicksRequest.Type
+        Case QUAREVIA.eTicksRequestType.tsrTimeRange
+          optTimeRange.Checked = True
+        Case QUAREVIA.eTicksRequestType.tsrSinceTime
+          optSinceTime.Checked = True
+        Case QUAREVIA.eTicksRequestType.tsrSinceTimeNotify
+          optSinceTimeNotify.Checked = True
+        Case Else
+          optCurrentNotify.Checked = True
+      End Select
       txtSessionsFilter.Text = m_TicksRequest.SessionsFilter.ToString
       cmbTicksFilter.SelectedItem = m_TicksRequest.TickFilter
       RequestTypeChanged()
