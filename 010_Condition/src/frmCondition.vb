@@ -401,9 +401,9 @@ Public Class frmCondition
             ' update appropriate row in the records box
             If (quarevia_condition.Id = m_CurCondition.Id) Then
                 ' Only the newest rows shown in lvCondition are refreshed in place. With Count =
-                ' 10, updates for indexes 6 to 9 are applied, and index_ + 1 is the 1-based number
+                ' 10, updates for indexes 5 to 9 are applied, and index_ + 1 is the 1-based number
                 ' UpdateRecord expects.
-                If (index_ > m_CurCondition.Count - 5) Then
+                If (index_ >= m_CurCondition.Count - 5) Then
                     UpdateRecord(lvCondition, m_CurCondition.Item(index_), index_ + 1)
                 End If
             End If
