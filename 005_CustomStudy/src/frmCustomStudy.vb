@@ -114,28 +114,29 @@ Public Class frmCustomStudy
     ''' </summary>
     Private Sub btnRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRequest.Click
         Try
-            Dim frmChangeCustomStudyRequest As New frmCustomStudyRequestSettings()
+            Using frmChangeCustomStudyRequest As New frmCustomStudyRequestSettings()
 
-            ' Get CustomStudyRequest from CEL
-            Dim quareviaCustomStudy As QUAREVIACustomStudy
-            Dim quareviaCurCustomStudyRequest As QUAREVIACustomStudyRequest = CEL.CreateCustomStudyRequest(txtCustomStudyName.Text)
-            ' DumpRequestParams labels 31 as "All sessions (31)".
-            quareviaCurCustomStudyRequest.SessionsFilter = 31   ' This form doesn't support sessions filter differen from 31 - All trading sessions requests. 
-            frmChangeCustomStudyRequest.CustomStudyRequest = quareviaCurCustomStudyRequest
-            frmChangeCustomStudyRequest.LineTime = CEL.Environment.LineTime()
+                ' Get CustomStudyRequest from CEL
+                Dim quareviaCustomStudy As QUAREVIACustomStudy
+                Dim quareviaCurCustomStudyRequest As QUAREVIACustomStudyRequest = CEL.CreateCustomStudyRequest(txtCustomStudyName.Text)
+                ' DumpRequestParams labels 31 as "All sessions (31)".
+                quareviaCurCustomStudyRequest.SessionsFilter = 31   ' This form doesn't support sessions filter differen from 31 - All trading sessions requests. 
+                frmChangeCustomStudyRequest.CustomStudyRequest = quareviaCurCustomStudyRequest
+                frmChangeCustomStudyRequest.LineTime = CEL.Environment.LineTime()
 
-            ' The dialog edits this request object in place. Only on OK is it sent, and on Cancel
-            ' it is simply dropped.
-            If frmChangeCustomStudyRequest.ShowDialog(Me) = DialogResult.OK Then
-                quareviaCustomStudy = CEL.RequestCustomStudy(quareviaCurCustomStudyRequest)
-                ' The combo keeps the study Id as its text, because
-                ' cmbCustomStudy_SelectedIndexChanged looks the study up with ItemById(.Text).
-                cmbCustomStudy.Items.Add(quareviaCustomStudy.Id) 'add the request to the list
-                ' Selecting the new entry raises cmbCustomStudy_SelectedIndexChanged, which makes
-                ' it the current study and dumps its data.
-                cmbCustomStudy.SelectedIndex = cmbCustomStudy.Items.Count - 1
-                ChangeControlsStatuses()
-            End If
+                ' The dialog edits this request object in place. Only on OK is it sent, and on Cancel
+                ' it is simply dropped.
+                If frmChangeCustomStudyRequest.ShowDialog(Me) = DialogResult.OK Then
+                    quareviaCustomStudy = CEL.RequestCustomStudy(quareviaCurCustomStudyRequest)
+                    ' The combo keeps the study Id as its text, because
+                    ' cmbCustomStudy_SelectedIndexChanged looks the study up with ItemById(.Text).
+                    cmbCustomStudy.Items.Add(quareviaCustomStudy.Id) 'add the request to the list
+                    ' Selecting the new entry raises cmbCustomStudy_SelectedIndexChanged, which makes
+                    ' it the current study and dumps its data.
+                    cmbCustomStudy.SelectedIndex = cmbCustomStudy.Items.Count - 1
+                    ChangeControlsStatuses()
+                End If
+            End Using
         Catch ex As Exception
             ShowError("frmCustomStudy", "btnRequest_Click", ex)
         End Try

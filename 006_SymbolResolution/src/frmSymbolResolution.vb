@@ -212,8 +212,9 @@ Public Class frmSymbolResolution
 
     Private Sub btnGetResolution_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetResolution.Click
         Try
-            Dim newFormCIT As New frmCIT(m_CEL, Trim(txtCommodity.Text))
-            newFormCIT.ShowDialog()
+            Using newFormCIT As New frmCIT(m_CEL, Trim(txtCommodity.Text))
+                newFormCIT.ShowDialog()
+            End Using
             ' ShowDialog is modal, so the symbol is cleared only after the resolution window
             ' closes.
             txtCommodity.Text = ""
@@ -299,8 +300,9 @@ Public Class frmSymbolResolution
             ' Blank or whitespace-only text is ignored, matching btnGetResolution, which stays
             ' disabled while the trimmed text is empty.
             If (e.KeyCode = Keys.Enter) And (Trim(txtCommodity.Text) <> "") Then
-                Dim newFormCIT As New frmCIT(m_CEL, Trim(txtCommodity.Text))
-                newFormCIT.ShowDialog()
+                Using newFormCIT As New frmCIT(m_CEL, Trim(txtCommodity.Text))
+                    newFormCIT.ShowDialog()
+                End Using
                 txtCommodity.Text = ""
             End If
         Catch ex As Exception

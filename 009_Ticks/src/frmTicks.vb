@@ -65,24 +65,25 @@ Public Class frmTicks
     '---------------------------------------------------------------------------------------------------------------------
     Private Sub btnRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRequest.Click
         Try
-            Dim dlg As frmTicksRequestSettings = New frmTicksRequestSettings
-            Dim ticks As QUAREVIATicks
-            Dim tr As QUAREVIATicksRequest = CEL.CreateTicksRequest()
-            ' 31 is the value DumpRequestParams labels "All sessions". The dialog may change it
-            ' before the request is sent.
-            tr.SessionsFilter = 31
-            dlg.TicksRequest = tr
-            dlg.LineTime = CEL.Environment.LineTime
-            Dim res As DialogResult = dlg.ShowDialog(Me)
-            If res = DialogResult.OK Then
-                ' The request is only sent on OK; cancelling leaves nothing to remove.
-                ticks = CEL.RequestTicks(tr)
-                Me.cmbTicks.Items.Add(ticks.Id)
-                ' Selecting the new Id raises SelectedIndexChanged, which makes it the current
-                ' request and fills the panels.
-                Me.cmbTicks.SelectedIndex = Me.cmbTicks.Items.Count - 1
-                Call ChangeControlsStatuses()
-            End If
+            Using dlg As frmTicksRequestSettings = New frmTicksRequestSettings
+                Dim ticks As QUAREVIATicks
+                Dim tr As QUAREVIATicksRequest = CEL.CreateTicksRequest()
+                ' 31 is the value DumpRequestParams labels "All sessions". The dialog may change it
+                ' before the request is sent.
+                tr.SessionsFilter = 31
+                dlg.TicksRequest = tr
+                dlg.LineTime = CEL.Environment.LineTime
+                Dim res As DialogResult = dlg.ShowDialog(Me)
+                If res = DialogResult.OK Then
+                    ' The request is only sent on OK; cancelling leaves nothing to remove.
+                    ticks = CEL.RequestTicks(tr)
+                    Me.cmbTicks.Items.Add(ticks.Id)
+                    ' Selecting the new Id raises SelectedIndexChanged, which makes it the current
+                    ' request and fills the panels.
+                    Me.cmbTicks.SelectedIndex = Me.cmbTicks.Items.Count - 1
+                    Call ChangeControlsStatuses()
+                End If
+            End Using
         Catch ex As Exception
             Call ShowError("frmTicks", "btnRequest_Click", ex)
         End Try

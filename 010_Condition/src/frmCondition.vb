@@ -50,26 +50,27 @@ Public Class frmCondition
 
     Private Sub btnRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRequest.Click
         Try
-            Dim frm As New frmConditionRequestSettings
-            Dim cond As QUAREVIACondition
-            ' The text box holds the selected definition name, filled by
-            ' cmbDefinition_SelectedIndexChanged.
-            Dim condRequest As QUAREVIAConditionRequest = CEL.CreateConditionRequest(txtConditionName.Text)
-            condRequest.SessionsFilter = 31 'here can be any value
-            ' The dialog gets the request object itself and may change it. The request is sent
-            ' only when the dialog returns OK.
-            frm.ConditionRequest = condRequest
-            frm.LineTime = CEL.Environment.LineTime
-            If (frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
-                cond = CEL.RequestCondition(condRequest)
-                ' The combo holds condition Ids, and the selection handler looks the condition up
-                ' by that text.
-                cmbCondition.Items.Add(cond.Id)
-                ' Setting the index raises cmbCondition_SelectedIndexChanged, which loads and
-                ' shows the new condition.
-                cmbCondition.SelectedIndex = cmbCondition.Items.Count - 1 'select the last added condition
-                ChangeControlsStatuses()
-            End If
+            Using frm As New frmConditionRequestSettings
+                Dim cond As QUAREVIACondition
+                ' The text box holds the selected definition name, filled by
+                ' cmbDefinition_SelectedIndexChanged.
+                Dim condRequest As QUAREVIAConditionRequest = CEL.CreateConditionRequest(txtConditionName.Text)
+                condRequest.SessionsFilter = 31 'here can be any value
+                ' The dialog gets the request object itself and may change it. The request is sent
+                ' only when the dialog returns OK.
+                frm.ConditionRequest = condRequest
+                frm.LineTime = CEL.Environment.LineTime
+                If (frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
+                    cond = CEL.RequestCondition(condRequest)
+                    ' The combo holds condition Ids, and the selection handler looks the condition up
+                    ' by that text.
+                    cmbCondition.Items.Add(cond.Id)
+                    ' Setting the index raises cmbCondition_SelectedIndexChanged, which loads and
+                    ' shows the new condition.
+                    cmbCondition.SelectedIndex = cmbCondition.Items.Count - 1 'select the last added condition
+                    ChangeControlsStatuses()
+                End If
+            End Using
         Catch exc As Exception
             ShowError("frmCondition", "btnRequest_Click", exc)
         End Try

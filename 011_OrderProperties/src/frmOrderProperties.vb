@@ -500,11 +500,11 @@ Partial Public Class frmOrderProperties
             If CBool(btnGWLogOnOff.Tag) Then
                 m_CEL.GWLogoff()
             Else
-                Dim f As New frmGatewayLogin(m_CEL.OTPRequired)
-                If f.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-                    m_CEL.GWOTPLogon(f.Username, f.Password, f.OTPassword)
-                End If
-                f = Nothing
+                Using f As New frmGatewayLogin(m_CEL.OTPRequired)
+                    If f.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+                        m_CEL.GWOTPLogon(f.Username, f.Password, f.OTPassword)
+                    End If
+                End Using
             End If
         Catch ex As Exception
             HandleError("frmOrderProperties", "btnGWLogOnOff_Click", ex)

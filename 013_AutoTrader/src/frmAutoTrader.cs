@@ -902,7 +902,7 @@ namespace AutoTrader
         {
             try
             {
-                frmLoadInfoSpecifier frm_load_specifier = new frmLoadInfoSpecifier(CEL, m_CurTradingSystemDefs);
+                using frmLoadInfoSpecifier frm_load_specifier = new frmLoadInfoSpecifier(CEL, m_CurTradingSystemDefs);
                 frm_load_specifier.ShowDialog();
                 if (frm_load_specifier.DialogResult == DialogResult.OK)
                 {
@@ -922,7 +922,7 @@ namespace AutoTrader
                     sAccountID = sAccountID.Substring(0, sAccountID.IndexOf(" / "));
                     g_ATC.AccountChanged(Convert.ToInt32(sAccountID), row);
 
-                    frmTradingSystemRequestSettings frm_ts_request_settings = new frmTradingSystemRequestSettings();
+                    using frmTradingSystemRequestSettings frm_ts_request_settings = new frmTradingSystemRequestSettings();
                     QUAREVIA.QUAREVIATradingSystemRequest quarevia_trading_system_request;
                     // m_CurTradingSystemDefs stays null until definitions resolve. In that case,
                     // or when the chosen name is not among the definitions, this line fails and

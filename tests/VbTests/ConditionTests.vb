@@ -6,15 +6,12 @@ Public Class ConditionTests
     Implements IDisposable
 
     Private ReadOnly m_Form As frmCondition = Start(Of frmCondition)()
-    ' The program never disposes its settings dialogs; their finalizers fail on Mono.
-    Private ReadOnly m_Dialogs As New List(Of Form)
 
     Public Sub New()
         Assert.True(PumpUntil(Function() Ctl(Of Button)(m_Form, "btnRequest").Enabled))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        m_Dialogs.ForEach(Sub(d) d.Dispose())
         m_Form.Close()
         m_Form.Dispose()
     End Sub
@@ -34,7 +31,6 @@ Public Class ConditionTests
         Dim boxes = AnswerDialogs(Sub() Click(m_Form, "btnRequest"),
                                   Function(f)
                                       If TypeOf f IsNot frmConditionRequestSettings Then Return False
-                                      m_Dialogs.Add(f)
                                       ' Posted, so that the boxes the settings open are answered too.
                                       f.BeginInvoke(Sub()
                                                         Ctl(Of TextBox)(f, "txtBaseExpression").Text = symbol
@@ -133,7 +129,6 @@ Public Class ConditionTests
         LoadDefinitions()
         AnswerDialogs(Sub() Click(m_Form, "btnRequest"),
                       Function(f)
-                          m_Dialogs.Add(f)
                           Click(f, "btnCancel")
                           Return True
                       End Function)
