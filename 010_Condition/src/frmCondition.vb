@@ -141,7 +141,7 @@ Public Class frmCondition
                     ItemByName(cmbParameter.Text)
                 lblParameterComment.Text = paramDef.Comment
                 lblParameterType.Text = paramDef.Type.ToString()
-                lblParameterDefaultValue.Text = paramDef.DefaultValue.ToString()
+                lblParameterDefaultValue.Text = If(paramDef.DefaultValue Is Nothing, "", paramDef.DefaultValue.ToString())
             Else
                 lblParameterComment.Text = ""
                 lblParameterType.Text = ""
