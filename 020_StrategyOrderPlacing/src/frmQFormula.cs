@@ -54,6 +54,8 @@ namespace StrategyOrderPlacing
             InitializeComponent();
             m_CEL = cel;
             m_CEL.QFormulaDefinitionsResolved += new _ICQGCELEvents_QFormulaDefinitionsResolvedEventHandler(cel_QFormulaDefinitionsResolved);
+            // Detached on close, so that a closed dialog no longer answers the shared engine.
+            FormClosed += (sender, e) => m_CEL.QFormulaDefinitionsResolved -= cel_QFormulaDefinitionsResolved;
         }
 
         #endregion
