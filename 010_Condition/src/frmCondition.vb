@@ -404,7 +404,7 @@ Public Class frmCondition
                 ' Only the newest rows shown in lvCondition are refreshed in place. With Count =
                 ' 10, updates for indexes 5 to 9 are applied, and index_ + 1 is the 1-based number
                 ' UpdateRecord expects.
-                If (index_ >= m_CurCondition.Count - 5) Then
+                If (index_ >= m_CurCondition.Count - MAX_NUMBER_OF_RECORDS) Then
                     UpdateRecord(lvCondition, m_CurCondition.Item(index_), index_ + 1)
                 End If
             End If
