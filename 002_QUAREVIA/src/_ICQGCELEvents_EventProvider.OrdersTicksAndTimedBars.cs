@@ -13,7 +13,7 @@ namespace QUAREVIA
         /// helper of any event is removed. Each helper has exactly one delegate field set, so a
         /// remove only finds helpers of its own event.
         /// </summary>
-        public void add_DataError(_ICQGCELEvents_DataErrorEventHandler a)
+        public void add_DataError(_ICQGCELEvents_DataErrorEventHandler handler)
         {
             // The lock serializes lazy Init, list changes and teardown across every add and
             // remove. Because it locks the instance itself, outside code that locks on this
@@ -36,18 +36,18 @@ namespace QUAREVIA
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
                 // Only this field is set on the helper, so remove_DataError can match it and no
                 // other event's remove will.
-                _ICQGCELEvents_SinkHelper.m_DataErrorDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_DataErrorDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
 
         /// <summary>
-        /// Removes at most one registration: the first helper whose DataError delegate equals a.
+        /// Removes at most one registration: the first helper whose DataError delegate equals handler.
         /// Delegate equality compares target and method, so a new delegate to the same method on
         /// the same object still matches. If nothing matches, or the list is already null, nothing
         /// happens.
         /// </summary>
-        public void remove_DataError(_ICQGCELEvents_DataErrorEventHandler a)
+        public void remove_DataError(_ICQGCELEvents_DataErrorEventHandler handler)
         {
             lock (this)
             {
@@ -62,7 +62,7 @@ namespace QUAREVIA
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
                         // The null check skips helpers registered for other events, since their
                         // DataError field is unset.
-                        if ((_ICQGCELEvents_SinkHelper.m_DataErrorDelegate != null) && (_ICQGCELEvents_SinkHelper.m_DataErrorDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_DataErrorDelegate != null) && (_ICQGCELEvents_SinkHelper.m_DataErrorDelegate.Equals(handler)))
                         {
                             // RemoveAt inside the loop works only because break follows at once.
                             // Continuing would skip the next element and index past the end of the
@@ -93,7 +93,7 @@ namespace QUAREVIA
         /// <summary>
         /// Same pattern as add_DataError; the handler is stored in m_CELStartedDelegate.
         /// </summary>
-        public void add_CELStarted(_ICQGCELEvents_CELStartedEventHandler a)
+        public void add_CELStarted(_ICQGCELEvents_CELStartedEventHandler handler)
         {
             lock (this)
             {
@@ -104,7 +104,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_CELStartedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_CELStartedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -113,7 +113,7 @@ namespace QUAREVIA
         /// Matches only on m_CELStartedDelegate. Removing the last CELStarted handler releases the
         /// connection point only if no other event still has a helper.
         /// </summary>
-        public void remove_CELStarted(_ICQGCELEvents_CELStartedEventHandler a)
+        public void remove_CELStarted(_ICQGCELEvents_CELStartedEventHandler handler)
         {
             lock (this)
             {
@@ -125,7 +125,7 @@ namespace QUAREVIA
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
                         // Helpers for other events have this field null and are passed over.
-                        if ((_ICQGCELEvents_SinkHelper.m_CELStartedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_CELStartedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_CELStartedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_CELStartedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -145,7 +145,7 @@ namespace QUAREVIA
         /// Each call adds one connection for the IncorrectSymbol handler, even if the same handler
         /// is already registered.
         /// </summary>
-        public void add_IncorrectSymbol(_ICQGCELEvents_IncorrectSymbolEventHandler a)
+        public void add_IncorrectSymbol(_ICQGCELEvents_IncorrectSymbolEventHandler handler)
         {
             lock (this)
             {
@@ -156,7 +156,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_IncorrectSymbolDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_IncorrectSymbolDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -165,7 +165,7 @@ namespace QUAREVIA
         /// Removes the first helper holding an equal IncorrectSymbol delegate. A later duplicate
         /// stays registered until removed again.
         /// </summary>
-        public void remove_IncorrectSymbol(_ICQGCELEvents_IncorrectSymbolEventHandler a)
+        public void remove_IncorrectSymbol(_ICQGCELEvents_IncorrectSymbolEventHandler handler)
         {
             lock (this)
             {
@@ -176,7 +176,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_IncorrectSymbolDelegate != null) && (_ICQGCELEvents_SinkHelper.m_IncorrectSymbolDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_IncorrectSymbolDelegate != null) && (_ICQGCELEvents_SinkHelper.m_IncorrectSymbolDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -196,7 +196,7 @@ namespace QUAREVIA
         /// The handler goes into m_CommodityInstrumentsResolvedDelegate on a new helper with its
         /// own cookie.
         /// </summary>
-        public void add_CommodityInstrumentsResolved(_ICQGCELEvents_CommodityInstrumentsResolvedEventHandler a)
+        public void add_CommodityInstrumentsResolved(_ICQGCELEvents_CommodityInstrumentsResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -207,7 +207,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_CommodityInstrumentsResolvedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_CommodityInstrumentsResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -216,7 +216,7 @@ namespace QUAREVIA
         /// Unknown handlers are ignored. Releasing happens only when this removal leaves the shared
         /// list empty.
         /// </summary>
-        public void remove_CommodityInstrumentsResolved(_ICQGCELEvents_CommodityInstrumentsResolvedEventHandler a)
+        public void remove_CommodityInstrumentsResolved(_ICQGCELEvents_CommodityInstrumentsResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -227,7 +227,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_CommodityInstrumentsResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_CommodityInstrumentsResolvedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_CommodityInstrumentsResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_CommodityInstrumentsResolvedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             // The helper is already out of the list when Unadvise is called.
@@ -248,7 +248,7 @@ namespace QUAREVIA
         /// Registers a GWEnvironmentChanged handler. Init runs first if no connection point is
         /// held.
         /// </summary>
-        public void add_GWEnvironmentChanged(_ICQGCELEvents_GWEnvironmentChangedEventHandler a)
+        public void add_GWEnvironmentChanged(_ICQGCELEvents_GWEnvironmentChangedEventHandler handler)
         {
             lock (this)
             {
@@ -259,7 +259,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_GWEnvironmentChangedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_GWEnvironmentChangedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -268,7 +268,7 @@ namespace QUAREVIA
         /// Matches on m_GWEnvironmentChangedDelegate with delegate equality, not reference
         /// identity.
         /// </summary>
-        public void remove_GWEnvironmentChanged(_ICQGCELEvents_GWEnvironmentChangedEventHandler a)
+        public void remove_GWEnvironmentChanged(_ICQGCELEvents_GWEnvironmentChangedEventHandler handler)
         {
             lock (this)
             {
@@ -279,7 +279,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_GWEnvironmentChangedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_GWEnvironmentChangedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_GWEnvironmentChangedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_GWEnvironmentChangedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -298,7 +298,7 @@ namespace QUAREVIA
         /// <summary>
         /// CurrencyRatesChanged handlers each get their own Advise cookie.
         /// </summary>
-        public void add_CurrencyRatesChanged(_ICQGCELEvents_CurrencyRatesChangedEventHandler a)
+        public void add_CurrencyRatesChanged(_ICQGCELEvents_CurrencyRatesChangedEventHandler handler)
         {
             lock (this)
             {
@@ -309,7 +309,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_CurrencyRatesChangedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_CurrencyRatesChangedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -317,7 +317,7 @@ namespace QUAREVIA
         /// <summary>
         /// A removal that matches nothing leaves the connection point and list untouched.
         /// </summary>
-        public void remove_CurrencyRatesChanged(_ICQGCELEvents_CurrencyRatesChangedEventHandler a)
+        public void remove_CurrencyRatesChanged(_ICQGCELEvents_CurrencyRatesChangedEventHandler handler)
         {
             lock (this)
             {
@@ -328,7 +328,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_CurrencyRatesChangedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_CurrencyRatesChangedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_CurrencyRatesChangedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_CurrencyRatesChangedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -347,7 +347,7 @@ namespace QUAREVIA
         /// <summary>
         /// OnQueryProgress handlers are added as separate sinks, one per call.
         /// </summary>
-        public void add_OnQueryProgress(_ICQGCELEvents_OnQueryProgressEventHandler a)
+        public void add_OnQueryProgress(_ICQGCELEvents_OnQueryProgressEventHandler handler)
         {
             lock (this)
             {
@@ -358,7 +358,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_OnQueryProgressDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_OnQueryProgressDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -366,7 +366,7 @@ namespace QUAREVIA
         /// <summary>
         /// Only one matching OnQueryProgress registration is dropped per call.
         /// </summary>
-        public void remove_OnQueryProgress(_ICQGCELEvents_OnQueryProgressEventHandler a)
+        public void remove_OnQueryProgress(_ICQGCELEvents_OnQueryProgressEventHandler handler)
         {
             lock (this)
             {
@@ -377,7 +377,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_OnQueryProgressDelegate != null) && (_ICQGCELEvents_SinkHelper.m_OnQueryProgressDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_OnQueryProgressDelegate != null) && (_ICQGCELEvents_SinkHelper.m_OnQueryProgressDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -396,7 +396,7 @@ namespace QUAREVIA
         /// <summary>
         /// OrderChanged handlers follow the same lazy-connect pattern.
         /// </summary>
-        public void add_OrderChanged(_ICQGCELEvents_OrderChangedEventHandler a)
+        public void add_OrderChanged(_ICQGCELEvents_OrderChangedEventHandler handler)
         {
             lock (this)
             {
@@ -407,7 +407,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_OrderChangedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_OrderChangedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -416,7 +416,7 @@ namespace QUAREVIA
         /// Matches on m_OrderChangedDelegate. The connection point stays alive while any helper for
         /// any event remains.
         /// </summary>
-        public void remove_OrderChanged(_ICQGCELEvents_OrderChangedEventHandler a)
+        public void remove_OrderChanged(_ICQGCELEvents_OrderChangedEventHandler handler)
         {
             lock (this)
             {
@@ -427,7 +427,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_OrderChangedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_OrderChangedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_OrderChangedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_OrderChangedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -446,7 +446,7 @@ namespace QUAREVIA
         /// <summary>
         /// Registers a DataSourcesResolved handler on a new sink.
         /// </summary>
-        public void add_DataSourcesResolved(_ICQGCELEvents_DataSourcesResolvedEventHandler a)
+        public void add_DataSourcesResolved(_ICQGCELEvents_DataSourcesResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -457,7 +457,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_DataSourcesResolvedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_DataSourcesResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -465,7 +465,7 @@ namespace QUAREVIA
         /// <summary>
         /// The first equal DataSourcesResolved delegate is the only one removed.
         /// </summary>
-        public void remove_DataSourcesResolved(_ICQGCELEvents_DataSourcesResolvedEventHandler a)
+        public void remove_DataSourcesResolved(_ICQGCELEvents_DataSourcesResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -476,7 +476,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_DataSourcesResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_DataSourcesResolvedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_DataSourcesResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_DataSourcesResolvedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -495,7 +495,7 @@ namespace QUAREVIA
         /// <summary>
         /// DataSourceSymbolsResolved handlers each hold their own cookie for the later Unadvise.
         /// </summary>
-        public void add_DataSourceSymbolsResolved(_ICQGCELEvents_DataSourceSymbolsResolvedEventHandler a)
+        public void add_DataSourceSymbolsResolved(_ICQGCELEvents_DataSourceSymbolsResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -506,7 +506,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_DataSourceSymbolsResolvedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_DataSourceSymbolsResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -515,7 +515,7 @@ namespace QUAREVIA
         /// Matches on m_DataSourceSymbolsResolvedDelegate. When the list is null, as after the last
         /// removal, this does nothing.
         /// </summary>
-        public void remove_DataSourceSymbolsResolved(_ICQGCELEvents_DataSourceSymbolsResolvedEventHandler a)
+        public void remove_DataSourceSymbolsResolved(_ICQGCELEvents_DataSourceSymbolsResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -526,7 +526,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_DataSourceSymbolsResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_DataSourceSymbolsResolvedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_DataSourceSymbolsResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_DataSourceSymbolsResolvedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -545,7 +545,7 @@ namespace QUAREVIA
         /// <summary>
         /// CustomSessionsResolved handlers are added one sink per call.
         /// </summary>
-        public void add_CustomSessionsResolved(_ICQGCELEvents_CustomSessionsResolvedEventHandler a)
+        public void add_CustomSessionsResolved(_ICQGCELEvents_CustomSessionsResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -556,7 +556,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_CustomSessionsResolvedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_CustomSessionsResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -564,7 +564,7 @@ namespace QUAREVIA
         /// <summary>
         /// Removes one matching CustomSessionsResolved registration.
         /// </summary>
-        public void remove_CustomSessionsResolved(_ICQGCELEvents_CustomSessionsResolvedEventHandler a)
+        public void remove_CustomSessionsResolved(_ICQGCELEvents_CustomSessionsResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -575,7 +575,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_CustomSessionsResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_CustomSessionsResolvedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_CustomSessionsResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_CustomSessionsResolvedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -594,7 +594,7 @@ namespace QUAREVIA
         /// <summary>
         /// TradableCommoditiesResolved handlers get a new helper and connection each time.
         /// </summary>
-        public void add_TradableCommoditiesResolved(_ICQGCELEvents_TradableCommoditiesResolvedEventHandler a)
+        public void add_TradableCommoditiesResolved(_ICQGCELEvents_TradableCommoditiesResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -605,7 +605,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_TradableCommoditiesResolvedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_TradableCommoditiesResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -613,7 +613,7 @@ namespace QUAREVIA
         /// <summary>
         /// Matches on m_TradableCommoditiesResolvedDelegate and stops after the first hit.
         /// </summary>
-        public void remove_TradableCommoditiesResolved(_ICQGCELEvents_TradableCommoditiesResolvedEventHandler a)
+        public void remove_TradableCommoditiesResolved(_ICQGCELEvents_TradableCommoditiesResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -624,7 +624,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_TradableCommoditiesResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TradableCommoditiesResolvedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_TradableCommoditiesResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TradableCommoditiesResolvedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -644,7 +644,7 @@ namespace QUAREVIA
         /// TicksResolved handlers share the one connection point but each has its own advise
         /// cookie.
         /// </summary>
-        public void add_TicksResolved(_ICQGCELEvents_TicksResolvedEventHandler a)
+        public void add_TicksResolved(_ICQGCELEvents_TicksResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -655,7 +655,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_TicksResolvedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_TicksResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -664,7 +664,7 @@ namespace QUAREVIA
         /// Removes one TicksResolved registration and tears down only when it was the last helper
         /// overall.
         /// </summary>
-        public void remove_TicksResolved(_ICQGCELEvents_TicksResolvedEventHandler a)
+        public void remove_TicksResolved(_ICQGCELEvents_TicksResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -675,7 +675,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_TicksResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TicksResolvedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_TicksResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TicksResolvedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -694,7 +694,7 @@ namespace QUAREVIA
         /// <summary>
         /// TicksAdded handlers are registered the same way.
         /// </summary>
-        public void add_TicksAdded(_ICQGCELEvents_TicksAddedEventHandler a)
+        public void add_TicksAdded(_ICQGCELEvents_TicksAddedEventHandler handler)
         {
             lock (this)
             {
@@ -705,7 +705,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_TicksAddedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_TicksAddedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -713,7 +713,7 @@ namespace QUAREVIA
         /// <summary>
         /// Matches on m_TicksAddedDelegate. A handler added twice must be removed twice.
         /// </summary>
-        public void remove_TicksAdded(_ICQGCELEvents_TicksAddedEventHandler a)
+        public void remove_TicksAdded(_ICQGCELEvents_TicksAddedEventHandler handler)
         {
             lock (this)
             {
@@ -724,7 +724,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_TicksAddedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TicksAddedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_TicksAddedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TicksAddedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -743,7 +743,7 @@ namespace QUAREVIA
         /// <summary>
         /// TimedBarsResolved handlers get one sink per call.
         /// </summary>
-        public void add_TimedBarsResolved(_ICQGCELEvents_TimedBarsResolvedEventHandler a)
+        public void add_TimedBarsResolved(_ICQGCELEvents_TimedBarsResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -754,15 +754,15 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_TimedBarsResolvedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_TimedBarsResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
 
         /// <summary>
-        /// Removes the first helper whose TimedBarsResolved delegate is equal to a.
+        /// Removes the first helper whose TimedBarsResolved delegate is equal to handler.
         /// </summary>
-        public void remove_TimedBarsResolved(_ICQGCELEvents_TimedBarsResolvedEventHandler a)
+        public void remove_TimedBarsResolved(_ICQGCELEvents_TimedBarsResolvedEventHandler handler)
         {
             lock (this)
             {
@@ -773,7 +773,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_TimedBarsResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TimedBarsResolvedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_TimedBarsResolvedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TimedBarsResolvedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);
@@ -792,7 +792,7 @@ namespace QUAREVIA
         /// <summary>
         /// TimedBarsAdded handlers are registered like the others, after a lazy Init.
         /// </summary>
-        public void add_TimedBarsAdded(_ICQGCELEvents_TimedBarsAddedEventHandler a)
+        public void add_TimedBarsAdded(_ICQGCELEvents_TimedBarsAddedEventHandler handler)
         {
             lock (this)
             {
@@ -803,7 +803,7 @@ namespace QUAREVIA
                 int cookie = 0;
                 m_ConnectionPoint.Advise(_ICQGCELEvents_SinkHelper, out cookie);
                 _ICQGCELEvents_SinkHelper.m_dwCookie = cookie;
-                _ICQGCELEvents_SinkHelper.m_TimedBarsAddedDelegate = a;
+                _ICQGCELEvents_SinkHelper.m_TimedBarsAddedDelegate = handler;
                 m_aEventSinkHelpers.Add(_ICQGCELEvents_SinkHelper);
             }
         }
@@ -812,7 +812,7 @@ namespace QUAREVIA
         /// Matches on m_TimedBarsAddedDelegate. If this empties the list, the connection point is
         /// released and the next add reconnects.
         /// </summary>
-        public void remove_TimedBarsAdded(_ICQGCELEvents_TimedBarsAddedEventHandler a)
+        public void remove_TimedBarsAdded(_ICQGCELEvents_TimedBarsAddedEventHandler handler)
         {
             lock (this)
             {
@@ -823,7 +823,7 @@ namespace QUAREVIA
                     for (int i = 0; i < numOfElements; ++i)
                     {
                         _ICQGCELEvents_SinkHelper _ICQGCELEvents_SinkHelper = (_ICQGCELEvents_SinkHelper)m_aEventSinkHelpers[i];
-                        if ((_ICQGCELEvents_SinkHelper.m_TimedBarsAddedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TimedBarsAddedDelegate.Equals(a)))
+                        if ((_ICQGCELEvents_SinkHelper.m_TimedBarsAddedDelegate != null) && (_ICQGCELEvents_SinkHelper.m_TimedBarsAddedDelegate.Equals(handler)))
                         {
                             m_aEventSinkHelpers.RemoveAt(i);
                             m_ConnectionPoint.Unadvise(_ICQGCELEvents_SinkHelper.m_dwCookie);

@@ -7,7 +7,7 @@ namespace QUAREVIA
     internal sealed partial class _ICQGCELEvents_EventProvider : _ICQGCELEvents_Event, IDisposable
     {
         // ConditionDefinitionsResolved
-        public void remove_ConditionDefinitionsResolved(_ICQGCELEvents_ConditionDefinitionsResolvedEventHandler a)
+        public void remove_ConditionDefinitionsResolved(_ICQGCELEvents_ConditionDefinitionsResolvedEventHandler handler)
         {
             int index;
             int count;
@@ -38,7 +38,7 @@ namespace QUAREVIA
                         // null. Delegate equality compares target and method, so a separately
                         // created delegate for the same method on the same object also matches.
                         if (((null != helper.m_ConditionDefinitionsResolvedDelegate) 
-                                    && (true == helper.m_ConditionDefinitionsResolvedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_ConditionDefinitionsResolvedDelegate.Equals(((object)(handler))))))
                         {
                             // The helper leaves the list before Unadvise runs. If Unadvise throws,
                             // the exception passes out through finally with the lock released and
@@ -85,7 +85,7 @@ namespace QUAREVIA
         }
         
         // QFormulaDefinitionsResolved
-        public void add_QFormulaDefinitionsResolved(_ICQGCELEvents_QFormulaDefinitionsResolvedEventHandler a)
+        public void add_QFormulaDefinitionsResolved(_ICQGCELEvents_QFormulaDefinitionsResolvedEventHandler handler)
         {
             // This subscribes one handler. It opens the connection on first use, then gives the
             // handler its own sink and cookie. Adding the same handler twice creates two advised
@@ -114,7 +114,7 @@ namespace QUAREVIA
                 helper.m_dwCookie = num;
                 // Only this slot is set and the helper's other delegate slots stay null. That is
                 // what lets each remove_ method skip helpers that belong to other events.
-                helper.m_QFormulaDefinitionsResolvedDelegate = a;
+                helper.m_QFormulaDefinitionsResolvedDelegate = handler;
                 // The helper is listed only after Advise succeeded, so every listed helper has a
                 // connection for remove_ to unadvise.
                 m_aEventSinkHelpers.Add(helper);
@@ -126,10 +126,10 @@ namespace QUAREVIA
         
         /// <summary>
         /// This removes at most one subscription, the first whose QFormulaDefinitionsResolved slot
-        /// equals a. It follows the same rules as remove_ConditionDefinitionsResolved: the
+        /// equals handler. It follows the same rules as remove_ConditionDefinitionsResolved: the
         /// connection closes only when no subscription of any event remains.
         /// </summary>
-        public void remove_QFormulaDefinitionsResolved(_ICQGCELEvents_QFormulaDefinitionsResolvedEventHandler a)
+        public void remove_QFormulaDefinitionsResolved(_ICQGCELEvents_QFormulaDefinitionsResolvedEventHandler handler)
         {
             int index;
             int count;
@@ -146,7 +146,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_QFormulaDefinitionsResolvedDelegate) 
-                                    && (true == helper.m_QFormulaDefinitionsResolvedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_QFormulaDefinitionsResolvedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -175,7 +175,7 @@ namespace QUAREVIA
         }
         
         // CustomStudyResolved
-        public void add_CustomStudyResolved(_ICQGCELEvents_CustomStudyResolvedEventHandler a)
+        public void add_CustomStudyResolved(_ICQGCELEvents_CustomStudyResolvedEventHandler handler)
         {
             // This follows the same pattern as add_QFormulaDefinitionsResolved: Init on first use,
             // one sink and cookie per handler, and only the CustomStudyResolved slot set.
@@ -192,7 +192,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_CustomStudyResolvedDelegate = a;
+                helper.m_CustomStudyResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -201,10 +201,10 @@ namespace QUAREVIA
         }
         
         /// <summary>
-        /// This removes the first helper whose CustomStudyResolved slot equals a, if any. Other
+        /// This removes the first helper whose CustomStudyResolved slot equals handler, if any. Other
         /// events' helpers count toward keeping the connection open.
         /// </summary>
-        public void remove_CustomStudyResolved(_ICQGCELEvents_CustomStudyResolvedEventHandler a)
+        public void remove_CustomStudyResolved(_ICQGCELEvents_CustomStudyResolvedEventHandler handler)
         {
             int index;
             int count;
@@ -219,7 +219,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_CustomStudyResolvedDelegate) 
-                                    && (true == helper.m_CustomStudyResolvedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_CustomStudyResolvedDelegate.Equals(((object)(handler))))))
                         {
                             // The break that follows is required, since the list has shrunk under
                             // the loop's cached count.
@@ -246,7 +246,7 @@ namespace QUAREVIA
         }
         
         // CustomStudyAdded
-        public void add_CustomStudyAdded(_ICQGCELEvents_CustomStudyAddedEventHandler a)
+        public void add_CustomStudyAdded(_ICQGCELEvents_CustomStudyAddedEventHandler handler)
         {
             // This follows the same pattern as the other add_ methods. Only the CustomStudyAdded
             // slot is set, so remove_CustomStudyAdded is the only remove that can match this
@@ -264,7 +264,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_CustomStudyAddedDelegate = a;
+                helper.m_CustomStudyAddedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -276,7 +276,7 @@ namespace QUAREVIA
         /// This removes one CustomStudyAdded subscription. Removing a handler added twice takes two
         /// calls.
         /// </summary>
-        public void remove_CustomStudyAdded(_ICQGCELEvents_CustomStudyAddedEventHandler a)
+        public void remove_CustomStudyAdded(_ICQGCELEvents_CustomStudyAddedEventHandler handler)
         {
             int index;
             int count;
@@ -291,7 +291,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_CustomStudyAddedDelegate) 
-                                    && (true == helper.m_CustomStudyAddedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_CustomStudyAddedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -316,7 +316,7 @@ namespace QUAREVIA
         }
         
         // CustomStudyUpdated
-        public void add_CustomStudyUpdated(_ICQGCELEvents_CustomStudyUpdatedEventHandler a)
+        public void add_CustomStudyUpdated(_ICQGCELEvents_CustomStudyUpdatedEventHandler handler)
         {
             // Only the CustomStudyUpdated slot is set; the rest follows the shared add pattern.
             _ICQGCELEvents_SinkHelper helper;
@@ -332,7 +332,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_CustomStudyUpdatedDelegate = a;
+                helper.m_CustomStudyUpdatedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -344,7 +344,7 @@ namespace QUAREVIA
         /// This removes one CustomStudyUpdated subscription and tears down the connection if it was
         /// the last subscription of any event.
         /// </summary>
-        public void remove_CustomStudyUpdated(_ICQGCELEvents_CustomStudyUpdatedEventHandler a)
+        public void remove_CustomStudyUpdated(_ICQGCELEvents_CustomStudyUpdatedEventHandler handler)
         {
             int index;
             int count;
@@ -359,7 +359,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_CustomStudyUpdatedDelegate) 
-                                    && (true == helper.m_CustomStudyUpdatedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_CustomStudyUpdatedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -384,7 +384,7 @@ namespace QUAREVIA
         }
         
         // ConditionResolved
-        public void add_ConditionResolved(_ICQGCELEvents_ConditionResolvedEventHandler a)
+        public void add_ConditionResolved(_ICQGCELEvents_ConditionResolvedEventHandler handler)
         {
             // Only the ConditionResolved slot is set; the rest follows the shared add pattern.
             _ICQGCELEvents_SinkHelper helper;
@@ -400,7 +400,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_ConditionResolvedDelegate = a;
+                helper.m_ConditionResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -412,7 +412,7 @@ namespace QUAREVIA
         /// This removes one ConditionResolved subscription. The teardown is driven by the total
         /// helper count, not by this event's count.
         /// </summary>
-        public void remove_ConditionResolved(_ICQGCELEvents_ConditionResolvedEventHandler a)
+        public void remove_ConditionResolved(_ICQGCELEvents_ConditionResolvedEventHandler handler)
         {
             int index;
             int count;
@@ -427,7 +427,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_ConditionResolvedDelegate) 
-                                    && (true == helper.m_ConditionResolvedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_ConditionResolvedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -452,7 +452,7 @@ namespace QUAREVIA
         }
         
         // ConditionAdded
-        public void add_ConditionAdded(_ICQGCELEvents_ConditionAddedEventHandler a)
+        public void add_ConditionAdded(_ICQGCELEvents_ConditionAddedEventHandler handler)
         {
             // Only the ConditionAdded slot is set; the rest follows the shared add pattern.
             _ICQGCELEvents_SinkHelper helper;
@@ -468,7 +468,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_ConditionAddedDelegate = a;
+                helper.m_ConditionAddedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -480,7 +480,7 @@ namespace QUAREVIA
         /// This removes one ConditionAdded subscription. It does nothing when the list is null or
         /// no slot matches.
         /// </summary>
-        public void remove_ConditionAdded(_ICQGCELEvents_ConditionAddedEventHandler a)
+        public void remove_ConditionAdded(_ICQGCELEvents_ConditionAddedEventHandler handler)
         {
             int index;
             int count;
@@ -495,7 +495,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_ConditionAddedDelegate) 
-                                    && (true == helper.m_ConditionAddedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_ConditionAddedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -520,7 +520,7 @@ namespace QUAREVIA
         }
         
         // ConditionUpdated
-        public void add_ConditionUpdated(_ICQGCELEvents_ConditionUpdatedEventHandler a)
+        public void add_ConditionUpdated(_ICQGCELEvents_ConditionUpdatedEventHandler handler)
         {
             // Only the ConditionUpdated slot is set; the rest follows the shared add pattern.
             _ICQGCELEvents_SinkHelper helper;
@@ -536,7 +536,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_ConditionUpdatedDelegate = a;
+                helper.m_ConditionUpdatedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -548,7 +548,7 @@ namespace QUAREVIA
         /// This removes one ConditionUpdated subscription, under the same lock and teardown rules
         /// as the other remove_ methods.
         /// </summary>
-        public void remove_ConditionUpdated(_ICQGCELEvents_ConditionUpdatedEventHandler a)
+        public void remove_ConditionUpdated(_ICQGCELEvents_ConditionUpdatedEventHandler handler)
         {
             int index;
             int count;
@@ -563,7 +563,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_ConditionUpdatedDelegate) 
-                                    && (true == helper.m_ConditionUpdatedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_ConditionUpdatedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -588,7 +588,7 @@ namespace QUAREVIA
         }
         
         // TradingSystemResolved
-        public void add_TradingSystemResolved(_ICQGCELEvents_TradingSystemResolvedEventHandler a)
+        public void add_TradingSystemResolved(_ICQGCELEvents_TradingSystemResolvedEventHandler handler)
         {
             // Only the TradingSystemResolved slot is set; the rest follows the shared add pattern.
             _ICQGCELEvents_SinkHelper helper;
@@ -604,7 +604,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_TradingSystemResolvedDelegate = a;
+                helper.m_TradingSystemResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -616,7 +616,7 @@ namespace QUAREVIA
         /// This removes one TradingSystemResolved subscription and closes the connection only when
         /// it was the last subscription of any event.
         /// </summary>
-        public void remove_TradingSystemResolved(_ICQGCELEvents_TradingSystemResolvedEventHandler a)
+        public void remove_TradingSystemResolved(_ICQGCELEvents_TradingSystemResolvedEventHandler handler)
         {
             int index;
             int count;
@@ -631,7 +631,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_TradingSystemResolvedDelegate) 
-                                    && (true == helper.m_TradingSystemResolvedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_TradingSystemResolvedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -656,7 +656,7 @@ namespace QUAREVIA
         }
         
         // TradingSystemAddNotification
-        public void add_TradingSystemAddNotification(_ICQGCELEvents_TradingSystemAddNotificationEventHandler a)
+        public void add_TradingSystemAddNotification(_ICQGCELEvents_TradingSystemAddNotificationEventHandler handler)
         {
             // Only the TradingSystemAddNotification slot is set; the rest follows the shared add
             // pattern.
@@ -673,7 +673,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_TradingSystemAddNotificationDelegate = a;
+                helper.m_TradingSystemAddNotificationDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -685,7 +685,7 @@ namespace QUAREVIA
         /// This removes one TradingSystemAddNotification subscription. A duplicate subscription
         /// stays advised until it is removed separately.
         /// </summary>
-        public void remove_TradingSystemAddNotification(_ICQGCELEvents_TradingSystemAddNotificationEventHandler a)
+        public void remove_TradingSystemAddNotification(_ICQGCELEvents_TradingSystemAddNotificationEventHandler handler)
         {
             int index;
             int count;
@@ -700,7 +700,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_TradingSystemAddNotificationDelegate) 
-                                    && (true == helper.m_TradingSystemAddNotificationDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_TradingSystemAddNotificationDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -725,7 +725,7 @@ namespace QUAREVIA
         }
         
         // TradingSystemUpdateNotification
-        public void add_TradingSystemUpdateNotification(_ICQGCELEvents_TradingSystemUpdateNotificationEventHandler a)
+        public void add_TradingSystemUpdateNotification(_ICQGCELEvents_TradingSystemUpdateNotificationEventHandler handler)
         {
             // Only the TradingSystemUpdateNotification slot is set; the rest follows the shared
             // add pattern.
@@ -742,7 +742,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_TradingSystemUpdateNotificationDelegate = a;
+                helper.m_TradingSystemUpdateNotificationDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -754,7 +754,7 @@ namespace QUAREVIA
         /// This removes one TradingSystemUpdateNotification subscription, under the same rules as
         /// the other remove_ methods.
         /// </summary>
-        public void remove_TradingSystemUpdateNotification(_ICQGCELEvents_TradingSystemUpdateNotificationEventHandler a)
+        public void remove_TradingSystemUpdateNotification(_ICQGCELEvents_TradingSystemUpdateNotificationEventHandler handler)
         {
             int index;
             int count;
@@ -769,7 +769,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_TradingSystemUpdateNotificationDelegate) 
-                                    && (true == helper.m_TradingSystemUpdateNotificationDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_TradingSystemUpdateNotificationDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -794,7 +794,7 @@ namespace QUAREVIA
         }
         
         // ExpressionResolved
-        public void add_ExpressionResolved(_ICQGCELEvents_ExpressionResolvedEventHandler a)
+        public void add_ExpressionResolved(_ICQGCELEvents_ExpressionResolvedEventHandler handler)
         {
             // Only the ExpressionResolved slot is set; the rest follows the shared add pattern.
             _ICQGCELEvents_SinkHelper helper;
@@ -810,7 +810,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_ExpressionResolvedDelegate = a;
+                helper.m_ExpressionResolvedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -822,7 +822,7 @@ namespace QUAREVIA
         /// This removes one ExpressionResolved subscription. The connection closes only when the
         /// whole list has been emptied.
         /// </summary>
-        public void remove_ExpressionResolved(_ICQGCELEvents_ExpressionResolvedEventHandler a)
+        public void remove_ExpressionResolved(_ICQGCELEvents_ExpressionResolvedEventHandler handler)
         {
             int index;
             int count;
@@ -837,7 +837,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_ExpressionResolvedDelegate) 
-                                    && (true == helper.m_ExpressionResolvedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_ExpressionResolvedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -862,7 +862,7 @@ namespace QUAREVIA
         }
         
         // ExpressionAdded
-        public void add_ExpressionAdded(_ICQGCELEvents_ExpressionAddedEventHandler a)
+        public void add_ExpressionAdded(_ICQGCELEvents_ExpressionAddedEventHandler handler)
         {
             // Only the ExpressionAdded slot is set; the rest follows the shared add pattern.
             _ICQGCELEvents_SinkHelper helper;
@@ -878,7 +878,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_ExpressionAddedDelegate = a;
+                helper.m_ExpressionAddedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -890,7 +890,7 @@ namespace QUAREVIA
         /// This removes one ExpressionAdded subscription, matched by delegate equality on this slot
         /// only.
         /// </summary>
-        public void remove_ExpressionAdded(_ICQGCELEvents_ExpressionAddedEventHandler a)
+        public void remove_ExpressionAdded(_ICQGCELEvents_ExpressionAddedEventHandler handler)
         {
             int index;
             int count;
@@ -905,7 +905,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_ExpressionAddedDelegate) 
-                                    && (true == helper.m_ExpressionAddedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_ExpressionAddedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -930,7 +930,7 @@ namespace QUAREVIA
         }
         
         // ExpressionUpdated
-        public void add_ExpressionUpdated(_ICQGCELEvents_ExpressionUpdatedEventHandler a)
+        public void add_ExpressionUpdated(_ICQGCELEvents_ExpressionUpdatedEventHandler handler)
         {
             // Only the ExpressionUpdated slot is set; the rest follows the shared add pattern.
             _ICQGCELEvents_SinkHelper helper;
@@ -946,7 +946,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_ExpressionUpdatedDelegate = a;
+                helper.m_ExpressionUpdatedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -958,7 +958,7 @@ namespace QUAREVIA
         /// This removes one ExpressionUpdated subscription, under the same lock and teardown rules
         /// as the other remove_ methods.
         /// </summary>
-        public void remove_ExpressionUpdated(_ICQGCELEvents_ExpressionUpdatedEventHandler a)
+        public void remove_ExpressionUpdated(_ICQGCELEvents_ExpressionUpdatedEventHandler handler)
         {
             int index;
             int count;
@@ -973,7 +973,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_ExpressionUpdatedDelegate) 
-                                    && (true == helper.m_ExpressionUpdatedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_ExpressionUpdatedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -998,7 +998,7 @@ namespace QUAREVIA
         }
         
         // AlgorithmicOrderRegistrationComplete
-        public void add_AlgorithmicOrderRegistrationComplete(_ICQGCELEvents_AlgorithmicOrderRegistrationCompleteEventHandler a)
+        public void add_AlgorithmicOrderRegistrationComplete(_ICQGCELEvents_AlgorithmicOrderRegistrationCompleteEventHandler handler)
         {
             // Only the AlgorithmicOrderRegistrationComplete slot is set; the rest follows the
             // shared add pattern.
@@ -1015,7 +1015,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_AlgorithmicOrderRegistrationCompleteDelegate = a;
+                helper.m_AlgorithmicOrderRegistrationCompleteDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -1027,7 +1027,7 @@ namespace QUAREVIA
         /// This removes one AlgorithmicOrderRegistrationComplete subscription and closes the
         /// connection if no other subscription remains.
         /// </summary>
-        public void remove_AlgorithmicOrderRegistrationComplete(_ICQGCELEvents_AlgorithmicOrderRegistrationCompleteEventHandler a)
+        public void remove_AlgorithmicOrderRegistrationComplete(_ICQGCELEvents_AlgorithmicOrderRegistrationCompleteEventHandler handler)
         {
             int index;
             int count;
@@ -1042,7 +1042,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_AlgorithmicOrderRegistrationCompleteDelegate) 
-                                    && (true == helper.m_AlgorithmicOrderRegistrationCompleteDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_AlgorithmicOrderRegistrationCompleteDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
@@ -1067,7 +1067,7 @@ namespace QUAREVIA
         }
         
         // AlgorithmicOrderPlaced
-        public void add_AlgorithmicOrderPlaced(_ICQGCELEvents_AlgorithmicOrderPlacedEventHandler a)
+        public void add_AlgorithmicOrderPlaced(_ICQGCELEvents_AlgorithmicOrderPlacedEventHandler handler)
         {
             // Only the AlgorithmicOrderPlaced slot is set; the rest follows the shared add
             // pattern.
@@ -1084,7 +1084,7 @@ namespace QUAREVIA
                 num = 0;
                 m_ConnectionPoint.Advise(helper, out num);
                 helper.m_dwCookie = num;
-                helper.m_AlgorithmicOrderPlacedDelegate = a;
+                helper.m_AlgorithmicOrderPlacedDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
             finally {
@@ -1096,7 +1096,7 @@ namespace QUAREVIA
         /// This removes one AlgorithmicOrderPlaced subscription. After the final removal, the next
         /// add on any event starts a new connection through Init.
         /// </summary>
-        public void remove_AlgorithmicOrderPlaced(_ICQGCELEvents_AlgorithmicOrderPlacedEventHandler a)
+        public void remove_AlgorithmicOrderPlaced(_ICQGCELEvents_AlgorithmicOrderPlacedEventHandler handler)
         {
             int index;
             int count;
@@ -1111,7 +1111,7 @@ namespace QUAREVIA
                     {
                         helper = ((_ICQGCELEvents_SinkHelper)(m_aEventSinkHelpers[index]));
                         if (((null != helper.m_AlgorithmicOrderPlacedDelegate) 
-                                    && (true == helper.m_AlgorithmicOrderPlacedDelegate.Equals(((object)(a))))))
+                                    && (true == helper.m_AlgorithmicOrderPlacedDelegate.Equals(((object)(handler))))))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(helper.m_dwCookie);
