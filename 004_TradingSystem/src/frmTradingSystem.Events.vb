@@ -109,7 +109,7 @@ Partial Public Class frmTradingSystem
                 End If
             End With
             '
-            txtTradingSystemName.Text = CStr(cmbDefinition.Text)
+            txtTradingSystemName.Text = cmbDefinition.Text
             '
         Catch ex As Exception
             ShowError("frmTradingSystem", "cmbDefinition_SelectedIndexChanged", ex)
@@ -222,7 +222,7 @@ Partial Public Class frmTradingSystem
             Using frm As New frmTradingSystemRequestSettings
                 '
                 Dim trading_system_request As QUAREVIATradingSystemRequest
-                trading_system_request = CEL.CreateTradingSystemRequest(CStr(txtTradingSystemName.Text))
+                trading_system_request = CEL.CreateTradingSystemRequest(txtTradingSystemName.Text)
                 '
                 trading_system_request.SessionsFilter = 31
                 frm.TradingSystemRequest = trading_system_request

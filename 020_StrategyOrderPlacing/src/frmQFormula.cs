@@ -152,7 +152,7 @@ namespace StrategyOrderPlacing
             if (m_QFormulaDefintions.Count > 0)
             {
                 foreach (CQGQFormulaDefinition objQFormulaDef in m_QFormulaDefintions)
-                    cmbQFormulaDef.Items.Add((string)objQFormulaDef.Name);
+                    cmbQFormulaDef.Items.Add(objQFormulaDef.Name);
 
                 // Selecting the first item raises SelectedIndexChanged, which fills the detail
                 // fields and sets the definition name.
