@@ -367,8 +367,8 @@ Public Class frmTradingSystemRequestSettings
                 Me.nudStartRange.Visible = True
                 Me.nudEndRange.Visible = True
 
-                Me.nudStartRange.Value = 0
-                Me.nudEndRange.Value = -10
+                Me.nudStartRange.Value = DEF_RANGE_START
+                Me.nudEndRange.Value = DEF_RANGE_END
 
                 ' In Int/Int mode the start stays fixed at 0 bars and only the end offset can be
                 ' edited.
@@ -383,7 +383,7 @@ Public Class frmTradingSystemRequestSettings
                 ' The start is one day before LineTime at the same clock time. For example, 12/03
                 ' 10:30 gives 11/03 10:30.
                 Me.dtpStartRange.Value = DateAdd(DateInterval.Day, -1, m_LineTime)
-                Me.nudEndRange.Value = -10
+                Me.nudEndRange.Value = DEF_RANGE_END
 
                 Me.dtpStartRange.Enabled = True
                 Me.chkIncludeEnd.Enabled = False
